@@ -1,0 +1,519 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Formas_Pago_ABM
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Formas_Pago_ABM))
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Me.grilla = New System.Windows.Forms.DataGridView
+        Me.MenuContextualGrilla = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip
+        Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
+        Me.tbus = New System.Windows.Forms.ToolStripTextBox
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape2 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape1 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.tcod = New System.Windows.Forms.TextBox
+        Me.tdes = New System.Windows.Forms.TextBox
+        Me.ltitulo = New System.Windows.Forms.Label
+        Me.litems = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.cCaja = New System.Windows.Forms.ComboBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.tord = New NumericTextBox
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.menuNuevo = New System.Windows.Forms.ToolStripButton
+        Me.menuGuardar = New System.Windows.Forms.ToolStripButton
+        Me.menuEliminar = New System.Windows.Forms.ToolStripButton
+        Me.menuExportar = New System.Windows.Forms.ToolStripButton
+        Me.menuSalir = New System.Windows.Forms.ToolStripButton
+        Me.menuBuscar = New System.Windows.Forms.ToolStripButton
+        Me.AgregarCuotasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuContextualEliminarGrilla = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripButton3 = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripButton4 = New System.Windows.Forms.ToolStripButton
+        Me.Codigo = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Descripcion = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Orden = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Caja = New System.Windows.Forms.DataGridViewTextBoxColumn
+        CType(Me.grilla, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.MenuContextualGrilla.SuspendLayout()
+        Me.ToolStrip.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'grilla
+        '
+        Me.grilla.AllowUserToAddRows = False
+        Me.grilla.AllowUserToDeleteRows = False
+        Me.grilla.AllowUserToOrderColumns = True
+        Me.grilla.AllowUserToResizeRows = False
+        Me.grilla.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.grilla.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grilla.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Codigo, Me.Descripcion, Me.Orden, Me.Caja})
+        Me.grilla.ContextMenuStrip = Me.MenuContextualGrilla
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.grilla.DefaultCellStyle = DataGridViewCellStyle3
+        Me.grilla.Location = New System.Drawing.Point(10, 174)
+        Me.grilla.Name = "grilla"
+        Me.grilla.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.grilla.Size = New System.Drawing.Size(698, 243)
+        Me.grilla.TabIndex = 2
+        Me.grilla.TabStop = False
+        '
+        'MenuContextualGrilla
+        '
+        Me.MenuContextualGrilla.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AgregarCuotasToolStripMenuItem, Me.MenuContextualEliminarGrilla})
+        Me.MenuContextualGrilla.Name = "MenuContextualGrilla"
+        Me.MenuContextualGrilla.Size = New System.Drawing.Size(178, 48)
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuNuevo, Me.ToolStripSeparator7, Me.menuGuardar, Me.ToolStripSeparator5, Me.menuEliminar, Me.ToolStripSeparator3, Me.menuExportar, Me.ToolStripSeparator4, Me.menuSalir, Me.menuBuscar, Me.tbus, Me.ToolStripLabel1, Me.ToolStripSeparator6})
+        Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.ToolStrip.Size = New System.Drawing.Size(722, 25)
+        Me.ToolStrip.TabIndex = 7
+        Me.ToolStrip.Text = "ToolStrip"
+        '
+        'ToolStripSeparator7
+        '
+        Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
+        Me.ToolStripSeparator7.Size = New System.Drawing.Size(6, 25)
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        Me.ToolStripSeparator5.Size = New System.Drawing.Size(6, 25)
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(6, 25)
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        Me.ToolStripSeparator4.Size = New System.Drawing.Size(6, 25)
+        '
+        'tbus
+        '
+        Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.tbus.Name = "tbus"
+        Me.tbus.Size = New System.Drawing.Size(100, 25)
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ToolStripLabel1.ForeColor = System.Drawing.Color.Black
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        Me.ToolStripLabel1.Size = New System.Drawing.Size(42, 22)
+        Me.ToolStripLabel1.Text = "Buscar"
+        '
+        'ToolStripSeparator6
+        '
+        Me.ToolStripSeparator6.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        Me.ToolStripSeparator6.Size = New System.Drawing.Size(6, 25)
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
+        '
+        'ToolStripButton2
+        '
+        Me.ToolStripButton2.Name = "ToolStripButton2"
+        Me.ToolStripButton2.Size = New System.Drawing.Size(23, 23)
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 25)
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(12, 132)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(99, 16)
+        Me.Label1.TabIndex = 11
+        Me.Label1.Text = "Descripcion: "
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(12, 107)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(99, 16)
+        Me.Label2.TabIndex = 14
+        Me.Label2.Text = "Codigo: "
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'ShapeContainer1
+        '
+        Me.ShapeContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
+        Me.ShapeContainer1.Name = "ShapeContainer1"
+        Me.ShapeContainer1.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {Me.LineShape2, Me.LineShape1})
+        Me.ShapeContainer1.Size = New System.Drawing.Size(722, 452)
+        Me.ShapeContainer1.TabIndex = 15
+        Me.ShapeContainer1.TabStop = False
+        '
+        'LineShape2
+        '
+        Me.LineShape2.Name = "LineShape2"
+        Me.LineShape2.X1 = 10
+        Me.LineShape2.X2 = 714
+        Me.LineShape2.Y1 = 83
+        Me.LineShape2.Y2 = 83
+        '
+        'LineShape1
+        '
+        Me.LineShape1.Name = "LineShape1"
+        Me.LineShape1.X1 = 11
+        Me.LineShape1.X2 = 713
+        Me.LineShape1.Y1 = 164
+        Me.LineShape1.Y2 = 164
+        '
+        'tcod
+        '
+        Me.tcod.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.tcod.Enabled = False
+        Me.tcod.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tcod.Location = New System.Drawing.Point(116, 105)
+        Me.tcod.Name = "tcod"
+        Me.tcod.Size = New System.Drawing.Size(103, 22)
+        Me.tcod.TabIndex = 0
+        '
+        'tdes
+        '
+        Me.tdes.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tdes.Location = New System.Drawing.Point(116, 133)
+        Me.tdes.Name = "tdes"
+        Me.tdes.Size = New System.Drawing.Size(278, 22)
+        Me.tdes.TabIndex = 1
+        '
+        'ltitulo
+        '
+        Me.ltitulo.AccessibleRole = System.Windows.Forms.AccessibleRole.None
+        Me.ltitulo.AutoSize = True
+        Me.ltitulo.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ltitulo.Location = New System.Drawing.Point(7, 52)
+        Me.ltitulo.Name = "ltitulo"
+        Me.ltitulo.Size = New System.Drawing.Size(235, 19)
+        Me.ltitulo.TabIndex = 18
+        Me.ltitulo.Text = "FORMAS DE PAGO | Entidad: "
+        Me.ltitulo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'litems
+        '
+        Me.litems.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.litems.AutoSize = True
+        Me.litems.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.litems.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.litems.Location = New System.Drawing.Point(7, 428)
+        Me.litems.Name = "litems"
+        Me.litems.Size = New System.Drawing.Size(196, 16)
+        Me.litems.TabIndex = 19
+        Me.litems.Text = "Cantidad de Items en Seleccion:"
+        Me.litems.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label3
+        '
+        Me.Label3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Location = New System.Drawing.Point(400, 137)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(51, 16)
+        Me.Label3.TabIndex = 25
+        Me.Label3.Text = "Orden:"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'cCaja
+        '
+        Me.cCaja.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cCaja.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cCaja.FormattingEnabled = True
+        Me.cCaja.Items.AddRange(New Object() {"SI", "NO"})
+        Me.cCaja.Location = New System.Drawing.Point(632, 132)
+        Me.cCaja.Name = "cCaja"
+        Me.cCaja.Size = New System.Drawing.Size(68, 23)
+        Me.cCaja.TabIndex = 28
+        '
+        'Label5
+        '
+        Me.Label5.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.Location = New System.Drawing.Point(517, 136)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(114, 16)
+        Me.Label5.TabIndex = 30
+        Me.Label5.Text = "Afecta Efect Caja:"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'tord
+        '
+        Me.tord.AllowSpace = False
+        Me.tord.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tord.Location = New System.Drawing.Point(453, 133)
+        Me.tord.Name = "tord"
+        Me.tord.Size = New System.Drawing.Size(50, 22)
+        Me.tord.TabIndex = 26
+        Me.tord.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = Global.LanteVia.My.Resources.Resources.logo_mini_scc
+        Me.PictureBox1.Location = New System.Drawing.Point(590, 32)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(124, 44)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox1.TabIndex = 27
+        Me.PictureBox1.TabStop = False
+        '
+        'menuNuevo
+        '
+        Me.menuNuevo.Image = Global.LanteVia.My.Resources.Resources.nuevo
+        Me.menuNuevo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuNuevo.Name = "menuNuevo"
+        Me.menuNuevo.Size = New System.Drawing.Size(62, 22)
+        Me.menuNuevo.Text = "Nuevo"
+        Me.menuNuevo.ToolTipText = "Nuevo Item"
+        '
+        'menuGuardar
+        '
+        Me.menuGuardar.Image = Global.LanteVia.My.Resources.Resources.disk_blue
+        Me.menuGuardar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuGuardar.Name = "menuGuardar"
+        Me.menuGuardar.Size = New System.Drawing.Size(69, 22)
+        Me.menuGuardar.Text = "Guardar"
+        Me.menuGuardar.ToolTipText = "Guardar Datos"
+        '
+        'menuEliminar
+        '
+        Me.menuEliminar.Image = Global.LanteVia.My.Resources.Resources.delete2
+        Me.menuEliminar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuEliminar.Name = "menuEliminar"
+        Me.menuEliminar.Size = New System.Drawing.Size(70, 22)
+        Me.menuEliminar.Text = "Eliminar"
+        Me.menuEliminar.ToolTipText = "Eliminar Item en Seleccion"
+        '
+        'menuExportar
+        '
+        Me.menuExportar.Image = Global.LanteVia.My.Resources.Resources.excel
+        Me.menuExportar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuExportar.Name = "menuExportar"
+        Me.menuExportar.Size = New System.Drawing.Size(71, 22)
+        Me.menuExportar.Text = "Exportar"
+        Me.menuExportar.ToolTipText = "Exportar a Excel el Listado"
+        '
+        'menuSalir
+        '
+        Me.menuSalir.Image = Global.LanteVia.My.Resources.Resources.isalir
+        Me.menuSalir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuSalir.Name = "menuSalir"
+        Me.menuSalir.Size = New System.Drawing.Size(49, 22)
+        Me.menuSalir.Text = "Salir"
+        Me.menuSalir.ToolTipText = "Salir de Ventana Actual"
+        '
+        'menuBuscar
+        '
+        Me.menuBuscar.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.menuBuscar.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.menuBuscar.Image = Global.LanteVia.My.Resources.Resources.view
+        Me.menuBuscar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuBuscar.Name = "menuBuscar"
+        Me.menuBuscar.Size = New System.Drawing.Size(23, 22)
+        Me.menuBuscar.Text = "Buscar por Codigo y Descripcion"
+        '
+        'AgregarCuotasToolStripMenuItem
+        '
+        Me.AgregarCuotasToolStripMenuItem.Image = Global.LanteVia.My.Resources.Resources.cuota
+        Me.AgregarCuotasToolStripMenuItem.Name = "AgregarCuotasToolStripMenuItem"
+        Me.AgregarCuotasToolStripMenuItem.Size = New System.Drawing.Size(177, 22)
+        Me.AgregarCuotasToolStripMenuItem.Text = "Ver/Agregar Cuotas"
+        '
+        'MenuContextualEliminarGrilla
+        '
+        Me.MenuContextualEliminarGrilla.Image = Global.LanteVia.My.Resources.Resources.delete2
+        Me.MenuContextualEliminarGrilla.Name = "MenuContextualEliminarGrilla"
+        Me.MenuContextualEliminarGrilla.Size = New System.Drawing.Size(177, 22)
+        Me.MenuContextualEliminarGrilla.Text = "Eliminar Item"
+        '
+        'ToolStripButton1
+        '
+        Me.ToolStripButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButton1.Image = Global.LanteVia.My.Resources.Resources.printer
+        Me.ToolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Size = New System.Drawing.Size(23, 22)
+        Me.ToolStripButton1.Text = "ToolStripButton1"
+        Me.ToolStripButton1.ToolTipText = "Imprimir Datos"
+        '
+        'ToolStripButton3
+        '
+        Me.ToolStripButton3.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButton3.Image = CType(resources.GetObject("ToolStripButton3.Image"), System.Drawing.Image)
+        Me.ToolStripButton3.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButton3.Name = "ToolStripButton3"
+        Me.ToolStripButton3.Size = New System.Drawing.Size(23, 22)
+        Me.ToolStripButton3.Text = "ToolStripButton3"
+        '
+        'ToolStripButton4
+        '
+        Me.ToolStripButton4.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButton4.Image = CType(resources.GetObject("ToolStripButton4.Image"), System.Drawing.Image)
+        Me.ToolStripButton4.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButton4.Name = "ToolStripButton4"
+        Me.ToolStripButton4.Size = New System.Drawing.Size(23, 22)
+        Me.ToolStripButton4.Text = "ToolStripButton4"
+        '
+        'Codigo
+        '
+        Me.Codigo.HeaderText = "Codigo"
+        Me.Codigo.Name = "Codigo"
+        Me.Codigo.ReadOnly = True
+        '
+        'Descripcion
+        '
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Descripcion.DefaultCellStyle = DataGridViewCellStyle1
+        Me.Descripcion.HeaderText = "Descripcion"
+        Me.Descripcion.MinimumWidth = 10
+        Me.Descripcion.Name = "Descripcion"
+        Me.Descripcion.ReadOnly = True
+        Me.Descripcion.Width = 280
+        '
+        'Orden
+        '
+        Me.Orden.HeaderText = "Orden"
+        Me.Orden.Name = "Orden"
+        Me.Orden.ReadOnly = True
+        Me.Orden.Width = 80
+        '
+        'Caja
+        '
+        Me.Caja.HeaderText = "Caja"
+        Me.Caja.Name = "Caja"
+        Me.Caja.ReadOnly = True
+        Me.Caja.Width = 80
+        '
+        'Formas_Pago_ABM
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(722, 452)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.cCaja)
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.tord)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.litems)
+        Me.Controls.Add(Me.ltitulo)
+        Me.Controls.Add(Me.tdes)
+        Me.Controls.Add(Me.tcod)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.grilla)
+        Me.Controls.Add(Me.ShapeContainer1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Formas_Pago_ABM"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "FORMAS DE PAGO | Entidad: "
+        CType(Me.grilla, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.MenuContextualGrilla.ResumeLayout(False)
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents grilla As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuGuardar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape2 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents tcod As System.Windows.Forms.TextBox
+    Friend WithEvents tdes As System.Windows.Forms.TextBox
+    Friend WithEvents menuSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ltitulo As System.Windows.Forms.Label
+    Friend WithEvents tbus As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuBuscar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents litems As System.Windows.Forms.Label
+    Friend WithEvents menuExportar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuContextualGrilla As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuContextualEliminarGrilla As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tord As LanteVia.NumericTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents AgregarCuotasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents cCaja As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Codigo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Descripcion As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Orden As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Caja As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,64 @@
+Partial Class Productos_ABM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tpre2 As System.Windows.Forms.TextBox
+    Friend WithEvents tren2 As System.Windows.Forms.TextBox
+    Friend WithEvents tren1 As System.Windows.Forms.TextBox
+    Friend WithEvents tbus_prod_aso As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents grilla_productos_asociados As System.Windows.Forms.DataGridView
+    Friend WithEvents lcant_prod_aso As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents lcant_prov_aso As System.Windows.Forms.Label
+    Friend WithEvents tbus_prov_aso As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents grilla_proveedor_asociado As System.Windows.Forms.DataGridView
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents caler As System.Windows.Forms.CheckBox
+    Friend WithEvents cman As System.Windows.Forms.CheckBox
+    Friend WithEvents lhistorico As System.Windows.Forms.Label
+    Friend WithEvents tbus_prov As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents grilla_historico As System.Windows.Forms.DataGridView
+    Friend WithEvents crent As System.Windows.Forms.CheckBox
+    Friend WithEvents EnviarAEtiquetasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mrefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bSubirImagen As System.Windows.Forms.Button
+    Friend WithEvents pImagenTipo As System.Windows.Forms.PictureBox
+    Friend WithEvents cweb As System.Windows.Forms.CheckBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents crub2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents crub3 As System.Windows.Forms.ComboBox
+    Friend WithEvents bEnviarWeb As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lmoneda As System.Windows.Forms.Label
+    Friend WithEvents cmoneda As System.Windows.Forms.ComboBox
+    Friend WithEvents cmatprim As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents grilla_produccion As System.Windows.Forms.DataGridView
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Context_MatPrima As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuEliminarMatPrim As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModificarCantidadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cproduccion As System.Windows.Forms.CheckBox
+    Friend WithEvents bClonarProducto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tpre4 As System.Windows.Forms.TextBox
+    Friend WithEvents lLista4 As System.Windows.Forms.Label
+    Friend WithEvents tren4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents cAlertaON As System.Windows.Forms.CheckBox
+    Friend WithEvents cprod_bal As System.Windows.Forms.CheckBox
+    Friend WithEvents cunid As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents grilla_subprod As System.Windows.Forms.DataGridView
+    Friend WithEvents Context_SubProd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+
+End Class

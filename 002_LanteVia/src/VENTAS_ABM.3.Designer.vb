@@ -1,0 +1,4 @@
+Partial Class VENTAS_ABM
+    Inherits System.Windows.Forms.Form
+
+End Class
