@@ -2,7 +2,7 @@ Imports System.Drawing.Imaging
 Imports System.Drawing.Bitmap
 Imports System.Drawing.Printing
 
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.IO.IOException
 Imports System.Data.OleDb
 Imports System.IO

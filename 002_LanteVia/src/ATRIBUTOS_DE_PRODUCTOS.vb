@@ -40,9 +40,9 @@ Public Class ATRIBUTOS_DE_PRODUCTOS
         ' box lists every attribute of the current depot and type.
         consulta_compra = "SELECT " & vcampo_id & "," & vcampo_desc & ", orden, valida_fecha from " & vtabla & " WHERE (" & vcampo_id & " like '%" & tbus.Text.Replace("'", "''") & "%' or " & vcampo_desc & " like '%" & tbus.Text.Replace("'", "''") & "%') AND vps_id = " & vclass_login.VPS_ID & " AND tipo_id='" & vTipoID & "'  "
 
-        Dim ocom As Microsoft.Data.Odbc.OdbcCommand
-        ocom = New Microsoft.Data.Odbc.OdbcCommand(consulta_compra, class_ConexionODBC.CONN)
-        Dim lector As Microsoft.Data.Odbc.OdbcDataReader
+        Dim ocom As System.Data.Odbc.OdbcCommand
+        ocom = New System.Data.Odbc.OdbcCommand(consulta_compra, class_ConexionODBC.CONN)
+        Dim lector As System.Data.Odbc.OdbcDataReader
         lector = ocom.ExecuteReader()
 
         grilla.Rows.Clear()

@@ -466,9 +466,9 @@ Public Class BUSQUEDA_MASIVA
         On Error Resume Next
 
         ' Uses the shared connection, so it must already be open.
-        Dim clsComando As New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = " & vclass_login.VPS_ID & " ", class_ConexionODBC.CONN)
+        Dim clsComando As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = " & vclass_login.VPS_ID & " ", class_ConexionODBC.CONN)
         clsComando.Parameters.Add("?", grilla(0, grilla.CurrentRow.Index).Value)
-        Dim clReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim clReader As System.Data.Odbc.OdbcDataReader
         clReader = clsComando.ExecuteReader()
 
         If clReader.Read Then

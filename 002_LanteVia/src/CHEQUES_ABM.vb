@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Public Class CHEQUES_ABM
     ''' <summary>
     ''' ID of the cheque that was loaded or last saved. Together with vEdicion it decides whether a

@@ -17,8 +17,8 @@ Public Class CLIENTES_CAT_ABM
     End Sub
 
     Public Sub ActualizoGrilla()
-        Dim ocmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim reader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim ocmd As System.Data.Odbc.OdbcCommand
+        Dim reader As System.Data.Odbc.OdbcDataReader
 
 
         Dim sql As String
@@ -29,9 +29,9 @@ Public Class CLIENTES_CAT_ABM
         ' every row.
         sql = "SELECT " + vcampo_id + "," + vcampo_desc + " from " + vtabla + " WHERE " + vcampo_id + " like ?" + _
         " or " + vcampo_desc + " like ?  "
-        ocmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        ocmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@bus1", "%" & tbus.Text & "%"))
-        ocmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@bus2", "%" & tbus.Text & "%"))
+        ocmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        ocmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@bus1", "%" & tbus.Text & "%"))
+        ocmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@bus2", "%" & tbus.Text & "%"))
         reader = ocmd.ExecuteReader()
         grilla.Rows.Clear()
 

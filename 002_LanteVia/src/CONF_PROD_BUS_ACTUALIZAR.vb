@@ -428,9 +428,9 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
 
     Private Sub CargarImagen()
         On Error Resume Next
-        Dim sqlCmd As Microsoft.Data.Odbc.OdbcCommand = New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & "  ", CONN)
-        sqlCmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@prod_id", CStr(grilla.Item(0, grilla.CurrentRow.Index).Value)))
-        Dim sqlReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim sqlCmd As System.Data.Odbc.OdbcCommand = New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & "  ", CONN)
+        sqlCmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@prod_id", CStr(grilla.Item(0, grilla.CurrentRow.Index).Value)))
+        Dim sqlReader As System.Data.Odbc.OdbcDataReader
         Dim arrImg() As Byte
         Dim mStream As IO.MemoryStream
 

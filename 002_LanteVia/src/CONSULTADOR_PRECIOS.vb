@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Data
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Drawing.Printing
 
 

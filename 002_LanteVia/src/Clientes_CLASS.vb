@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Loads one customer from clientes with its locality, seller and current-account balance. The
 ''' setters only change the in-memory fields and write nothing back to the table.

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Payments, debts and opening balances are all rows of cuenta_corriente, told apart by operacion.
 ''' </summary>

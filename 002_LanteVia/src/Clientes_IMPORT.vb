@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.Data.OleDb
-Imports Microsoft.Data.Odbc 'pasar a la union
+Imports System.Data.Odbc 'pasar a la union
 Imports System.Data.SqlClient
 
 Public Class Clientes_IMPORT

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' Form for recording one payment on a customer's current account. The total is allocated across

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Imports LanteVia.class_SQLDB
 

@@ -1,5 +1,5 @@
 Imports Microsoft.Win32
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Drawing.Printing
 Imports System.IO
 Imports System.Data

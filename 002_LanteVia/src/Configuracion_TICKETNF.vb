@@ -118,9 +118,9 @@ Public Class Configuracion_TICKETNF
             MsgBox("Se produjo el siguiente error: " & vbNewLine & vbNewLine & "La cantidad de items por factura debe ser un numero", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, vsistema_nombre)
             Exit Sub
         End If
-        Dim comm As New Microsoft.Data.Odbc.OdbcCommand
+        Dim comm As New System.Data.Odbc.OdbcCommand
         comm.Connection = class_ConexionODBC.CONN
-        Dim tran As Microsoft.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
+        Dim tran As System.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
         Try
             comm.Connection = class_ConexionODBC.CONN
             comm.Transaction = tran

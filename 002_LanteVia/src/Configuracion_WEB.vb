@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Public Class Configuracion_WEB
 
     Private Sub Configuracion_WEB_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' ABM screen for VPS rows: list, search, create, edit, enable or disable, delete and export.

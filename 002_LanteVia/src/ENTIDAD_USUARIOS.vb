@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Public Class ENTIDAD_USUARIOS
     Dim vedicion As Boolean

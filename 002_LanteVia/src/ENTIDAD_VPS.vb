@@ -37,8 +37,8 @@ Public Class ENTIDAD_VPS
         '*******************************************************************************************
 
         Dim sqlstring As String = "SELECT ev.vps_id, vps_descrip, defecto from entidades_vps ev INNER JOIN vps v ON ev.vps_id = v.vps_id WHERE ent_id= '" & vENT_ID & "'  "
-        Dim oOdbcCommand As Microsoft.Data.Odbc.OdbcCommand = New Microsoft.Data.Odbc.OdbcCommand(sqlstring, class_ConexionODBC.CONN)
-        Dim rReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim oOdbcCommand As System.Data.Odbc.OdbcCommand = New System.Data.Odbc.OdbcCommand(sqlstring, class_ConexionODBC.CONN)
+        Dim rReader As System.Data.Odbc.OdbcDataReader
         rReader = oOdbcCommand.ExecuteReader()
         ' Rows are cleared first so that each refresh replaces the list instead of adding to it.
         grilla.Rows.Clear()

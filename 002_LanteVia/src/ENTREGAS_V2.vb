@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Form for outgoing goods. Grid rows are the delivery lines; saving writes a pending document and
 ''' lowers stock in one transaction.

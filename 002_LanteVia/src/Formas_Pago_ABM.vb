@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.IO
 Imports System.Text
 Public Class Formas_Pago_ABM

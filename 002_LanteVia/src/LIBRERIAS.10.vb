@@ -1,7 +1,7 @@
 Imports System.Text
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Drawing.Imaging
 
 

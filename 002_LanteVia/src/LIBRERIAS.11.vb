@@ -10,7 +10,7 @@ Imports System.Data
 Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Security.Cryptography
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Partial Module LIBRERIAS
 
    

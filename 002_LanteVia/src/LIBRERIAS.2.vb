@@ -13,15 +13,15 @@ Partial Module LIBRERIAS
     ''' a NULL in a Boolean column makes Convert.ToBoolean throw.
     ''' </summary>
     Sub RecuperoConf_Ventas()
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT * from conf_ventas  WHERE ent_id= ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         ' ODBC binds parameters by position, not by name, so the order of Add calls must match the
         ' order of the ? marks.
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         rs = cmd.ExecuteReader()
 
         If rs.Read Then
@@ -55,13 +55,13 @@ Partial Module LIBRERIAS
 
     End Sub
     Sub RecuperoConf_Etiquetas()
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT * from config_tickets WHERE ent_id= ?  "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         rs = cmd.ExecuteReader()
         If rs.Read Then
 
@@ -87,13 +87,13 @@ Partial Module LIBRERIAS
 
     End Sub
     Sub RecuperoConf_REMOTA()
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
         ''recupero hash
         sql = "SELECT * from conf_remoto WHERE ent_id= ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         rs = cmd.ExecuteReader()
         ' Only the first row for the entity is read. With no row, the remote, host and mail
         ' settings keep their previous values.
@@ -120,13 +120,13 @@ Partial Module LIBRERIAS
     End Sub
 
     Sub RecuperoConf_LICENCIA()
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
         ''recupero hash
 
         sql = "SELECT  CAST(password(mod_code) AS CHAR) as mod_code from modulos_scc WHERE mod_name = 'licencias' "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         If rs.Read Then
             If Convert.ToString(rs.Item("mod_code")) = "*581B5573DBC9111CD02CB694895977C37917A782" Then
@@ -152,8 +152,8 @@ Partial Module LIBRERIAS
             class_ConexionODBC.CrearConexion()
         End If
 
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
         Dim condCip As String = ""
         ''si es caja multiple verifica que la caja este disponible para este subnegocio
@@ -164,12 +164,12 @@ Partial Module LIBRERIAS
         End If
         ' condCip adds only a placeholder. The negocio value is still bound as a parameter below.
         sql = "SELECT * from caja WHERE caja_estado='ABIERTA' AND ent_id= ?  " & condCip & ""
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         ' The second parameter is added only when its ? mark is in the SQL, so the parameter count
         ' always matches.
         If condCip <> "" Then
-            cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@negocio", inicioCentral.sys_negocio))
+            cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@negocio", inicioCentral.sys_negocio))
         End If
         rs = cmd.ExecuteReader()
         ' Any open caja row for the entity (and for the negocio when MULTIPLE) counts as ABIERTA.
@@ -193,12 +193,12 @@ Partial Module LIBRERIAS
     ''' function returns its default of 0.
     ''' </summary>
     Public Function LastInsertID() As Double
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT last_insert_id() "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         If rs.Read Then
             LastInsertID = rs.GetString(0)
@@ -211,12 +211,12 @@ Partial Module LIBRERIAS
     ''' program. MySQL shows other users' threads only with the PROCESS privilege.
     ''' </summary>
     Public Function Cantidad_Conexiones_Abiertas() As Double
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT count(ID) FROM INFORMATION_SCHEMA.PROCESSLIST where db='sccprofesional' "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         If rs.Read Then
             Cantidad_Conexiones_Abiertas = rs.GetString(0)
@@ -230,14 +230,14 @@ Partial Module LIBRERIAS
     ''' Use this overload inside a transaction. A command on a connection with an open transaction
     ''' must carry that transaction.
     ''' </summary>
-    Public Function LastInsertID(ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Double
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+    Public Function LastInsertID(ByVal tran As System.Data.Odbc.OdbcTransaction) As Double
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT last_insert_id() "
 
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         cmd.Transaction = tran
         rs = cmd.ExecuteReader()
         If rs.Read Then
@@ -248,13 +248,13 @@ Partial Module LIBRERIAS
     End Function
 
     Public Sub LlenoCombo_TipoSucesos(ByRef unCombo As ComboBox)
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT distinct log_tipo FROM logs WHERE ent_id= ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         rs = cmd.ExecuteReader()
         unCombo.Items.Clear()
         unCombo.Items.Add("TODOS")
@@ -301,12 +301,12 @@ Partial Module LIBRERIAS
     ''' the selection carries no id. Recupero_SUBRUBRO_ID maps a description back to its id.
     ''' </summary>
     Public Sub LlenoCombo_SUBRUBROS(ByRef unCombo As ComboBox, vrub_id As Integer)
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT descrip,id FROM subrubros where rubro_id= '" & vrub_id & "' order by descrip "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         unCombo.Items.Clear()
         unCombo.Items.Add("SIN ESPECIFICAR")
@@ -320,12 +320,12 @@ Partial Module LIBRERIAS
         ' Any error, including SelectedIndex = 0 on an empty table, shows the message box and
         ' leaves the combo as filled up to that point.
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT name FROM conexiones  order by id "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         unCombo.Items.Clear()
         Do While rs.Read()
@@ -343,12 +343,12 @@ CASO_ERROR:
 
     Public Sub LlenoCombo_SUBRUBROS3(ByRef unCombo As ComboBox, vrub2_id As Integer)
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT descrip,id FROM subrubros3 where subrubro_id= '" & vrub2_id & "' order by descrip "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         rs = cmd.ExecuteReader()
         unCombo.Items.Clear()
         unCombo.Items.Add("SIN ESPECIFICAR")
@@ -366,16 +366,16 @@ CASO_ERROR:
 
     Public Sub LlenoCombo_PROVEEDORES(ByRef unCombo As ComboBox)
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         ' Lists enabled suppliers of the logged entity, plus enabled suppliers whose permisos is
         ' 'Solo Lectura' or 'Publico'. UNION drops duplicate names. prov_id 0 is excluded, and
         ' with no ORDER BY the order is not fixed.
         sql = "SELECT * FROM ( SELECT prov_razsoc FROM proveedores p INNER JOIN entidades e ON p.ent_id=e.ent_id WHERE 1= 1 AND prov_id <> 0 AND e.ent_id = ? AND prov_habilitado='SI' UNION SELECT prov_razsoc FROM proveedores p INNER JOIN entidades e ON p.ent_id=e.ent_id WHERE 1= 1 AND prov_id <> 0 AND permisos in ('Solo Lectura', 'Publico') AND prov_habilitado='SI' ) as foo"
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@ent_id", vclass_login.ent_id))
         rs = cmd.ExecuteReader()
         unCombo.Items.Clear()
         Do While rs.Read()
@@ -456,13 +456,13 @@ CASO_ERROR:
     ''' </summary>
     Public Function Recupero_IVA_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from iva_tipo WHERE descrip = ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 
@@ -480,13 +480,13 @@ CASO_ERROR:
     ''' </summary>
     Public Function Recupero_RUBRO_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from rubros WHERE descrip = ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 
@@ -503,14 +503,14 @@ CASO_ERROR:
     ''' Matches valor as text against the string Convertir gives for unValor. Returns 0 when there
     ''' is no row or on error.
     ''' </summary>
-    Public Function Recupero_IVA_ID_SEGUN_VALOR(ByVal unValor As Double, tran As Microsoft.Data.Odbc.OdbcTransaction) As Double
+    Public Function Recupero_IVA_ID_SEGUN_VALOR(ByVal unValor As Double, tran As System.Data.Odbc.OdbcTransaction) As Double
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from iva_tipo WHERE valor ='" & Convertir(unValor) & "' "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         cmd.Transaction = tran
         rs = cmd.ExecuteReader()
         If rs.Read() Then
@@ -526,13 +526,13 @@ CASO_ERROR:
 
     Public Function Recupero_SUBRUBRO_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from subrubros WHERE descrip = ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 
@@ -549,16 +549,16 @@ CASO_ERROR:
     ''' Same lookup as the overload above, run inside tran so it sees the transaction's uncommitted
     ''' rows.
     ''' </summary>
-    Public Function Recupero_SUBRUBRO_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Integer
+    Public Function Recupero_SUBRUBRO_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from subrubros WHERE descrip = ?  "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         cmd.Transaction = tran
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 
@@ -573,13 +573,13 @@ CASO_ERROR:
 
     Public Function Recupero_SUBRUBRO3_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         sql = "SELECT id from subrubros3 WHERE descrip = ?  "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 
@@ -592,19 +592,19 @@ CASO_ERROR:
         class_ConexionODBC.CrearConexion()
     End Function
 
-    Public Function Recupero_RUBRO_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Integer
+    Public Function Recupero_RUBRO_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) As Integer
         On Error GoTo CASO_ERROR
-        Dim cmd As Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader
+        Dim cmd As System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader
         Dim sql As String
 
         ' Unlike the overload without a transaction, this also requires vps_id = VPS_ID of the
         ' login. The two can return different ids for the same descrip.
         sql = "SELECT id from rubros WHERE descrip = ?  and vps_id = ? "
-        cmd = New Microsoft.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
+        cmd = New System.Data.Odbc.OdbcCommand(sql, class_ConexionODBC.CONN)
         cmd.Transaction = tran
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@vps_id", vclass_login.VPS_ID))
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@descrip", unaDescrip))
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@vps_id", vclass_login.VPS_ID))
         rs = cmd.ExecuteReader()
         If rs.Read() Then
 

@@ -5,14 +5,14 @@ Partial Module LIBRERIAS
     ''' </summary>
     Public Function Recupero_MARCA_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_MARCA_ID = 0
         ' Only this overload restricts brands to the logged-in vps_id. The overload taking a
         ' transaction searches all brands.
         strSql = "SELECT id from marcas WHERE descrip = ? and vps_id = '" & vclass_login.VPS_ID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         ' ODBC binds "?" by position, so the parameter name is only a label. Nothing is sent as an
         ' empty string.
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
@@ -32,12 +32,12 @@ error_handler:
     End Function
     Public Function Recupero_COLOR_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         strSql = "SELECT id from colores WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -54,12 +54,12 @@ error_handler:
 
     Public Function Recupero_TALLE_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         strSql = "SELECT id from talles WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -74,15 +74,15 @@ error_handler:
         Exit Function
     End Function
 
-    Public Function Recupero_MARCA_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+    Public Function Recupero_MARCA_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                                                 As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_MARCA_ID = 0
         strSql = "SELECT id from marcas WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         ' When CONN has an open transaction, the command needs it assigned or ExecuteReader
         ' raises, and the handler would then return 0.
@@ -98,15 +98,15 @@ error_handler:
         Exit Function
     End Function
 
-    Public Function Recupero_LOCALIDAD_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+    Public Function Recupero_LOCALIDAD_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                               As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_LOCALIDAD_ID = 0
         strSql = "SELECT id from localidades WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -120,14 +120,14 @@ error_handler:
         Exit Function
     End Function
 
-    Public Function Recupero_PROVEEDOR_ID_PRODUCTO(ByVal unProdID As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+    Public Function Recupero_PROVEEDOR_ID_PRODUCTO(ByVal unProdID As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                                                       As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT prov_id from productos WHERE prod_id = ? AND vps_id= " & vclass_login.VPS_ID & " "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prod_id", If(unProdID, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -145,16 +145,16 @@ error_handler:
         Exit Function
     End Function
 
-    Public Function Recupero_PROVEEDOR_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+    Public Function Recupero_PROVEEDOR_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                                                As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_PROVEEDOR_ID = 0
         ' Matches on prov_razsoc with no vps_id filter. If names repeat, the first row read wins.
         strSql = "SELECT prov_id from proveedores WHERE prov_razsoc = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prov_razsoc", If(unaDescrip, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -170,12 +170,12 @@ error_handler:
 
     Public Function Recupero_PROVEEDOR_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_PROVEEDOR_ID = 0
         strSql = "SELECT prov_id from proveedores WHERE prov_razsoc = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prov_razsoc", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -190,12 +190,12 @@ error_handler:
 
     Public Function Recupero_LOCALIDAD_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_LOCALIDAD_ID = 0
         strSql = "SELECT id from localidades WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -210,13 +210,13 @@ error_handler:
 
     Public Function Recupero_CLIENTE_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_CLIENTE_ID = 0
         ' Matches on clie_nombres alone. If names repeat, the first row read wins.
         strSql = "SELECT clie_id from clientes WHERE clie_nombres = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@clie_nombres", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -228,15 +228,15 @@ error_handler:
         CrearConexion()
         Exit Function
     End Function
-    Public Function Recupero_CLIENTE_ID(ByVal unaDescrip As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+    Public Function Recupero_CLIENTE_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                                   As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         Recupero_CLIENTE_ID = 0
         strSql = "SELECT clie_id from clientes WHERE clie_nombres = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@clie_nombres", If(unaDescrip, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -252,11 +252,11 @@ error_handler:
 
     Public Function Recupero_CLIENTE_DESC(ByVal unClieID As Integer) As String
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT clie_nombres from clientes WHERE clie_id ='" & unClieID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         ' Set before the query runs so that a failed read still returns an empty string.
         Recupero_CLIENTE_DESC = ""
         dataReader = objCMD.ExecuteReader
@@ -274,13 +274,13 @@ error_handler:
                               ByVal unaTabla As String, _
                               ByVal unCampo As String) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         ' unaTabla and unCampo go into the SQL text as written and must be real table and column
         ' names; only unDato is bound. Any failure returns False.
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -299,11 +299,11 @@ error_handler:
                               ByVal unaTabla As String, _
                               ByVal unCampo As String) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -320,15 +320,15 @@ error_handler:
 
     Public Function Existe_SubRubroEnTabla_VPS(ByVal unDato As String, _
                                                ByVal unRubroID As Double, _
-                                          ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Boolean
+                                          ByVal tran As System.Data.Odbc.OdbcTransaction) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         ' rubro_id and vps_id are written into the text as quoted values; the description is the
         ' only bound value.
         strSql = "SELECT descrip from subrubros WHERE descrip  = ? and rubro_id = '" & unRubroID & "' AND vps_id = '" & vclass_login.VPS_ID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unDato, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -348,12 +348,12 @@ error_handler:
                           ByVal unaTabla As String, _
                           ByVal unCampo As String) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         ' Restricted to the logged-in vps_id, so the given table must have a vps_id column.
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? AND vps_id = '" & vclass_login.VPS_ID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -370,13 +370,13 @@ error_handler:
 
     Public Function Existe_DatoEnTabla_VPS(ByVal unDato As String, _
                           ByVal unaTabla As String, _
-                          ByVal unCampo As String, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Boolean
+                          ByVal unCampo As String, ByVal tran As System.Data.Odbc.OdbcTransaction) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? AND vps_id = '" & vclass_login.VPS_ID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -400,14 +400,14 @@ error_handler:
                           ByVal unaTabla As String, _
                           ByVal unCampo As String, _
                           ByVal unVPS As Double, _
-                          ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Boolean
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+                          ByVal tran As System.Data.Odbc.OdbcTransaction) As Boolean
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         ' unVPS is formatted into the text, so a whole number such as 3 becomes '3'.
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? AND vps_id = '" & unVPS & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -423,13 +423,13 @@ error_handler:
     Public Function Existe_DatoEnTabla(ByVal unDato As String, _
                           ByVal unaTabla As String, _
                           ByVal unCampo As String, _
-                          ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) As Boolean
+                          ByVal tran As System.Data.Odbc.OdbcTransaction) As Boolean
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT " & unCampo & " from " & unaTabla & " WHERE " & unCampo & " = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@dato", If(unDato, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -448,11 +448,11 @@ error_handler:
 
     Public Sub LlenoCombo_Perfiles(ByRef unCombo As System.Windows.Forms.ComboBox)
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT * FROM perfiles "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         unCombo.Items.Clear()
         While dataReader.Read
@@ -470,11 +470,11 @@ error_handler:
 
     Public Function Recupero_PERFIL_ID(ByVal unaDescrip As String) As Integer
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT id from perfiles WHERE descrip = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -489,14 +489,14 @@ error_handler:
 
     Public Function Recupero_PERFIL_DESC(ByVal unID As Integer) As String
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         ' Nothing is assigned before the query, so an error returns Nothing rather than an empty
         ' string.
         strSql = "SELECT descrip from perfiles WHERE id ='" & unID & "' "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
             Recupero_PERFIL_DESC = dataReader.GetString(0)
@@ -512,13 +512,13 @@ error_handler:
 
     Public Function NumeroPedido_Proveedor_Siguiente() As Double
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         ' There is no vps_id filter, so numbering runs across every row of pedidos.
         strSql = "SELECT max(ped_id) as numPedido FROM pedidos   "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
             ' MAX over an empty table returns NULL, which makes the first order number 1.
@@ -540,12 +540,12 @@ error_handler:
 
     Public Function NumeroCompra_Proveedor_Siguiente() As Double
         On Error GoTo error_handler
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         strSql = "SELECT max(compra_id) as numCompra FROM compras   "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
             If dataReader.IsDBNull(0) = True Then
@@ -567,9 +567,9 @@ error_handler:
         On Error GoTo error_handler
         Cantidad_Dias_Proveedores = 0
         Dim strSql As String
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
+        Dim objCMD As System.Data.Odbc.OdbcCommand
         strSql = "SELECT prov_dias_cant  FROM proveedores where prov_razsoc = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prov_razsoc", If(unProv, ""))
         ' No matching supplier gives Nothing, which converts to 0. A NULL prov_dias_cant fails the
         ' conversion, and the handler also leaves 0.
@@ -586,13 +586,13 @@ error_handler:
     ''' </summary>
     Public Function ProductoProveedor_Primario(ByVal unProv As Integer, _
                                                 ByVal unProd As String, _
-                                                 ByVal tran As Microsoft.Data.Odbc.OdbcTransaction) _
+                                                 ByVal tran As System.Data.Odbc.OdbcTransaction) _
                                                  As Boolean
         Dim strSql As String
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         strSql = "SELECT prov_id FROM productos where  prod_id = ? and vps_id=" & vclass_login.VPS_ID & " "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prod_id", If(unProd, ""))
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
@@ -611,10 +611,10 @@ error_handler:
 
     Public Function MinimoCosto_ListaProveedores(ByVal unProd As String) As Double
         Dim strSql As String
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         strSql = "SELECT min(precio) as minimo from  proveedores_listas where prod_id = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prod_id", If(unProd, ""))
         dataReader = objCMD.ExecuteReader
         ' 99999999 is returned when the product has no rows in proveedores_listas, because MIN
@@ -630,11 +630,11 @@ error_handler:
 
     Public Function Stock_Producto_en_Remito(ByVal unRemitoNro As Double, ByVal unProdID As String) As Double
         Dim strSql As String
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
 
         strSql = "SELECT sum(prod_cant) as cant" & " from factura_detalle where fact_id= '" & unRemitoNro & "' AND prod_id = ? "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prod_id", If(unProdID, ""))
         dataReader = objCMD.ExecuteReader
 
@@ -650,12 +650,12 @@ error_handler:
     ''' The vps is passed in rather than taken from the login.
     ''' </summary>
     Public Function Stock_Producto_Alerta(ByVal unProd_id As String, ByVal vVPS_ID As Double) As Double
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
 
         strSql = "SELECT prod_stock_act, prod_alerta FROM productos where prod_id = ? AND vps_id = " & vVPS_ID & " "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@prod_id", If(unProd_id, ""))
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -671,14 +671,14 @@ error_handler:
     End Function
 
     Public Sub LlenoCombo_Formas_de_Pago_normal(ByRef unCombo As System.Windows.Forms.ComboBox)
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         ' ent_id comes from the login and is written into the text, so only that entity's methods
         ' are listed.
         strSql = "SELECT descrip FROM formas_pago WHERE ent_id = " & vclass_login.ent_id & " order by descrip "
 
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         unCombo.Items.Clear()
         unCombo.Items.Add("Todos")
@@ -744,11 +744,11 @@ error_handler:
     End Sub
 
     Public Sub LlenoCombo_CantidadCopiasToPrinter(ByRef unCombo As System.Windows.Forms.ComboBox)
-        Dim objCMD As Microsoft.Data.Odbc.OdbcCommand
-        Dim dataReader As Microsoft.Data.Odbc.OdbcDataReader
+        Dim objCMD As System.Data.Odbc.OdbcCommand
+        Dim dataReader As System.Data.Odbc.OdbcDataReader
         Dim strSql As String
         strSql = "SELECT valor FROM cant_copias_to_printer order by valor "
-        objCMD = New Microsoft.Data.Odbc.OdbcCommand(strSql, CONN)
+        objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         dataReader = objCMD.ExecuteReader
         unCombo.Items.Clear()
         While dataReader.Read

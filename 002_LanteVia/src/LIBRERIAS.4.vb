@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Data.OleDb
 Imports System.Text
 Imports System.Windows.Forms

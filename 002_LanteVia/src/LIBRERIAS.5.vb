@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Windows.Forms
 
 Partial Module LIBRERIAS

@@ -1,6 +1,6 @@
 Imports System.Math
 
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports Microsoft.VisualBasic
 Imports System.Web
 Imports System.Linq

@@ -1,7 +1,7 @@
 Imports System
 Imports System.IO.File
 Imports System.Drawing.Printing
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.String
 Partial Module LIBRERIAS
 

@@ -1,5 +1,5 @@
 Imports System.Math
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' This module prints fiscal documents on the HASAR printer through one shared ImpresoraHasar

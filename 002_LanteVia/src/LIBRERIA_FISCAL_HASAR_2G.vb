@@ -1,5 +1,5 @@
 Imports hfl.argentina
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Maps sale data to the fiscal printer library. Every print function reconnects, sends the
 ''' document and then saves its totals. Each returns True only when the whole sequence finished.

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Module LIBRERIA_FISCAL_SAM4S_2G
 

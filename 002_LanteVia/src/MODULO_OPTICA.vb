@@ -1,5 +1,5 @@
 Imports System.IO
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared

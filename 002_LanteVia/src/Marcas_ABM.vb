@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Maintenance screen for the brands of the logged-in warehouse. Saving inserts or updates
 ''' depending on vedicion, and every successful change is logged.

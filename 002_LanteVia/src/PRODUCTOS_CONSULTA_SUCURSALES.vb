@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Imports System.Math
 Imports System.IO.Ports

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Public Class PROVEEDOR_PAGOS_V2
     Private vProvID As Double = 0
     ''' <summary>

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.IO
 
 Public Class PUNTOS_VENTA_ABM

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Partial Public Class Productos_ABM
     Inherits System.Windows.Forms.Form

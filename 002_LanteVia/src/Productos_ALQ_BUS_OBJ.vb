@@ -329,10 +329,10 @@ Public Class Productos_ALQ_BUS_OBJ
     Private Sub CargarImagen()
         On Error Resume Next
         ' Only prod_id is bound as a parameter. It is passed as text.
-        Dim cm As New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = " & vclass_login.VPS_ID & "  ", CONN)
-        cm.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@prod_id", Convert.ToString(grilla(0, grilla.CurrentRow.Index).Value)))
+        Dim cm As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = " & vclass_login.VPS_ID & "  ", CONN)
+        cm.Parameters.Add(New System.Data.Odbc.OdbcParameter("@prod_id", Convert.ToString(grilla(0, grilla.CurrentRow.Index).Value)))
 
-        Dim reader As Microsoft.Data.Odbc.OdbcDataReader = cm.ExecuteReader()
+        Dim reader As System.Data.Odbc.OdbcDataReader = cm.ExecuteReader()
         If reader.Read Then
             If Not reader.IsDBNull(0) Then
 

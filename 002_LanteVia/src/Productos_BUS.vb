@@ -393,10 +393,10 @@ Public Class Productos_BUS
         On Error Resume Next
         ' This uses the shared connection class_ConexionODBC.CONN, not the connection string used
         ' by EjecutoConsulta.
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = ? ", class_ConexionODBC.CONN)
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@prod_id", Me.grilla.Item(0, Me.grilla.CurrentRow.Index).Value))
-        cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@vps_id", vclass_login.VPS_ID))
-        Dim lector As Microsoft.Data.Odbc.OdbcDataReader = cmd.ExecuteReader()
+        Dim cmd As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = ? ", class_ConexionODBC.CONN)
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@prod_id", Me.grilla.Item(0, Me.grilla.CurrentRow.Index).Value))
+        cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("@vps_id", vclass_login.VPS_ID))
+        Dim lector As System.Data.Odbc.OdbcDataReader = cmd.ExecuteReader()
         If lector.Read() Then
             If Not lector.IsDBNull(0) Then
 

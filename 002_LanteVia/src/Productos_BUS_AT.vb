@@ -416,9 +416,9 @@ Public Class Productos_BUS_AT
 
         On Error Resume Next
 
-        Dim CMD As New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & " ", CONN)
-        CMD.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("@prod_id", grilla.Item(0, grilla.CurrentRow.Index).Value))
-        Dim Data_imagen As Microsoft.Data.Odbc.OdbcDataReader = CMD.ExecuteReader
+        Dim CMD As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & " ", CONN)
+        CMD.Parameters.Add(New System.Data.Odbc.OdbcParameter("@prod_id", grilla.Item(0, grilla.CurrentRow.Index).Value))
+        Dim Data_imagen As System.Data.Odbc.OdbcDataReader = CMD.ExecuteReader
 
         If Data_imagen.Read Then
 

@@ -453,14 +453,14 @@ Public Class Productos_BUS_ENTIDADES
     Private Sub CargarImagen()
         On Error Resume Next
 
-        Dim vcon As Microsoft.Data.Odbc.OdbcConnection = class_ConexionODBC.CONN
+        Dim vcon As System.Data.Odbc.OdbcConnection = class_ConexionODBC.CONN
         Dim vsql As String
         vsql = "SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & " "
 
-        Dim comando As Microsoft.Data.Odbc.OdbcCommand = New Microsoft.Data.Odbc.OdbcCommand(vsql, vcon)
-        comando.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("prod_id", grilla.Item(0, grilla.CurrentRow.Index).Value))
+        Dim comando As System.Data.Odbc.OdbcCommand = New System.Data.Odbc.OdbcCommand(vsql, vcon)
+        comando.Parameters.Add(New System.Data.Odbc.OdbcParameter("prod_id", grilla.Item(0, grilla.CurrentRow.Index).Value))
 
-        Dim lector As Microsoft.Data.Odbc.OdbcDataReader
+        Dim lector As System.Data.Odbc.OdbcDataReader
         lector = comando.ExecuteReader()
 
         'voy leyendo el canal

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.IO
 Public Class Productos_BUS_OBJ
     'Datos de La Grilla

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Holds one product as read from view_productos for a deposit, plus lookups on purchase history,
 ''' sales, bundle prices and attribute variants. The loaders fill the fields directly and do not

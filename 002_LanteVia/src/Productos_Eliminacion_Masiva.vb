@@ -209,7 +209,7 @@ Public Class Productos_ELIMINACION_MASIVA
     End Sub
 
     Private Sub menuEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuEliminar.Click
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmd As New System.Data.Odbc.OdbcCommand
         cmd.Connection = class_ConexionODBC.CONN
         Dim i As Integer
         '----------------------   para eliminacion, es obligatoria la clave de ingreso 

@@ -1,6 +1,6 @@
 Imports System.Environment
 Imports System.IO
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports LanteVia.LIBRERIAS
 ''' <summary>
 ''' Works on the list kept in productos_temp_img; the grid always shows that table, and Importar

@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Loads the "Importacion" sheet into grilla. Comprobar checks and completes each row, then the
 ''' import writes the rows without errors in one ODBC transaction. The form can also load product

@@ -226,20 +226,20 @@ Public Class Productos_PRODUCCION
     ''' ODBC binds '?' markers by position, not by name. Parameters must be added in placeholder
     ''' order.
     ''' </summary>
-    Private Sub AgregoParametro(ByVal CMD As Microsoft.Data.Odbc.OdbcCommand, ByVal nombre As String, ByVal valor As Object)
-        CMD.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter(nombre, valor))
+    Private Sub AgregoParametro(ByVal CMD As System.Data.Odbc.OdbcCommand, ByVal nombre As String, ByVal valor As Object)
+        CMD.Parameters.Add(New System.Data.Odbc.OdbcParameter(nombre, valor))
     End Sub
 
     Private Sub menuGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuGuardar.Click
         Dim vsql As String = ""
         Dim i As Integer
-        Dim CMD As New Microsoft.Data.Odbc.OdbcCommand
+        Dim CMD As New System.Data.Odbc.OdbcCommand
         Dim Ultimo_ID As String = ""
         Dim vhist_descrip As String = ""
 
         CMD.Connection = class_ConexionODBC.CONN
 
-        Dim tr As Microsoft.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
+        Dim tr As System.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
 
         Dim STOCK_ANT As Double
         Dim STOCK_SUMA As Double

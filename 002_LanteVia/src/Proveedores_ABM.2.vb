@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc 'ODBC
+Imports System.Data.Odbc 'ODBC
 Imports CrystalDecisions.CrystalReports.Engine 'FORMULAS CRISTAL
 Imports CrystalDecisions.Shared 'CONEXIONDB CRISTAL
 

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Partial Public Class Proveedores_ABM
     Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Text
 Imports System.Environment
 Imports System.Math
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' Purchase entry form. Grid columns are reached through the index fields below, so AgregoColumnas

@@ -137,10 +137,10 @@ Public Class Proveedores_COMPRAS_LIST
         End Try
     End Sub
     Private Sub MenuContextualEliminoPedido_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmd As New System.Data.Odbc.OdbcCommand
         Dim oper As MsgBoxResult
         Dim Codigo, msg, Mensaje_Log As String
-        Dim tran As Microsoft.Data.Odbc.OdbcTransaction
+        Dim tran As System.Data.Odbc.OdbcTransaction
         Dim compra_id As Double
 
         ' Column 0 is OrdenNro, which is compra_id. This needs a current row in the grid.
@@ -188,9 +188,9 @@ Public Class Proveedores_COMPRAS_LIST
                 "(select prod_stock_act from productos where prod_id=compras_det.prod_id)- prod_cant, " & _
                 "?, ?, vps_id " & _
                 "from compras_det where compra_id='" & compra_id & "' "
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", Mensaje_Log))
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", vclass_login.NombreUsuario))
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", vclass_login.HostUsuario))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", Mensaje_Log))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", vclass_login.NombreUsuario))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", vclass_login.HostUsuario))
                 cmd.ExecuteNonQuery()
                 cmd.Parameters.Clear()
 
@@ -242,13 +242,13 @@ Public Class Proveedores_COMPRAS_LIST
     ''' This runs inside the caller's transaction. It uses a second command because the reader keeps
     ''' cmd busy while it loops.
     ''' </summary>
-    Public Sub Actualizo_Stock(ByVal unaCompra As Double, ByVal tran As Microsoft.Data.Odbc.OdbcTransaction)
+    Public Sub Actualizo_Stock(ByVal unaCompra As Double, ByVal tran As System.Data.Odbc.OdbcTransaction)
 
         Dim Consulta As String
         Consulta = "SELECT *  FROM view_compras where compra_id='" & unaCompra & "' "
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand(Consulta, CONN)
-        Dim cmd2 As New Microsoft.Data.Odbc.OdbcCommand
-        Dim rs As Microsoft.Data.Odbc.OdbcDataReader = Nothing
+        Dim cmd As New System.Data.Odbc.OdbcCommand(Consulta, CONN)
+        Dim cmd2 As New System.Data.Odbc.OdbcCommand
+        Dim rs As System.Data.Odbc.OdbcDataReader = Nothing
         Dim msg As String = ""
 
         cmd.Transaction = tran
@@ -263,8 +263,8 @@ Public Class Proveedores_COMPRAS_LIST
                           " WHERE prod_id = ? "
             cmd2.CommandText = (cActualizar)
             cmd2.Parameters.Clear()
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", rs("prod_cant")))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", rs("prod_id")))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", rs("prod_cant")))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", rs("prod_id")))
             cmd2.ExecuteNonQuery()
             cmd2.Parameters.Clear()
 
@@ -280,12 +280,12 @@ Public Class Proveedores_COMPRAS_LIST
             cActualizar = "INSERT INTO productos_hist (prod_id,forma_act,stock_ant, stock_nue,usuario,host, vps_id) " & _
                   "VALUES (?, ?, ?, ?, ?, ?, " & vclass_login.VPS_ID & ")"
             cmd2.CommandText = (cActualizar)
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", rs("prod_id")))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", msg))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", stockAnterior))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", stockNuevo))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", vclass_login.NombreUsuario))
-            cmd2.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("?", vclass_login.HostUsuario))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", rs("prod_id")))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", msg))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", stockAnterior))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", stockNuevo))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", vclass_login.NombreUsuario))
+            cmd2.Parameters.Add(New System.Data.Odbc.OdbcParameter("?", vclass_login.HostUsuario))
             cmd2.ExecuteNonQuery()
             cmd2.Parameters.Clear()
 

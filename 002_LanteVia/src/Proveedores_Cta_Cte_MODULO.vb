@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Module Proveedores_Cta_Cte_MODULO
 

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Public Class Proveedores_LIBRO_IVA_COMPRAS
     Dim bindingSource1 As New BindingSource

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' Edits one row of compras, chosen by unaCompra_ID, and writes the change back in one UPDATE.

@@ -1,5 +1,5 @@
 Imports System.Drawing.Printing
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Partial Public Class RESTO_ABM
     Inherits System.Windows.Forms.Form

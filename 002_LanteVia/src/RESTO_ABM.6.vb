@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Partial Public Class RESTO_ABM

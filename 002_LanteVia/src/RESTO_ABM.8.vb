@@ -1,4 +1,4 @@
-Imports Odbc = Microsoft.Data.Odbc
+Imports Odbc = System.Data.Odbc
 
 Partial Public Class RESTO_ABM
     Inherits System.Windows.Forms.Form

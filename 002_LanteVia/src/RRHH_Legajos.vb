@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 ''' <summary>
 ''' Employee-file form. vedicion selects INSERT (False) or UPDATE (True); vedicion_data marks
 ''' unsaved edits.

@@ -289,7 +289,7 @@ Public Class RRHH_PAGOS
 
     Private Sub menuGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuGuardar.Click
         Dim sql As String = ""
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmd As New System.Data.Odbc.OdbcCommand
         Dim LastID As Double = 0
 
         ' The text is compared as a number, so "0" and "0,00" both stop the save.
@@ -312,7 +312,7 @@ Public Class RRHH_PAGOS
         cmd.Connection = class_ConexionODBC.CONN
         ' The header, its breakdown rows and the cheque links are committed together; any failure
         ' before Commit rolls all of them back.
-        Dim objTrans As Microsoft.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
+        Dim objTrans As System.Data.Odbc.OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction()
         Try
             cmd.Connection = class_ConexionODBC.CONN
             cmd.Transaction = objTrans
@@ -326,8 +326,8 @@ Public Class RRHH_PAGOS
                 & "', ?) "
             cmd.CommandText = sql
             cmd.Parameters.Clear()
-            cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("obs", "" & tobs.Text))
-            cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("concepto", "" & tconcepto.Text))
+            cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("obs", "" & tobs.Text))
+            cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("concepto", "" & tconcepto.Text))
             cmd.ExecuteNonQuery()
 
             ' The header id has to be read on the same transaction right after the header insert,
@@ -342,9 +342,9 @@ Public Class RRHH_PAGOS
                     & " VALUES ('" & LastID & "', ?, ?, ?,'" & Convertir(x.Cells(3).Value) & "') "
                 cmd.CommandText = sql
                 cmd.Parameters.Clear()
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("forma_pago", "" & x.Cells(0).Value))
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("detalle", "" & x.Cells(1).Value))
-                cmd.Parameters.Add(New Microsoft.Data.Odbc.OdbcParameter("transaccion", "" & x.Cells(2).Value))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("forma_pago", "" & x.Cells(0).Value))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("detalle", "" & x.Cells(1).Value))
+                cmd.Parameters.Add(New System.Data.Odbc.OdbcParameter("transaccion", "" & x.Cells(2).Value))
                 cmd.ExecuteNonQuery()
 
             Next

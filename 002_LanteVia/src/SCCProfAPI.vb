@@ -468,7 +468,7 @@ Module SCCProfAPI
         ' If logo is NULL or there is no row, the cast fails and the function returns Nothing
         ' instead of raising. ACTUALIZO_DATOS_DE_LA_EMPRESA sends no image for Nothing.
         On Error Resume Next
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand("SELECT logo FROM conf_com ", CONN)
+        Dim cmd As New System.Data.Odbc.OdbcCommand("SELECT logo FROM conf_com ", CONN)
         Return Convert.ToBase64String(DirectCast(cmd.ExecuteScalar(), Byte()))
     End Function
 
@@ -476,7 +476,7 @@ Module SCCProfAPI
         ' Same as the logo: a missing banner yields Nothing, and Actualizo_IMAGEN_PORTADA then
         ' sends no image.
         On Error Resume Next
-        Dim cmd As New Microsoft.Data.Odbc.OdbcCommand("SELECT imagen_portada FROM conf_com ", CONN)
+        Dim cmd As New System.Data.Odbc.OdbcCommand("SELECT imagen_portada FROM conf_com ", CONN)
         Return Convert.ToBase64String(DirectCast(cmd.ExecuteScalar(), Byte()))
     End Function
 
@@ -555,7 +555,7 @@ Module SCCProfAPI
     ''' </summary>
     Private Sub UPDATEO_FECHA_ULT_ACT_WEB()
 
-        Dim scm As New Microsoft.Data.Odbc.OdbcCommand
+        Dim scm As New System.Data.Odbc.OdbcCommand
         scm.Connection = CONN
 
         Try
@@ -570,11 +570,11 @@ Module SCCProfAPI
 
     Public Function Fecha_Ultima_Actualizacion_CAD() As DateTime
         Dim strSQL As String = "SELECT fec_ult_act FROM conf_remoto  "
-        Dim myCommand As New Microsoft.Data.Odbc.OdbcCommand(strSQL, CONN)
+        Dim myCommand As New System.Data.Odbc.OdbcCommand(strSQL, CONN)
 
         ' With no row in conf_remoto, the date stays at DateTime.MinValue, so the date filters
         ' that use it select every row. A NULL fec_ult_act makes GetDateTime throw.
-        Dim myReader As Microsoft.Data.Odbc.OdbcDataReader = myCommand.ExecuteReader()
+        Dim myReader As System.Data.Odbc.OdbcDataReader = myCommand.ExecuteReader()
         Dim fechaUULT As DateTime
 
         If myReader.Read Then
@@ -593,7 +593,7 @@ Module SCCProfAPI
     ''' </summary>
     Private Sub UPDATEO_FECHA_ULT_ACT_IMG_WEB()
 
-        Dim scm As New Microsoft.Data.Odbc.OdbcCommand
+        Dim scm As New System.Data.Odbc.OdbcCommand
         scm.Connection = CONN
 
         Try
@@ -608,9 +608,9 @@ Module SCCProfAPI
 
     Public Function Fecha_Ultima_Actualizacion_IMG() As DateTime
         Dim strSQL As String = "SELECT fec_ult_act_img FROM conf_remoto  "
-        Dim myCommand As New Microsoft.Data.Odbc.OdbcCommand(strSQL, CONN)
+        Dim myCommand As New System.Data.Odbc.OdbcCommand(strSQL, CONN)
 
-        Dim myReader As Microsoft.Data.Odbc.OdbcDataReader = myCommand.ExecuteReader()
+        Dim myReader As System.Data.Odbc.OdbcDataReader = myCommand.ExecuteReader()
         Dim fechaUULT As DateTime
 
         ' With no row, the date stays at DateTime.MinValue and the image query then selects every

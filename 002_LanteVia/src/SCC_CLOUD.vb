@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 ''' <summary>
 ''' Syncs the productos table both ways between the local database (CONN) and a remote ODBC

@@ -293,8 +293,8 @@ Public Class SERVICIOS_ABM
             CrearConexion()
         End If
 
-        Dim comando As Microsoft.Data.Odbc.OdbcCommand
-        Dim lector As Microsoft.Data.Odbc.OdbcDataReader
+        Dim comando As System.Data.Odbc.OdbcCommand
+        Dim lector As System.Data.Odbc.OdbcDataReader
         Dim query As String = ""
 
         query = "SELECT clie_razsoc,clie_dni,clie_tel,clie_mail,serv_fing,serv_equipo," _
@@ -302,7 +302,7 @@ Public Class SERVICIOS_ABM
                  & "serv_reparacion,serv_importe,serv_fretiro,ent_id, user_alta,codigo_patron  " _
                  & " FROM servicios where serv_id = '" & vServicioNumero & "'  "
 
-        comando = New Microsoft.Data.Odbc.OdbcCommand(query, CONN)
+        comando = New System.Data.Odbc.OdbcCommand(query, CONN)
         lector = comando.ExecuteReader()
         If lector.Read() Then
             vedicion = True

@@ -22,9 +22,9 @@ Public Class TIPO_MERCADERIA_ABM
     Public Sub ActualizoGrilla()
         Dim vinstruccion As String
         vinstruccion = "SELECT " & vcampo_id & "," & vcampo_desc & " from " & vtabla & " WHERE (" & vcampo_id & " like '%" & tbus.Text.Replace("'", "''") & "%' or " & vcampo_desc & " like '%" & tbus.Text.Replace("'", "''") & "%') AND vps_id= " & vclass_login.VPS_ID & "  "
-        Dim vcomm As New Microsoft.Data.Odbc.OdbcCommand(vinstruccion, class_ConexionODBC.CONN)
+        Dim vcomm As New System.Data.Odbc.OdbcCommand(vinstruccion, class_ConexionODBC.CONN)
 
-        Dim vT As Microsoft.Data.Odbc.OdbcDataReader = vcomm.ExecuteReader()
+        Dim vT As System.Data.Odbc.OdbcDataReader = vcomm.ExecuteReader()
         grilla.Rows.Clear()
         While vT.Read()
             ' Only the id and description are loaded; the CodRemoto column stays empty.

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Drawing.Printing
 
 Partial Public Class VENTAS_ABM

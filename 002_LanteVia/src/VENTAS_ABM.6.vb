@@ -3,7 +3,7 @@ Partial Public Class VENTAS_ABM
 
     Private Sub MODIFICO_VENTA()
 
-        Dim CMD As New Microsoft.Data.Odbc.OdbcCommand
+        Dim CMD As New System.Data.Odbc.OdbcCommand
 
         Dim SQL_FACTURA_CAB, SQL_FACTURA_DET, sql1, sql2, sql3, eventomsg, xrec_change As String
         Dim Sql_cta_cte As String
@@ -27,7 +27,7 @@ Partial Public Class VENTAS_ABM
 
         Sql_cta_cte = ""
         CMD.Connection = CONN
-        Dim tran As Microsoft.Data.Odbc.OdbcTransaction
+        Dim tran As System.Data.Odbc.OdbcTransaction
         tran = CONN.BeginTransaction()
 
 

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports HasarLibreriaFiscal3561
 Imports System.Drawing.Printing
 Imports ZedGraph

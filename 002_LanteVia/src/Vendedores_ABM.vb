@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports LanteVia.LIBRERIAS
 Imports LanteVia.mod_declaraciones
 Imports LanteVia.class_ConexionODBC

@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Public Class Ventas_DATOS_CLIENTE
     Dim vNombreyApellido As String
     Dim vDireccion As String

@@ -1,5 +1,5 @@
 Imports System.Data
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Public Class Ventas_GESTION

@@ -3,7 +3,7 @@ Imports System.Math
 Imports System.IO
 Imports System.IO.StringReader
 Imports System.IO.TextReader
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Partial Public Class Ventas_GESTION
     Inherits System.Windows.Forms.Form

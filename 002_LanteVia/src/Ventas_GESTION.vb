@@ -4,7 +4,7 @@ Imports System.Web
 Imports System.Drawing.Printing
 
 
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Ventas_GESTION
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.IO
 Imports System.Text
 
@@ -384,7 +384,7 @@ Public Class Ventas_LIBRO_IVA
         ' message.
         On Error GoTo ERR1
         Dim cmd As OdbcCommand
-        Dim Wrr As Microsoft.Data.Odbc.OdbcDataReader
+        Dim Wrr As System.Data.Odbc.OdbcDataReader
         Dim SqlConsultaVentas As String = ""
         Dim ArchName As String = ""
         Dim ArchNameAlicuotas As String = ""
@@ -423,7 +423,7 @@ ERR1:
     End Sub
 
     Public Sub ExportarTXT_VENTAS_ALI(unArchName As String)
-        Dim Wrr As Microsoft.Data.Odbc.OdbcDataReader
+        Dim Wrr As System.Data.Odbc.OdbcDataReader
         Dim cmdAlicuotas As OdbcCommand
         Dim SqlConsultaAlicuotas As String = ""
         Dim ArchNameAlicuotas As String = ""

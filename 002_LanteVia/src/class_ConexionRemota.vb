@@ -1,4 +1,4 @@
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Module class_ConexionRemota
     Public CONN_REMOTA As OdbcConnection
     Public COMM_REMOTA As OdbcCommand

@@ -1,5 +1,5 @@
 Imports System.Drawing.Printing
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports System.Threading
 Imports System.Globalization
 Imports System.Security.Cryptography

@@ -1,6 +1,6 @@
 Imports System
 Imports System.Net.Mail
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 
 Partial Module LIBRERIAS
 

@@ -1,4 +1,4 @@
-Imports Odbc = Microsoft.Data.Odbc
+Imports Odbc = System.Data.Odbc
 
 Module LIBRERIAS_NOTA_CREDITO
   ''' <summary>

@@ -6,7 +6,7 @@ Partial Module mod_declaraciones
     ''' productos_prehis already exists, the seed and the SKU column are never reached.
     ''' </summary>
     Private Sub HISTORICO_PRECIOS()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' fecha has ON UPDATE CURRENT_TIMESTAMP, so editing any history row also resets its
@@ -32,7 +32,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub Agrego_Campos_Seguridad_ALERTAS_BLOQUEO_FACTURA_ANTIGUA()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE conf_seguridad ADD COLUMN seg_bloq_ctacte_fa TINYINT(1) UNSIGNED DEFAULT 0;"
@@ -43,7 +43,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub PRODUCTOS_BULTO_RENTABILIDAD()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' Both changes go in one ALTER statement, so either both apply or the statement fails.
@@ -57,7 +57,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub FACTURA_WEB()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' AUTO_INCREMENT=16 makes the first fw_id 16, not 1.
@@ -89,7 +89,7 @@ Partial Module mod_declaraciones
     ''' AGREGO_CAMPO_FACTURA_LISTA_PRECIO adds.
     ''' </summary>
     Private Sub AGREGO_COLUMNA_FORMULAS_PRODUCTOS()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE productos ADD COLUMN costo_prov DOUBLE  NOT NULL DEFAULT 0," & _
@@ -120,7 +120,7 @@ Partial Module mod_declaraciones
     ''' run, this step fails and the error is shown.
     ''' </summary>
     Private Sub PEDIDOS_WEB_JALREVEX()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "CREATE TABLE  pedidos_web (" & _
@@ -157,7 +157,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub AGREGO_COLUMNA_COSTO_FLETE()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE productos ADD COLUMN costo_flete DOUBLE  NOT NULL DEFAULT 0;"
@@ -174,7 +174,7 @@ Partial Module mod_declaraciones
     ''' stops at that statement, so later statements such as the factura.mesa_id column are skipped.
     ''' </summary>
     Private Sub SCC_RESTO_VERSION()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "CREATE TABLE mesas (  id int(10) unsigned NOT NULL AUTO_INCREMENT,  descrip varchar(100) NOT NULL,  pos double NOT NULL DEFAULT '0',  PRIMARY KEY (id)) ENGINE=InnoDB AUTO_INCREMENT=1 DEFAULT CHARSET=latin1 COMMENT='Alta de mesas para RESTO';"
@@ -204,7 +204,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub MODIFICO_PUNTOS_VENTA_OJO()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' pto_venta is text, so leading zeros are kept. The default stores '00001', not 1.
@@ -225,7 +225,7 @@ Partial Module mod_declaraciones
     ''' before or after EMPLEADOS_TABLE.
     ''' </summary>
     Private Sub EMPLEADOS_PAGOS_TABLE()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' leg_id is indexed but not enforced, so a payment can point to a legajo that does not
@@ -268,7 +268,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub EMPLEADOS_TABLE()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' AUTO_INCREMENT=3 makes the first leg_id 3.
@@ -302,7 +302,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub AGREGO_CLIENTES_PROVINCIA()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' Both columns are added in one statement, and existing clients get '' in each.
@@ -321,7 +321,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub AGREGO_NEGOCIOS_ENTIDAD()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' Existing businesses are assigned ent_id 1 by the default.
@@ -333,7 +333,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub AgregoCampos_CONSULTA_NEGOCIO_REMOTO()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE conf_sistema ADD COLUMN sys_consulta_neg_remoto TINYINT(3) NOT NULL DEFAULT 0 ;"
@@ -344,7 +344,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub AGREGO_CLIENTES_ENTIDAD()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' Existing clients are assigned ent_id 1 by the default.
@@ -370,7 +370,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub AGREGO_CAMPO_PROV_FANTASIA_NAME()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE proveedores ADD COLUMN fantasia VARCHAR(150) NOT NULL DEFAULT '' ;"
@@ -386,7 +386,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub AGREGO_CAMPO_FACTURA_LISTA_PRECIO()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' New and existing invoices get '' until AGREGO_COLUMNA_FORMULAS_PRODUCTOS changes the
@@ -400,7 +400,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub AGREGO_CAMPO_CONF_LOCAL_SEGURIDAD()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             cmdy.CommandText = "ALTER TABLE conf_local ADD COLUMN seguridad_pc VARCHAR(45) NOT NULL DEFAULT '' COMMENT 'Seguridad para puestos' ;"
@@ -420,7 +420,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub CONF_REMOTO_CONF_MAILS()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' tmail_port is VARCHAR(4), so it holds at most four characters. tmail_user allows 30
@@ -437,7 +437,7 @@ Partial Module mod_declaraciones
     ''' Creates the invoice QR image table, rekeys it by (fact_id, tipo), then adds the url column.
     ''' </summary>
     Private Sub CODIGOS_QR_AFIP()
-        Dim cmdy As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cmdy As New System.Data.Odbc.OdbcCommand
         Try
             cmdy.Connection = class_ConexionODBC.CONN
             ' fact_id starts as an AUTO_INCREMENT primary key. MySQL requires that column to stay

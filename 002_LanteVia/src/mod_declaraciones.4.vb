@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Drawing.Printing
 
 Imports System.Media
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports CrystalDecisions.Shared
 Imports System.Data.OleDb
 

@@ -1,5 +1,5 @@
 Imports CrystalDecisions.Shared
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports CrystalDecisions.CrystalReports.Engine
 Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Data.OleDb
@@ -16,7 +16,7 @@ Partial Module mod_declaraciones
     ''' stops at the first CREATE TABLE because the table exists.
     ''' </summary>
     Private Sub CC_PAGOS_MULTIPLES_CLIENTES()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -93,7 +93,7 @@ Partial Module mod_declaraciones
     ''' already exists, the other two never run.
     ''' </summary>
     Private Sub AgregoCampos_CONF_COM_IMAGEN_PORTADA()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -119,7 +119,7 @@ Partial Module mod_declaraciones
     ''' earlier renames applied.
     ''' </summary>
     Private Sub AgregoCampos_CONF_REMOTO_HASH()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -146,7 +146,7 @@ Partial Module mod_declaraciones
     ''' whose prod_id is missing from view_productos keep their defaults.
     ''' </summary>
     Private Sub UPDATE_CON_VISTAS_REESTRUCTURADAS()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -176,7 +176,7 @@ Partial Module mod_declaraciones
     ''' already exists.
     ''' </summary>
     Private Sub AGREGO_PROCESO_ENTIDADES_NUEVA_VERSION()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -384,7 +384,7 @@ Partial Module mod_declaraciones
     ''' UNSIGNED vps_id columns elsewhere.
     ''' </summary>
     Private Sub Agrego_Campos_FACTURA_DETALLE_NEW()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -398,7 +398,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub Agrego_Campos_COM_IVA()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -416,7 +416,7 @@ Partial Module mod_declaraciones
 
 
     Private Sub Agrego_Campos_Seguridad_ABRO_PRODUCTOS()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -430,7 +430,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub Agrego_Campo_PROD_TMP()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -443,7 +443,7 @@ Partial Module mod_declaraciones
     End Sub
 
     Private Sub Agrego_Campo_DOWNLOAD_LISTA_PRECIOS_AUTO()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 
@@ -462,7 +462,7 @@ Partial Module mod_declaraciones
     ''' defaulting to 0, so comparisons must use each table's form.
     ''' </summary>
     Private Sub AGREGO_MODULO_SERVICIOS()
-        Dim cms As New Microsoft.Data.Odbc.OdbcCommand
+        Dim cms As New System.Data.Odbc.OdbcCommand
         Try
             cms.Connection = class_ConexionODBC.CONN
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Net.Mail
-Imports Microsoft.Data.Odbc
+Imports System.Data.Odbc
 Imports LanteVia.class_imprimir
 Imports LanteVia.frm_ticket
 
