@@ -405,7 +405,7 @@ Public Class Clientes_IMPORT
                         vId_cliente = LIBRERIAS.LastInsertID(TRANSAC)
 
                         If vsaldo <> 0 Then
-                            INICIALIZO_SALDO(vsaldo, CInt(vId_cliente), vclass_login.HostUsuario, TRANSAC)
+                            Clientes_Cta_Cte_MODULO.INICIALIZO_SALDO(vsaldo, CInt(vId_cliente), vclass_login.HostUsuario, TRANSAC)
                         End If
                     Else
                         vId_cliente = LIBRERIAS.Recupero_CLIENTE_ID(nombre, TRANSAC)

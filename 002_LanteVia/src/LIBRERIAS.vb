@@ -1,5 +1,4 @@
 Imports System
-Imports System.IO.File
 Imports System.Drawing.Printing
 Imports System.Data.Odbc
 Imports System.String

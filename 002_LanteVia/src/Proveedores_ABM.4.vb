@@ -304,7 +304,7 @@ Partial Public Class Proveedores_ABM
         CONFIRMO.Dispose()
 
         ' The third argument is always 0. The authorising user comes from the password dialog.
-        Call INICIALIZO_SALDO(dato, tcod.Text, 0, strUsuario, Temp_fecha_old, CheckDeleteAnt)
+        Call Proveedores_Cta_Cte_MODULO.INICIALIZO_SALDO(dato, tcod.Text, 0, strUsuario, Temp_fecha_old, CheckDeleteAnt)
 
         '///////////// LOG
         msg = "Inicializacion de Cuenta de Prov, $ " & dato.ToString & "  |  Proveedor: " & traz.Text

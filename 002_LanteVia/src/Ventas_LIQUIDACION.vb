@@ -17,7 +17,7 @@ Public Class Ventas_LIQUIDACION
 
 
     Private Sub Ventas_LIQUIDACION_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If e.KeyChar = ControlChars.Esc Then
+        If e.KeyChar = Chr(Keys.Escape) Then
             e.Handled = True
             Me.Close()
         End If

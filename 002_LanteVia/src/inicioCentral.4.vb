@@ -1,4 +1,4 @@
-Imports Interop.FiscalPrinterLib
+Imports FiscalPrinterLib
 Imports HasarLibreriaFiscal3561.impresoraFiscal
 Imports System.Drawing.Printing
 Imports System.Data.Odbc

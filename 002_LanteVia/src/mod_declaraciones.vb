@@ -999,7 +999,7 @@ Partial Module mod_declaraciones
         End If
 
         If Not ExisteTabla("pedidos_web") Then
-            PEDIDOS_WEB_POCOLOCO()
+            PEDIDOS_WEB_JALREVEX()
             Hubo_Cambio = True
         End If
 
