@@ -348,32 +348,6 @@ Partial Module mod_declaraciones
             CMD.CommandText = "ALTER TABLE conf_sistema ADD COLUMN sys_remimg TINYINT(3) NOT NULL DEFAULT '0' AFTER sys_transp;  "
             CMD.ExecuteNonQuery()
 
-            ' The view names clie_transport, imagen and clie_telefono2 without a table alias, so
-            ' each must exist in exactly one joined table. clie_transport comes from
-            ' Agrego_Tabla_TRANSPORTISTA and clie_telefono2 from Agrego_Columna_Fact_Clie_Tel2,
-            ' and both must run before this routine.
-            CMD.CommandText = "DROP VIEW IF EXISTS view_ventas_detalle_img; "
-            CMD.ExecuteNonQuery()
-
-            ' The left joins keep invoices with no factura_cliente row and products with no image,
-            ' where imagen is NULL. The inner joins drop any detail line whose product, rubro,
-            ' supplier or brand row is missing.
-            CMD.CommandText = "CREATE OR REPLACE ALGORITHM=UNDEFINED  SQL SECURITY DEFINER VIEW view_ventas_detalle_img " & _
-            "AS select f.fact_id AS Numero,f.fact_fecha AS Fecha,f.fact_items AS Items,f.fact_envio AS FormaEnvio,f.fact_fpago AS FormaPago," & _
-            "f.fact_total AS Total,fc.clie_nomyape AS cliente,f.fact_responsable AS responsable,f.fact_vendedor AS vendedor," & _
-            "fd.prod_id AS prod_id,fd.prod_desc AS prod_desc,fd.prod_cant AS prod_cant,fd.prod_preciou AS prod_preciou,f.fact_estado AS fact_estado," & _
-            "fc.clie_localidad AS clie_localidad,fc.clie_iva AS clie_iva,fc.clie_telefono AS clie_telefono,fc.clie_direccion AS clie_direccion," & _
-            "f.fact_tipo AS fact_tipo,f.fact_vendedor AS fact_vendedor,f.fact_numero AS fact_numero,f.fact_obs AS fact_obs," & _
-            "fd.prod_preciou_sin_iva AS prod_preciou_sin_iva,fd.prod_iva_xcant AS prod_iva_xcant,f.fact_fecha_facturacion AS fact_fecha_facturacion," & _
-            "fc.clie_id AS clie_id,f.fiscal_total AS fiscal_total,f.fiscal_iva AS fiscal_iva,f.fiscal_numero AS fiscal_numero," & _
-            "f.nota_credito_nro AS nota_credito_nro,f.nota_credito_fecha AS nota_credito_fecha,r.descrip AS Rubro,fd.prod_precos AS prod_precos," & _
-            "pro.prov_razsoc AS prov_razsoc,m.descrip AS marca, clie_transport, imagen, clie_telefono2 " & _
-            "from ((((((factura f left join factura_cliente fc on((f.fact_id = fc.fact_id))) " & _
-            "join factura_detalle fd on((f.fact_id = fd.fact_id))) join productos p on((fd.prod_id = p.prod_id))) " & _
-            "join rubros r on((p.rubro_id = r.id))) join proveedores pro on((fd.prod_prov_id = pro.prov_id))) join marcas m on((m.id = p.marca_id))) " & _
-            "LEFT JOIN productos_imagen pi ON p.prod_id=pi.prod_id AND p.vps_id = pi.vps_id ;  "
-            CMD.ExecuteNonQuery()
-
             Transac.Commit()
 
         Catch ex As Exception

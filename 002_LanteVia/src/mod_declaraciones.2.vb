@@ -46,10 +46,10 @@ Partial Module mod_declaraciones
 
 
             '...para el usuario autorizado asigno las ramas disponibles 
+            ' User 1's branches from PERMISOS_PLATAFORMA_WEB are replaced by the full set below.
+            Comando.CommandText = "DELETE FROM usuarios_permisos WHERE usu_id=1;"
+            Comando.ExecuteNonQuery()
             Comando.CommandText = "INSERT INTO  usuarios_permisos (usu_id,rama_id) SELECT 1 , pp.rama_id FROM permisos_maq m INNER JOIN permisos_perfiles pp ON pp.rama_id=m.rama_id and pp.perfil_id=1;"
-            ' usuarios_permisos has a unique key on (usu_id, rama_id). If user 1 already holds any
-            ' of these branches, for example from PERMISOS_PLATAFORMA_WEB, the whole insert is
-            ' rejected and the ALTER below is skipped.
             Comando.ExecuteNonQuery()
 
             ' Existing users get conf_vista_web 'Lista'.

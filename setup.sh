@@ -1,0 +1,63 @@
+#!/bin/bash
+# Prepares this machine to run LanteVia: MariaDB with the program's database, the ODBC DSN and the
+# DSN values the program reads from Mono's registry. Run as root; running it again changes nothing.
+# It installs no packages (see README.md for the apt packages). Each part is one step below; add
+# further steps (printers, mail, web stand-in...) as functions and call them at the end.
+set -e
+cd "$(dirname "$0")"
+
+DSN=sccplat_demo
+DB=sccplat_demo
+DB_USER=sccplat
+DB_PASS=sccplat
+DB_SERVER=localhost
+
+sql() { mysql --protocol=socket -uroot "$@"; }
+
+start_mariadb() {
+    # The legacy SQL writes '' into numeric and date columns: no strict mode.
+    printf '[mysqld]\nsql_mode=NO_ENGINE_SUBSTITUTION\n' > /etc/mysql/mariadb.conf.d/99-lantevia.cnf
+    if ! mysqladmin --protocol=socket -uroot ping >/dev/null 2>&1; then
+        mkdir -p /run/mysqld /var/log/mysql && chown mysql:mysql /run/mysqld /var/log/mysql
+        setsid mariadbd --user=mysql >>/var/log/mysql/mariadbd.log 2>&1 < /dev/null &
+        for _ in $(seq 60); do
+            mysqladmin --protocol=socket -uroot ping >/dev/null 2>&1 && break
+            sleep 1
+        done
+    fi
+    sql -e "SET GLOBAL sql_mode='NO_ENGINE_SUBSTITUTION'"
+}
+
+# Creates database $1 for the program's user and loads file $2 into it, only when the database is new.
+create_database() {
+    sql -e "CREATE USER IF NOT EXISTS '$DB_USER'@'localhost' IDENTIFIED BY '$DB_PASS';
+            GRANT ALL ON \`$1\`.* TO '$DB_USER'@'localhost'"
+    if [ -z "$(sql -N -e "SHOW DATABASES LIKE '$1'")" ]; then
+        sql -e "CREATE DATABASE \`$1\` CHARACTER SET latin1 COLLATE latin1_swedish_ci"
+        sql "$1" < "$2" || { sql -e "DROP DATABASE \`$1\`"; exit 1; }
+    fi
+}
+
+# write_dsn NAME DATABASE: the DSN in /etc/odbc.ini and its values in Mono's registry
+# (HKEY_LOCAL_MACHINE\Software\ODBC\ODBC.INI\NAME; Mono keeps key names in lower case).
+write_dsn() {
+    local ini=/etc/odbc.ini
+    touch "$ini"
+    awk -v s="[$1]" '/^\[/{skip=($0==s)} !skip' "$ini" > "$ini.tmp" && mv "$ini.tmp" "$ini"
+    printf '[%s]\nDriver=MariaDB Unicode\nSERVER=%s\nDATABASE=%s\nUSER=%s\nPASSWORD=%s\n\n' \
+        "$1" "$DB_SERVER" "$2" "$DB_USER" "$DB_PASS" >> "$ini"
+    local key="/etc/mono/registry/LocalMachine/software/odbc/odbc.ini/$(echo "$1" | tr 'A-Z' 'a-z')"
+    mkdir -p "$key"
+    cat > "$key/values.xml" <<EOF
+<values>
+<value name="UID" type="string">$DB_USER</value>
+<value name="PWD" type="string">$DB_PASS</value>
+<value name="SERVER" type="string">$DB_SERVER</value>
+<value name="DATABASE" type="string">$2</value>
+</values>
+EOF
+}
+
+start_mariadb
+create_database "$DB" 002_LanteVia/db/schema.sql
+write_dsn "$DSN" "$DB"
