@@ -1,0 +1,127 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: one UI thread for the whole run (the program keeps its configuration in the
+''' default instances of its forms, one set per thread), answers for the modal dialogs and message boxes
+''' that a job opens, and the login of the seeded administrator.
+''' </summary>
+Public Module TestSupport
+    Private ReadOnly cola As New BlockingCollection(Of Action)
+    Private hilo As Thread
+    Private ReadOnly respuestas As New List(Of Func(Of Form, Boolean))
+    Private reloj As System.Windows.Forms.Timer
+    Private desde As Date
+    ''' <summary>Texts of the message boxes answered during the current EnUI call.</summary>
+    Public Mensajes As New List(Of String)
+    ''' <summary>Modal windows that no answer was given for, closed after a wait.</summary>
+    Public SinResponder As New List(Of String)
+
+    ''' <summary>Runs the action on the UI thread and waits for it; an exception fails the test.</summary>
+    Public Sub EnUI(ByVal accion As Action)
+        SyncLock cola
+            If hilo Is Nothing Then
+                hilo = New Thread(AddressOf Bucle)
+                hilo.SetApartmentState(ApartmentState.STA)
+                hilo.IsBackground = True
+                hilo.Start()
+            End If
+        End SyncLock
+        Dim falla As Exception = Nothing
+        Dim listo As New ManualResetEventSlim
+        cola.Add(Sub()
+                     Mensajes.Clear()
+                     SinResponder.Clear()
+                     desde = Now
+                     Try
+                         accion()
+                     Catch ex As Exception
+                         falla = ex
+                     Finally
+                         respuestas.Clear()
+                         listo.Set()
+                     End Try
+                 End Sub)
+        listo.Wait()
+        If falla IsNot Nothing Then Throw New Exception(falla.GetType().Name & ": " & falla.Message, falla)
+        If SinResponder.Count > 0 Then Throw New Exception("Sin respuesta: " & String.Join(" / ", SinResponder))
+    End Sub
+
+    Private Sub Bucle()
+        reloj = New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler reloj.Tick, AddressOf Revisar
+        reloj.Start()
+        For Each accion In cola.GetConsumingEnumerable()
+            accion()
+        Next
+    End Sub
+
+    ''' <summary>The next window of type T that opens gets this answer (answers go in order).</summary>
+    Public Sub Responder(Of T As Form)(ByVal accion As Action(Of T))
+        respuestas.Add(Function(f As Form)
+                           If Not TypeOf f Is T OrElse Not f.Visible Then Return False
+                           accion(CType(f, T))
+                           Return True
+                       End Function)
+    End Sub
+
+    ''' <summary>The next message box is closed with this result; its text goes to Mensajes.</summary>
+    Public Sub ResponderMensaje(Optional ByVal resultado As DialogResult = DialogResult.OK)
+        respuestas.Add(Function(f As Form)
+                           If Not EsMensaje(f) Then Return False
+                           Mensajes.Add(TextoMensaje(f))
+                           f.DialogResult = resultado
+                           Return True
+                       End Function)
+    End Sub
+
+    Private Function EsMensaje(ByVal f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm"
+    End Function
+
+    Private Function TextoMensaje(ByVal f As Form) As String
+        Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If campo Is Nothing Then Return f.Text
+        Return CStr(campo.GetValue(f))
+    End Function
+
+    Private Sub Revisar(ByVal sender As Object, ByVal e As EventArgs)
+        Dim abiertas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        For Each f As Form In abiertas
+            If respuestas.Count > 0 AndAlso respuestas(0)(f) Then
+                respuestas.RemoveAt(0)
+                desde = Now
+                Exit Sub
+            End If
+        Next
+        ' A modal window nobody answers is closed after a while, so the test fails instead of hanging.
+        If (Now - desde).TotalSeconds < 15 Then Exit Sub
+        For Each f As Form In abiertas
+            If f.Visible AndAlso f.Modal Then
+                SinResponder.Add(f.GetType().Name & IIf(EsMensaje(f), ": " & TextoMensaje(f), ""))
+                f.DialogResult = DialogResult.Cancel
+                desde = Now
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The main window's default instance of the UI thread, which holds the configuration.</summary>
+    Public ReadOnly Property Central() As inicioCentral
+        Get
+            Return LanteVia.My.MyProject.Forms.inicioCentral
+        End Get
+    End Property
+
+    ''' <summary>First value of a query on the program's connection.</summary>
+    Public Function Valor(ByVal sql As String, ByVal ParamArray parametros() As Object) As Object
+        Using cmd As New OdbcCommand(sql, class_ConexionODBC.CONN)
+            For Each p In parametros
+                cmd.Parameters.AddWithValue("?", p)
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+End Module
