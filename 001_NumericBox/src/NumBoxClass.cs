@@ -41,5 +41,19 @@ namespace NumericBox
         [DispId(1610809391)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void FormatoText([In][Out][MarshalAs(UnmanagedType.BStr)] ref string Texto);
+
+        /// <summary>
+        /// Events of the control; the runtime routes them to __NumBox_EventProvider.
+        /// </summary>
+        public virtual extern event __NumBox_ClickEventHandler Click;
+        public virtual extern event __NumBox_DblClickEventHandler DblClick;
+        public virtual extern event __NumBox_KeyDownEventHandler KeyDown;
+        public virtual extern event __NumBox_KeyPressEventHandler KeyPress;
+        public virtual extern event __NumBox_KeyUpEventHandler KeyUp;
+        public virtual extern event __NumBox_MouseDownEventHandler MouseDown;
+        public virtual extern event __NumBox_MouseMoveEventHandler MouseMove;
+        public virtual extern event __NumBox_MouseUpEventHandler MouseUp;
+        public virtual extern event __NumBox_ResizeEventHandler Resize;
+        public virtual extern event __NumBox_ChangeEventHandler Change;
     }
 }

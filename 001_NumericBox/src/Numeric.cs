@@ -967,12 +967,6 @@ namespace NumericBox
 	public delegate void __NumBox_MouseMoveEventHandler([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y);
 
 	[ComVisible(false)] 
-	public delegate void __NumBox_MouseUpEventHandler([In, Out] ref short Button, [In, Out] ref short Shift, [In, Out] ref float X, [In, Out] ref float Y);
-
-	[ComVisible(false)] 
-	public delegate void __NumBox_ResizeEventHandler();
-
-	[ComVisible(false)] 
 	public delegate void __NumBox_ChangeEventHandler();
 	#endregion
 }
