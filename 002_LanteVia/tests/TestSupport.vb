@@ -115,6 +115,25 @@ Public Module TestSupport
         End Get
     End Property
 
+    ''' <summary>
+    ''' Starts the program as a user does: the main window opens its login, which the seeded
+    ''' administrator (admin / admin) fills in. Runs once; later calls find the user logged in.
+    ''' </summary>
+    Public Sub IngresoAdministrador()
+        If CBool(vclass_login.Usuario_Conectado) Then Exit Sub
+        Responder(Of inicioLogin)(Sub(f)
+                                      f.tusu.Text = "admin"
+                                      f.tclave.Text = "admin"
+                                      f.menuIngresar.PerformClick()
+                                  End Sub)
+        Central.Show()
+        Dim limite = Now.AddSeconds(120)
+        Do While Not CBool(vclass_login.Usuario_Conectado) And Now < limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
     ''' <summary>First value of a query on the program's connection.</summary>
     Public Function Valor(ByVal sql As String, ByVal ParamArray parametros() As Object) As Object
         Using cmd As New OdbcCommand(sql, class_ConexionODBC.CONN)

@@ -1,0 +1,51 @@
+''' <summary>
+''' The login of the start path (inicioLogin): the seeded administrator gets in, the main window's
+''' menus and status bar follow and logs holds the entry; a wrong password or an empty name is refused.
+''' </summary>
+Public Class LoginTests
+
+    Private Function Ingresos() As Integer
+        Return CInt(Valor("SELECT count(*) FROM logs WHERE log_tipo='Ingreso al Sistema' AND log_usu='admin'"))
+    End Function
+
+    <Fact>
+    Public Sub El_administrador_ingresa()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim antes = Ingresos()
+                 Dim f As New inicioLogin
+                 f.Show()
+                 Assert.True(f.Ingreso("admin", "admin"))
+                 f.Close()
+
+                 Assert.Equal(antes + 1, Ingresos())
+                 Assert.Equal("1", vclass_login.PermisosUsuario)
+                 Assert.Equal("Comercio Demo", vclass_login.ent_descrip)
+                 Assert.Equal("1", vclass_login.VPS_ID)
+                 Assert.True(Central.ProductosMenu.Enabled)
+                 Assert.True(Central.SubMenuVentas.Enabled)
+                 Assert.Equal(DatosDeConexion(), Central.BarraEstado_CONN.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Una_clave_equivocada_o_un_usuario_vacio_no_ingresan()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim antes = Ingresos()
+                 Dim sesion = vclass_login
+                 Dim f As New inicioLogin
+                 f.Show()
+                 ResponderMensaje()
+                 ResponderMensaje()
+                 Assert.False(f.Ingreso("admin", "otra"))
+                 Assert.False(f.Ingreso("", "admin"))
+                 Assert.True(f.Visible)
+                 f.Close()
+
+                 Assert.Equal({"Usuario o clave incorrectos.", "Ingrese el nombre de usuario."}, Mensajes.ToArray())
+                 Assert.Same(sesion, vclass_login)
+                 Assert.Equal(antes, Ingresos())
+             End Sub)
+    End Sub
+End Class
