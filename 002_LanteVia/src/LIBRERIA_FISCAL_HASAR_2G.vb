@@ -306,7 +306,7 @@ Module LIBRERIA_FISCAL_HASAR_2G
             ' receives the pesos amount. Both fields must be filled together, or nothing or a zero
             ' adjustment is printed.
             If unaVenta.descuentos_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
 
             ' Payment is registered for the whole sale total. The payment form name is sent as
@@ -417,7 +417,7 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Next
 
             If unaVenta.descuentos_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
@@ -521,7 +521,7 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Next
 
             If unaVenta.descuentos_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
@@ -640,7 +640,7 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Next
 
             If unaVenta.descuentos_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
@@ -755,13 +755,13 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Next
 
             If unaVenta.descuentos_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+                hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
 
             ' The interest adjustment is gated the same way as the discount. intereses_porc
             ' decides whether it prints, and intereses_pesos is the amount sent.
             If unaVenta.intereses_porc > 0 Then
-                hasar.ImprimirAjuste("Descuento", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
+                hasar.ImprimirAjuste("Recargo", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
