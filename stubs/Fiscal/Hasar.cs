@@ -2,6 +2,7 @@
 // with only the members LIBRERIA_FISCAL_HASAR.vb calls. A device is not rebuilt: each document goes
 // to the journal "hasar.journal" (see Impresora.cs) and the answers come from what it was sent and
 // from its running counters.
+using System;
 using System.Collections.Generic;
 using FiscalStandIn;
 
@@ -65,7 +66,8 @@ namespace FiscalPrinterLib
             imp.Articulo(descripcion, cantidad, PrecioBase ? precio * (1 + iva / 100) : precio, iva, 0);
         }
 
-        // Answer fields: 1 printer status, 2 fiscal status, 3 items, 4 total, 5 VAT, 6 paid.
+        // Answer fields: 1 printer status, 2 fiscal status, 3 items, 4 total, 5 VAT, 6 paid (amounts
+        // written as the program reads them, in its culture).
         public void Subtotal(bool imprime)
         {
             imp.Subtotal();
@@ -73,9 +75,9 @@ namespace FiscalPrinterLib
             Respuesta[1] = imp.Error.ToString("X4");
             Respuesta[2] = (imp.Clase == null ? 0 : 0x2000).ToString("X4");
             Respuesta[3] = imp.Items.ToString();
-            Respuesta[4] = Impresora.F(imp.Total);
-            Respuesta[5] = Impresora.F(imp.Iva);
-            Respuesta[6] = Impresora.F(imp.Pagado);
+            Respuesta[4] = Math.Round(imp.Total, 2).ToString();
+            Respuesta[5] = Math.Round(imp.Iva, 2).ToString();
+            Respuesta[6] = Math.Round(imp.Pagado, 2).ToString();
         }
 
         public void DescuentoGeneral(string descripcion, double monto, bool esDescuento)
