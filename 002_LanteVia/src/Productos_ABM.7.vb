@@ -540,7 +540,7 @@ Partial Public Class Productos_ABM
             Exit Sub
         End If
 
-        Dim cantp As New Ventas_PRECIO_PROD_MANUAL
+        Dim cantp As New Ventas_PRE_Man
         ' The dialog is prefilled from Cantidad (3), PUnit (5) and Descripcion (2).
         cantp.tcantidad.Text = grilla_subprod.Item(3, grilla_subprod.CurrentCell.RowIndex).Value
         cantp.tprecio.Text = grilla_subprod.Item(5, grilla_subprod.CurrentCell.RowIndex).Value

@@ -369,7 +369,7 @@ Partial Public Class RESTO_ABM
             frmPrecioM = New Ventas_PRE_Man
             frmPrecioM.ShowDialog()
             ' Whatever the dialog returns becomes the unit price and overrides the list price.
-            unProd.precio_utilizado = frmPrecioM.RetornoCantidad()
+            unProd.precio_utilizado = frmPrecioM.RetornoPrecio()
             frmPrecioM.Dispose()
         End If
 
