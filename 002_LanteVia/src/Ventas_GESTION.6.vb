@@ -25,14 +25,14 @@ Partial Public Class Ventas_GESTION
         vFechaOriginal = CDate(Me.vFactFechaCaduca)
 
 
-        Dim tmp As New Ventas_GESTION_CADUC
+        Dim tmp As New Ventas_GESTION_FECHA_REMITO
 
         tmp.unaFechaOrig = CDate(Me.vFactFechaCaduca)
 
         tmp.tcad.Value = CDate(Me.vFactFechaCaduca)
         tmp.ShowDialog()
 
-        Me.vFactFechaCaduca = tmp.RetornoFechaCaducidad
+        Me.vFactFechaCaduca = tmp.RetornoFechaRemito
 
         ' A date that is not later than now is refused. The original value is restored and nothing
         ' is written.
