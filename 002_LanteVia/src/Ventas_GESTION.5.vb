@@ -528,7 +528,7 @@ Partial Public Class Ventas_GESTION
         CambioTransportista()
     End Sub
 
-    Private Sub GenerarNotaDeCreditoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GenerarNotaDeCreditoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GenerarNotaDeCreditoToolStripMenuItem.Click
 
         GeneroNotaCredito()
 

@@ -23,6 +23,7 @@ Partial Class Ventas_GESTION
         Me.ComprobarStockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.menuCambioFechaRemito = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripSeparator
+        Me.GenerarNotaDeCreditoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ActualizarPreciosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.menuGenerarQR = New System.Windows.Forms.ToolStripMenuItem
         Me.XxxxToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -157,7 +158,7 @@ Partial Class Ventas_GESTION
         '
         'menuOpciones
         '
-        Me.menuOpciones.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.SubMenu_Cambiar_Forma_Pago, Me.SubMenu_Cambiar_Cliente, Me.SubMenu_Cambiar_Vendedor, Me.SubMenu_Cambiar_Obs, Me.SubMenu_Cambiar_Estado, Me.SubMenu_Cambiar_Transportista, Me.CambiarFechaCaducidadToolStripMenuItem, Me.CambioDeCuitAlClienteToolStripMenuItem, Me.ToolStripSeparator8, Me.ComprobarStockToolStripMenuItem, Me.menuCambioFechaRemito, Me.ToolStripMenuItem5, Me.ActualizarPreciosToolStripMenuItem, Me.menuGenerarQR, Me.XxxxToolStripMenuItem, Me.menuFichaOpticaEDIT})
+        Me.menuOpciones.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.SubMenu_Cambiar_Forma_Pago, Me.SubMenu_Cambiar_Cliente, Me.SubMenu_Cambiar_Vendedor, Me.SubMenu_Cambiar_Obs, Me.SubMenu_Cambiar_Estado, Me.SubMenu_Cambiar_Transportista, Me.CambiarFechaCaducidadToolStripMenuItem, Me.CambioDeCuitAlClienteToolStripMenuItem, Me.ToolStripSeparator8, Me.ComprobarStockToolStripMenuItem, Me.menuCambioFechaRemito, Me.GenerarNotaDeCreditoToolStripMenuItem, Me.ToolStripMenuItem5, Me.ActualizarPreciosToolStripMenuItem, Me.menuGenerarQR, Me.XxxxToolStripMenuItem, Me.menuFichaOpticaEDIT})
         Me.menuOpciones.Image = My.Resources.Resources.options_blue
         resources.ApplyResources(Me.menuOpciones, "menuOpciones")
         Me.menuOpciones.Name = "menuOpciones"
@@ -237,6 +238,11 @@ Partial Class Ventas_GESTION
         '
         Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
         resources.ApplyResources(Me.ToolStripMenuItem5, "ToolStripMenuItem5")
+        '
+        'GenerarNotaDeCreditoToolStripMenuItem
+        '
+        Me.GenerarNotaDeCreditoToolStripMenuItem.Name = "GenerarNotaDeCreditoToolStripMenuItem"
+        Me.GenerarNotaDeCreditoToolStripMenuItem.Text = "Generar Nota de Credito"
         '
         'ActualizarPreciosToolStripMenuItem
         '
