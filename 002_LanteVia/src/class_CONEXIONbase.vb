@@ -133,7 +133,7 @@ Module class_ConexionODBC
     End Function
 
 
-    Public Function ExecuteTransaction(ByVal unSQL As String) As Boolean
+    Public Function ExecuteTransaction(ByVal unSQL As String, ByVal ParamArray valores As Object()) As Boolean
         'Ejecuta la instruccion siempre y cuando CONN ya este conectada
         Dim Cmd As New OdbcCommand
         Dim Tran As OdbcTransaction
@@ -145,6 +145,7 @@ Module class_ConexionODBC
             Cmd.Connection = CONN
             Cmd.Transaction = Tran
             Cmd.CommandText = unSQL
+            AgregoParametros(Cmd, valores)
             Cmd.ExecuteNonQuery()
             Tran.Commit()
             ' True is returned only after Commit succeeds; the success message box is shown on
