@@ -2,7 +2,7 @@
 ''' Payment method of the sale being entered in VENTAS_ABM: method and detail (the detail's value
 ''' is the surcharge %, e.g. instalments), card and postnet number, discount %, the cash part of a
 ''' combined payment or the amount paid now on current account. Aplicar writes the choice into
-''' VENTAS_ABM.vventa; leaving otherwise changes nothing.
+''' VENTAS_ABM.vventa (RESTO_FORMA_PAGO: RESTO_ABM.vventa); leaving otherwise changes nothing.
 ''' </summary>
 Public Class VENTAS_FORMA_PAGO
     Public vFormaPago As String
@@ -28,7 +28,7 @@ Public Class VENTAS_FORMA_PAGO
         tpostnet.Text = vPosnet
         ctar.Text = vTarjeta
         If vFormaPago = "PAGO COMBINADO" Then tmonto.Text = vCombinadoEfectivo
-        If vFormaPago = "CUENTA CORRIENTE" Then tmonto.Text = VENTAS_ABM.vventa.abona_ctacte_monto
+        If vFormaPago = "CUENTA CORRIENTE" Then tmonto.Text = Venta().abona_ctacte_monto
     End Sub
 
     Private Sub cfpago_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cfpago.SelectedIndexChanged
@@ -47,8 +47,15 @@ Public Class VENTAS_FORMA_PAGO
         If Not tmonto.Visible Then tmonto.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' The sale the dialog reads and writes.
+    ''' </summary>
+    Protected Overridable Function Venta() As VENTAS_Class
+        Return VENTAS_ABM.vventa
+    End Function
+
     Private Function Subtotal() As Double
-        Return CDbl(VENTAS_ABM.vventa.subtotal_venta)
+        Return CDbl(Venta().subtotal_venta)
     End Function
 
     Private Function Recargo() As Double
@@ -77,7 +84,7 @@ Public Class VENTAS_FORMA_PAGO
             Exit Sub
         End If
 
-        With VENTAS_ABM.vventa
+        With Venta()
             .forma_de_pago = cfpago.Text
             .forma_de_pago_det = IIf(cfpagodet.Enabled, cfpagodet.Text, "")
             .tarjeta = ctar.Text
