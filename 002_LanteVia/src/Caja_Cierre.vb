@@ -111,7 +111,7 @@ Public Class Caja_Cierre
         cmd.Parameters.Add(New OdbcParameter("@fecha", vfecha_apertura))
         rs = cmd.ExecuteReader()
         While rs.Read()
-            Dim fpago As String = Convert.ToString(rs(0))
+            Dim fpago As String = UCase(Convert.ToString(rs(0)))
             monto = Convert.ToDouble(rs(3))
             cant = cant + Convert.ToDouble(rs(2))
             If fpago = "CUENTA CORRIENTE" Then

@@ -7,7 +7,7 @@ Imports System.Data.Odbc
 ''' </summary>
 Public Class Ventas_MESAS
 
-    Private Sub Ventas_MESAS_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Ventas_MESAS_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Activated
         CargoMesas()
     End Sub
 
