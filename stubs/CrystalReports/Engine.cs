@@ -36,7 +36,8 @@ namespace CrystalDecisions.CrystalReports.Engine
         public ReportDefinition ReportDefinition { get { return reportDefinition; } }
         public Subreports Subreports { get { return subreports; } }
 
-        internal virtual string Nombre { get { return GetType().Name; } }
+        internal string nombreSubreporte;
+        internal virtual string Nombre { get { return nombreSubreporte ?? GetType().Name; } }
 
         public void SetDataSource(DataTable dataTable) { datos = dataTable; }
 
@@ -190,7 +191,7 @@ namespace CrystalDecisions.CrystalReports.Engine
         {
             get
             {
-                while (lista.Count <= index) lista.Add(new ReportDocument());
+                while (lista.Count <= index) lista.Add(new ReportDocument { nombreSubreporte = "Subreporte " + lista.Count });
                 return lista[index];
             }
         }
