@@ -39,6 +39,13 @@ namespace CrystalDecisions.Windows.Forms
             base.Refresh();
         }
 
+        // Shown, not selected, when the viewer gets the focus.
+        protected override void OnGotFocus(System.EventArgs e)
+        {
+            base.OnGotFocus(e);
+            SelectionLength = 0;
+        }
+
         private void Muestro()
         {
             ReportDocument rpt = reportSource as ReportDocument;
