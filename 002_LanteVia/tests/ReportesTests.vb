@@ -101,14 +101,15 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
-    Public Sub El_estado_de_cuenta_exportado_lleva_los_movimientos_del_cliente()
+    Public Sub El_estado_de_cuenta_en_el_visor_lleva_los_movimientos_del_cliente()
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim v = VentaGuardada("Cliente Ficha")
                  VentaGuardada("Otro Cliente")
-                 Dim pdf = Archivo(".pdf")
-                 Impresion_CLIENTE_FICHA(v(0), pdf)
-                 Dim lineas = File.ReadAllLines(pdf)
+                 Dim visor = LanteVia.My.MyProject.Forms.CrystalReport
+                 visor.Impresion_CLIENTE_ESTADO_DE_CTA_CTE(v(0))
+                 Dim lineas = visor.CrystalReportViewer1.Lines.Where(Function(l) l <> "").ToArray()
+                 visor.Close()
                  Assert.Equal("rep_cliente_FICHA_CtaCte.rpt", lineas(0))
                  Assert.Equal(4, lineas.Length)
                  Assert.All(lineas.Skip(2), Sub(l) Assert.StartsWith(v(0) & vbTab & "Cliente Ficha", l))
