@@ -597,13 +597,13 @@ VALUES (1, 'admin', 'Administrador', 'admin', 1, '', '', 'SI');
 INSERT INTO conf_sistema (sys_id, sys_cant_decimales, sys_cant_dias, sys_control_caja,
   sys_impresora_factura_a, sys_impresora_factura_b, sys_impresora_remito, sys_impresora_fiscal,
   sys_impresora_fiscal_port, sys_cantidad_factura_a, sys_cantidad_factura_b, sys_cantidad_remito)
-VALUES (1, 2, 30, 'NO', 'Impresora por defecto', 'Impresora por defecto', 'Impresora por defecto',
+VALUES (1, 2, 30, 'NO', 'PDF', 'PDF', 'PDF',
   'SIN IMPRESORA FISCAL', '1', 1, 1, 1);
 
 INSERT INTO conf_seguridad () VALUES ();
 INSERT INTO conf_ventas () VALUES ();
 INSERT INTO conf_codebar () VALUES ();
-INSERT INTO config_tickets (ctic_id, ctic_imp_eti) VALUES (1, 'Impresora por defecto');
+INSERT INTO config_tickets (ctic_id, ctic_imp_eti) VALUES (1, 'PDF');
 
 INSERT INTO talonario (tal_id, tal_numero) VALUES ('FACTURA A', 1), ('FACTURA B', 1),
   ('PEDIDO (X)', 1), ('PRESUPUESTO', 1), ('PRODUCCION', 1);
