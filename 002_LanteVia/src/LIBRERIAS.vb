@@ -1,7 +1,6 @@
 Imports System
 Imports System.Drawing.Printing
 Imports System.Data.Odbc
-Imports System.String
 Partial Module LIBRERIAS
 
 

@@ -123,6 +123,13 @@ Public Class Productos_CLASS
     End Sub
 
     ''' <summary>
+    ''' The product of that code in the given deposit, whatever its attribute variant.
+    ''' </summary>
+    Public Sub New(ByVal unCodigo As String, ByVal unDeposito_VPS_ID As Double)
+        Me.New(unCodigo, unDeposito_VPS_ID, 0)
+    End Sub
+
+    ''' <summary>
     ''' Looks the code up in the given deposit, optionally narrowed to one attribute variant, and
     ''' fills the fields from the first matching row.
     ''' </summary>

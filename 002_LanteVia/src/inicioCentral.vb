@@ -19,6 +19,8 @@ Partial Public Class inicioCentral
     ''' every assembly that uses it, not only this one.
     ''' </summary>
     Public Const SOFTWARE_TO As String = ""
+    ''' <summary>The brand code choosing the logo, as LOGO_PRINCIPAL.</summary>
+    Public vempresa As String = ""
     '*********** Variables de Configuracion Generales  *******************
     Public com_nombre As String
     Public com_direccion As String

@@ -7,7 +7,7 @@ Module LIBRERIAS_NOTA_CREDITO
   ''' then logs. Errors are shown in a message box and not rethrown, so the caller cannot tell a
   ''' failed save.
   ''' </summary>
-  Sub Guardo_Nota_de_Credito(ByVal vFactID As Double, ByVal vTotalNC As Double, ByVal vTotalIvaNC As Double, ByVal vNumeroFiscal As Double, ByVal vNCTipo As String, ByVal unaGrilla As DataGridView, ByVal vCAE As String, ByVal vCaeVenc As String, ByVal vCodigoAfip As String, ByVal unaVenta As VENTAS_Class, ByVal unPuntoVenta As String, ByVal vRemitoVinculante As Double, ByVal vFecha As Date)
+  Function Guardo_Nota_de_Credito(ByVal vFactID As Double, ByVal vTotalNC As Double, ByVal vTotalIvaNC As Double, ByVal vNumeroFiscal As Double, ByVal vNCTipo As String, ByVal unaGrilla As DataGridView, ByVal vCAE As String, ByVal vCaeVenc As String, ByVal vCodigoAfip As String, ByVal unaVenta As VENTAS_Class, ByVal unPuntoVenta As String, ByVal vRemitoVinculante As Double, ByVal vFecha As Date) As Boolean
 
     Dim cm As New Odbc.OdbcCommand
     Dim sql As String = ""
@@ -142,6 +142,7 @@ Module LIBRERIAS_NOTA_CREDITO
       ' Stock return and logging happen after the commit. If they fail, the Rollback in the Catch
       ' throws on the committed transaction and is swallowed, so the credit note stays saved.
       tran.Commit()
+      Guardo_Nota_de_Credito = True
 
       If inicioCentral.ven_est_dev = "Nota de Credito" Then
         ' Reloads the sale by fact_id so Devolucion_Stock works on the stored invoice.
@@ -163,7 +164,7 @@ Module LIBRERIAS_NOTA_CREDITO
       End Try
     End Try
 
-  End Sub
+  End Function
 
   ''' <summary>
   ''' Returns the credit-note fact_tipo, or "" when the invoice has none. Only the first matching

@@ -18,6 +18,9 @@ Partial Module mod_declaraciones
     Public vsistema_ult_act As String = "28/12/2023"
     Public vsistema_nombre As String = "SCC Plataforma"
     Public vsistema_DSN As String = "sccplat_demo"
+    ''' <summary>Brand codes choosing the logo (SELVIVO, VALVITO, GESTION, LANRERIX, DALRITOR); "" is the program's own.</summary>
+    Public LOGO_PRINCIPAL As String = ""
+    Public vsist_carpeta As String = ""
 
     'FUNCION PARA DARME CUENTA QUE NO CON CANADITAS NO PUEDO INSERTAR VALORES NUMERICOS EN LA BD
     Public Function Convertir(ByVal TextoIni As String) As String
