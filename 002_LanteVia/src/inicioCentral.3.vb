@@ -56,8 +56,10 @@ Handles StatusBarToolStripMenuItem.Click
         Thread.CurrentThread.CurrentUICulture = New CultureInfo("es")
         ' Clearing the controls and calling InitializeComponent again rebuilds the whole form
         ' after the UI culture is switched to Spanish, so any localized resources are read in that
-        ' culture. This also replaces every menu item created by the designer.
+        ' culture. This also replaces every menu item created by the designer. Clear also takes
+        ' away the MDI client area; dropping the flag lets InitializeComponent make a new one.
         Controls.Clear()
+        IsMdiContainer = False
         InitializeComponent()
         ' Repeated because the items rebuilt by InitializeComponent come back enabled. The first
         ' call only affected the discarded items.
