@@ -33,6 +33,7 @@ Public Class Logs_LIST
         Dim tabla As New DataTable
         da.Fill(tabla)
         grilla.DataSource = tabla
+        grilla.Columns("Fecha").Width = 140
         grilla.Columns("Detalle").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         lcant.Text = "Cantidad de Registros: " & grilla.RowCount
     End Sub
