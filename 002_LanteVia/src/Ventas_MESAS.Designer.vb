@@ -21,28 +21,36 @@ Partial Class Ventas_MESAS
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
-        Me.menuActualizar = New System.Windows.Forms.ToolStripButton()
+        Me.menuBuscar = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.menuSalir = New System.Windows.Forms.ToolStripButton()
-        Me.panelMesas = New System.Windows.Forms.FlowLayoutPanel()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.fecha1 = New System.Windows.Forms.DateTimePicker()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.fecha2 = New System.Windows.Forms.DateTimePicker()
+        Me.grilla = New System.Windows.Forms.DataGridView()
+        Me.lcant = New System.Windows.Forms.Label()
         Me.ToolStrip.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grilla, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuActualizar, Me.ToolStripSeparator5, Me.menuSalir})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuBuscar, Me.ToolStripSeparator5, Me.menuSalir})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
-        Me.ToolStrip.Size = New System.Drawing.Size(660, 25)
+        Me.ToolStrip.Size = New System.Drawing.Size(900, 25)
         Me.ToolStrip.TabIndex = 7
         '
-        'menuActualizar
+        'menuBuscar
         '
-        Me.menuActualizar.Image = My.Resources.Resources.refresh
-        Me.menuActualizar.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.menuActualizar.Name = "menuActualizar"
-        Me.menuActualizar.Size = New System.Drawing.Size(79, 22)
-        Me.menuActualizar.Text = "Actualizar"
+        Me.menuBuscar.Image = My.Resources.Resources.view
+        Me.menuBuscar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.menuBuscar.Name = "menuBuscar"
+        Me.menuBuscar.Size = New System.Drawing.Size(62, 22)
+        Me.menuBuscar.Text = "Buscar"
         '
         'ToolStripSeparator5
         '
@@ -57,36 +65,107 @@ Partial Class Ventas_MESAS
         Me.menuSalir.Size = New System.Drawing.Size(49, 22)
         Me.menuSalir.Text = "Salir"
         '
-        'panelMesas
+        'GroupBox1
         '
-        Me.panelMesas.AutoScroll = True
-        Me.panelMesas.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.panelMesas.Location = New System.Drawing.Point(0, 25)
-        Me.panelMesas.Name = "panelMesas"
-        Me.panelMesas.Padding = New System.Windows.Forms.Padding(6)
-        Me.panelMesas.Size = New System.Drawing.Size(660, 415)
-        Me.panelMesas.TabIndex = 0
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.fecha1)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.fecha2)
+        Me.GroupBox1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox1.Location = New System.Drawing.Point(9, 30)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(500, 55)
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Fecha de Cierre"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(10, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(60, 16)
+        Me.Label1.Text = "Desde"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'fecha1
+        '
+        Me.fecha1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.fecha1.Location = New System.Drawing.Point(76, 21)
+        Me.fecha1.Name = "fecha1"
+        Me.fecha1.Size = New System.Drawing.Size(110, 22)
+        Me.fecha1.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(200, 24)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(60, 16)
+        Me.Label2.Text = "Hasta"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'fecha2
+        '
+        Me.fecha2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.fecha2.Location = New System.Drawing.Point(266, 21)
+        Me.fecha2.Name = "fecha2"
+        Me.fecha2.Size = New System.Drawing.Size(110, 22)
+        Me.fecha2.TabIndex = 1
+        '
+        'grilla
+        '
+        Me.grilla.AllowUserToAddRows = False
+        Me.grilla.AllowUserToDeleteRows = False
+        Me.grilla.AllowUserToResizeRows = False
+        Me.grilla.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.grilla.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.grilla.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grilla.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grilla.Location = New System.Drawing.Point(9, 92)
+        Me.grilla.Name = "grilla"
+        Me.grilla.ReadOnly = True
+        Me.grilla.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.grilla.Size = New System.Drawing.Size(882, 380)
+        Me.grilla.TabIndex = 2
+        '
+        'lcant
+        '
+        Me.lcant.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.lcant.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lcant.Location = New System.Drawing.Point(9, 478)
+        Me.lcant.Name = "lcant"
+        Me.lcant.Size = New System.Drawing.Size(400, 16)
         '
         'Ventas_MESAS
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(660, 440)
-        Me.Controls.Add(Me.panelMesas)
+        Me.ClientSize = New System.Drawing.Size(900, 500)
+        Me.Controls.Add(Me.lcant)
+        Me.Controls.Add(Me.grilla)
+        Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ToolStrip)
         Me.KeyPreview = True
         Me.Name = "Ventas_MESAS"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Mesas"
+        Me.Text = "Listado de Mesas Cerradas"
         Me.ToolStrip.ResumeLayout(False)
         Me.ToolStrip.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grilla, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
     Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
-    Friend WithEvents menuActualizar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuBuscar As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents menuSalir As System.Windows.Forms.ToolStripButton
-    Friend WithEvents panelMesas As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents fecha1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents fecha2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents grilla As System.Windows.Forms.DataGridView
+    Friend WithEvents lcant As System.Windows.Forms.Label
 End Class

@@ -211,33 +211,21 @@ Public Class CajaTests
         Assert.Equal(50.0, CDbl(Valor("SELECT pos FROM mesas WHERE descrip = ?", nombre)))
     End Sub
 
-    ''' <summary>A table with two items, from the tables board to RESTO_ABM: returns the table name.</summary>
-    Private Shared Function MesaConDosItems() As String
-        Dim mesa = "M" & Now.ToString("HHmmssfff")
-        Dim id = Ejecuto("INSERT INTO mesas (descrip, pos) VALUES (?, 0)", mesa)
-        Valor("INSERT IGNORE INTO productos (prod_id, vps_id, prod_descrip, prod_pre1, iva_id, rubro_id, marca_id, prov_id, prod_stock_act) VALUES ('RESTO1', 1, 'MILANESA', 1000, 1, 1, 1, 1, 100), ('RESTO2', 1, 'GASEOSA', 300, 1, 1, 1, 1, 100)")
-        Abrir(Central, "RestoToolStripMenuItem_Click")
-        Dim resto = LanteVia.My.MyProject.Forms.RESTO_ABM
-        Assert.Contains(CType(resto.cdescrip.DataSource, DataTable).Rows.Cast(Of DataRow)(), Function(r) CStr(r("prod_id")) = "RESTO1")
-        Abrir(resto, "ToolStripButton2_Click")
-        Dim tablero = LanteVia.My.MyProject.Forms.Ventas_MESAS
-        tablero.panelMesas.Controls.Cast(Of Button)().First(Function(b) CStr(b.Tag) = CStr(id)).PerformClick()
-        resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO1", 1))
-        resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO2", 1))
-        tablero.Close()
-        Return mesa
-    End Function
-
     <Fact>
-    Public Sub El_tablero_abre_la_mesa_en_el_restaurant()
+    Public Sub El_listado_de_mesas_muestra_las_cerradas()
         EnUI(Sub()
                  IngresoAdministrador()
-                 Dim mesa = MesaConDosItems()
-                 Dim resto = LanteVia.My.MyProject.Forms.RESTO_ABM
-                 Assert.Equal(mesa, resto.vMESA_ACTUAL_DESC)
-                 Assert.Equal(2, resto.grilla.RowCount)
-                 Assert.Equal(1300.0, CDbl(Valor("SELECT sum(prod_preciou * prod_cant) FROM mesas_temp WHERE mesa_id = ?", mesa)))
-                 resto.Close()
+                 Dim mesa = "M" & Now.ToString("HHmmssfff")
+                 Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_fpago, fact_estado, fact_tipo, mesa_id) VALUES (1, NOW(), 850, 'EFECTIVO', 'Finalizado', 'PEDIDO (X)', ?)", mesa)
+                 Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape) VALUES (?, 0, 'Consumidor Final')", fact)
+                 Abrir(Central, "RestoToolStripMenuItem_Click")
+                 Abrir(LanteVia.My.MyProject.Forms.RESTO_ABM, "ToolStripButton2_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Ventas_MESAS
+                 Dim fila = f.grilla.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("Mesa").Value) = mesa)
+                 Assert.Equal(850.0, CDbl(fila.Cells("Total").Value))
+                 Assert.Equal(fact, CInt(fila.Cells("Numero").Value))
+                 f.Close()
+                 LanteVia.My.MyProject.Forms.RESTO_ABM.Close()
              End Sub)
     End Sub
 
@@ -245,8 +233,19 @@ Public Class CajaTests
     Public Sub La_mesa_se_paga_con_tarjeta_y_se_cierra()
         EnUI(Sub()
                  Caja(0)
-                 Dim mesa = MesaConDosItems()
+                 ' A new table with two items, chosen in RESTO_ABM's list of tables.
+                 Dim mesa = "M" & Now.ToString("HHmmssfff")
+                 Valor("INSERT INTO mesas (descrip, pos) VALUES (?, -1)", mesa)
+                 Valor("INSERT IGNORE INTO productos (prod_id, vps_id, prod_descrip, prod_pre1, iva_id, rubro_id, marca_id, prov_id, prod_stock_act) VALUES ('RESTO1', 1, 'MILANESA', 1000, 1, 1, 1, 1, 100), ('RESTO2', 1, 'GASEOSA', 300, 1, 1, 1, 1, 100)")
+                 Abrir(Central, "RestoToolStripMenuItem_Click")
                  Dim resto = LanteVia.My.MyProject.Forms.RESTO_ABM
+                 Assert.Contains(CType(resto.cdescrip.DataSource, DataTable).Rows.Cast(Of DataRow)(), Function(r) CStr(r("prod_id")) = "RESTO1")
+                 resto.GrillaMesas.CurrentCell = resto.GrillaMesas.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = mesa).Cells(1)
+                 Abrir(resto, "GrillaMesas_Click")
+                 resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO1", 1))
+                 resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO2", 1))
+                 Assert.Equal(1300.0, CDbl(Valor("SELECT sum(prod_preciou * prod_cant) FROM mesas_temp WHERE mesa_id = ?", mesa)))
+
                  Responder(Of RESTO_FORMA_PAGO)(Sub(f) f.BeginInvoke(Sub()
                                                                         f.cfpago.Text = "TARJETA DE CREDITO"
                                                                         f.ctar.Text = "VISA"
@@ -263,6 +262,7 @@ Public Class CajaTests
 
                  Assert.Equal(pago, Valor("SELECT concat_ws('|', fact_total, fact_fpago) FROM factura WHERE mesa_id = ?", mesa))
                  Assert.Equal(0, CInt(Valor("SELECT count(*) FROM mesas_temp WHERE mesa_id = ?", mesa)))
+                 Valor("DELETE FROM mesas WHERE descrip = ?", mesa)
              End Sub)
     End Sub
 End Class
