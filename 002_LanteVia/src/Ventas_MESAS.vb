@@ -2,8 +2,8 @@ Imports System.Data.Odbc
 
 ''' <summary>
 ''' Listado de mesas cerradas (boton Listado de Mesas de RESTO_ABM): las ventas de la entidad que
-''' cerro el restaurant (factura.mesa_id) entre dos fechas, con su total; doble clic la abre en la
-''' gestion de ventas.
+''' cerro el restaurant (factura.mesa_id; las demas llevan la 'a' por defecto de la columna) entre dos
+''' fechas, con su total; doble clic la abre en la gestion de ventas.
 ''' </summary>
 Public Class Ventas_MESAS
 
@@ -22,7 +22,7 @@ Public Class Ventas_MESAS
 
     Private Sub EjecutoConsulta()
         Dim da As New OdbcDataAdapter("SELECT Numero, Fecha, mesa_id AS Mesa, Total, FormaPago, vendedor AS Vendedor, fact_tipo AS Tipo FROM view_ventas " & _
-                                      " WHERE ent_id = ? AND IFNULL(mesa_id, '') <> '' AND Fecha >= ? AND Fecha < ? ORDER BY Numero DESC", CONN)
+                                      " WHERE ent_id = ? AND IFNULL(mesa_id, 'a') NOT IN ('', 'a') AND Fecha >= ? AND Fecha < ? ORDER BY Numero DESC", CONN)
         da.SelectCommand.Parameters.Add(New OdbcParameter("@ent_id", vclass_login.ent_id))
         da.SelectCommand.Parameters.Add(New OdbcParameter("@desde", fecha1.Value.Date))
         da.SelectCommand.Parameters.Add(New OdbcParameter("@hasta", fecha2.Value.Date.AddDays(1)))

@@ -192,6 +192,7 @@ Public Class CajaTests
                  Abrir(Central, "menuGestionCajas_Click")
              End Sub)
         Assert.Equal("3|1", Valor("SELECT concat_ws('|', talonario, ent_id) FROM negocios WHERE descrip = ?", nombre))
+        Valor("DELETE FROM negocios WHERE descrip = ?", nombre)
     End Sub
 
     <Fact>
@@ -209,6 +210,7 @@ Public Class CajaTests
                  Abrir(Central, "ConfiguracionDeMesasPedidosToolStripMenuItem_Click")
              End Sub)
         Assert.Equal(50.0, CDbl(Valor("SELECT pos FROM mesas WHERE descrip = ?", nombre)))
+        Valor("DELETE FROM mesas WHERE descrip = ?", nombre)
     End Sub
 
     <Fact>
