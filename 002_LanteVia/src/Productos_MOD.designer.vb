@@ -149,6 +149,7 @@ Partial Class Productos_MOD
         '
         Me.tbusqueda.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbusqueda.Name = "tbusqueda"
+        Me.tbusqueda.AutoSize = False
         Me.tbusqueda.Size = New System.Drawing.Size(80, 25)
         '
         'ToolStripLabel1

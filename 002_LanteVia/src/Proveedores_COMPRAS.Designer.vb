@@ -171,6 +171,7 @@ Partial Class Proveedores_COMPRAS
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
+        Me.tbus.AutoSize = False
         Me.tbus.Size = New System.Drawing.Size(55, 25)
         '
         'ToolStripLabel1

@@ -162,6 +162,7 @@ Partial Class Proveedores_PED
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
+        Me.tbus.AutoSize = False
         Me.tbus.Size = New System.Drawing.Size(60, 25)
         '
         'ToolStripLabel1

@@ -195,6 +195,7 @@ Partial Class TIPO_MERCADERIA_ABM
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
+        Me.tbus.AutoSize = False
         resources.ApplyResources(Me.tbus, "tbus")
         '
         'ToolStripLabel1

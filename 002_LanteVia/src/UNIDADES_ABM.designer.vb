@@ -183,6 +183,7 @@ Partial Class UNIDADES_ABM
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
+        Me.tbus.AutoSize = False
         resources.ApplyResources(Me.tbus, "tbus")
         '
         'ToolStripLabel1

@@ -570,6 +570,7 @@ Partial Class Ventas_GESTION
         Me.tnro.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         resources.ApplyResources(Me.tnro, "tnro")
         Me.tnro.Name = "tnro"
+        Me.tnro.AutoSize = False
         '
         'tipobus
         '
