@@ -18,6 +18,8 @@ Module LIBRERIAS_INFORMES
         Dim dt As New DataTable
         da.Fill(dt)
         grilla.DataSource = dt
+        ' Mono keeps the widths of the previous result when the grid is filled again.
+        grilla.AutoResizeColumns()
         Return dt
     End Function
 

@@ -66,12 +66,12 @@ Public Class InformesTests
         Borro()
         Dim yerba = Function(n As Integer) New Object() {"INF-P1", "Yerba Prueba", n, 100, 60, "Marca A"}
         Dim azucar = Function(p As Integer) New Object() {"INF-P2", "Azucar Prueba", 1, p, 80, "Marca B"}
-        Dim c = Venta("2001-02-05 09:00", "PRESUPUESTO", "Efectivo", "", DBNull.Value, {"INF-P3", "Presupuestado", 2, 250, 100, "Marca B"})
-        Dim a = Venta("2001-02-05 10:00", "Remito", "Efectivo", "", "2001-03-01", yerba(2), azucar(150))
-        Dim f = Venta("2001-02-05 18:00", "Remito", "Tarjeta de Credito", "MASTERCARD", DBNull.Value, azucar(120))
-        Dim d = Venta("2001-02-06 09:00", "PRESUPUESTO", "Efectivo", "", DBNull.Value, {"INF-P3", "Presupuestado", 1, 90, 40, "Marca B"})
-        Dim b = Venta("2001-02-06 11:00", "Remito", "Tarjeta de Credito", "VISA", "2001-03-02", yerba(3))
-        Dim e = Venta("2001-02-07 10:00", "Remito", "Tarjeta de Credito", "VISA", "2001-03-10", yerba(9))
+        Dim c = Venta("2001-02-05 09:00", "PRESUPUESTO", "EFECTIVO", "", DBNull.Value, {"INF-P3", "Presupuestado", 2, 250, 100, "Marca B"})
+        Dim a = Venta("2001-02-05 10:00", "Remito", "EFECTIVO", "", "2001-03-01", yerba(2), azucar(150))
+        Dim f = Venta("2001-02-05 18:00", "Remito", "TARJETA DE CREDITO", "MASTERCARD", DBNull.Value, azucar(120))
+        Dim d = Venta("2001-02-06 09:00", "PRESUPUESTO", "EFECTIVO", "", DBNull.Value, {"INF-P3", "Presupuestado", 1, 90, 40, "Marca B"})
+        Dim b = Venta("2001-02-06 11:00", "Remito", "TARJETA DE CREDITO", "VISA", "2001-03-02", yerba(3))
+        Dim e = Venta("2001-02-07 10:00", "Remito", "TARJETA DE CREDITO", "VISA", "2001-03-10", yerba(9))
         Valor("INSERT INTO gastos (gasto_fecha, gasto_descrip, gasto_monto, caja, ent_id) VALUES ('2001-02-06 12:00', ?, 100, 'SI', 1)", Marca)
         Return {a, f, b, c, d, e}
     End Function
@@ -201,7 +201,7 @@ Public Class InformesTests
             Dim r = Informe(Of VENTAS_TARJETAS_LIST)("InformeDeVentasConTarjetasDeCreditoToolStripMenuItem_Click")
             Assert.Equal({v(1), v(2)}.Select(Function(x) CStr(x)), Columna(r.Filas, "Numero"))
             Assert.Equal({"MASTERCARD", "VISA"}, Columna(r.Filas, "Tarjeta"))
-            Assert.EndsWith("Total $ 420", r.Total)
+            Assert.EndsWith("Total con Tarjeta $ 420", r.Total)
             Assert.Equal(3, r.Csv.Length)
             Assert.StartsWith("rep_ventas_tarjetas.rpt", r.Impreso)
             Assert.Contains("Listado de Ventas con Tarjetas de Credito del 05/02/2001 al 06/02/2001", r.Impreso)
