@@ -123,7 +123,7 @@ Partial Public Class Proveedores_ABM
 
         End If
     End Sub
-    Private Sub PagoParcialDeFacturaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PagoParcialDeFacturaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PagoParcialDeFacturaToolStripMenuItem.Click
 
         Dim COMANDO As New OdbcCommand
         COMANDO.Connection = CONN
@@ -145,7 +145,7 @@ Partial Public Class Proveedores_ABM
         Dim NroFactura As String = grilla_compras.Item(2, grilla_compras.CurrentRow.Index).Value
 
         ' The payment dialog starts pre-filled with this full debt.
-        Deuda = grilla_compras.Item(5, grilla_compras.CurrentRow.Index).Value
+        Deuda = grilla_compras.Item(6, grilla_compras.CurrentRow.Index).Value
 
         If Deuda <= 0 Then
             MessageBox.Show("No existe deuda sobre la factura seleccionada.", vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -183,8 +183,8 @@ Partial Public Class Proveedores_ABM
         CONFIRMO.Dispose()
 
         Dim sSQL As String
-        ' This is a single INSERT with no transaction. Together with the caja 'NO' literal, it
-        ' records the payment only in the supplier account.
+        ' These INSERTs run with no transaction. Together with the caja 'NO' literal, they
+        ' record the payment only in the supplier account.
         sSQL = " INSERT INTO cuenta_corriente_prov (operacion,monto,prov_id,compra_id,fecha,caja,autoriza, negocio, ent_id) VALUES ('PAGO',?,?,?,?, 'NO', ?,?,?) "
         COMANDO.CommandText = sSQL
         ' If(x, "") sends an empty string instead of Nothing for any parameter that is null.
@@ -196,6 +196,20 @@ Partial Public Class Proveedores_ABM
         COMANDO.Parameters.Add(New OdbcParameter("autoriza", If(strUsuario, "")))
         COMANDO.Parameters.Add(New OdbcParameter("negocio", If(inicioCentral.sys_negocio, "")))
         COMANDO.Parameters.Add(New OdbcParameter("ent_id", If(vclass_login.ent_id, "")))
+        COMANDO.ExecuteNonQuery()
+        ' As in the total payment: the _rem row takes the amount off this purchase's debt
+        ' (f_pagos_proveedor) and the _fp row off the supplier's balance (Proveedor_Pago).
+        Dim ccid As Double = LIBRERIAS.LastInsertID
+        COMANDO.Parameters.Clear()
+        COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_rem (ccid, compra_id, importe_rem) VALUES (?, ?, ?) "
+        COMANDO.Parameters.AddWithValue("@ccid", ccid)
+        COMANDO.Parameters.AddWithValue("@compra_id", nro_factu)
+        COMANDO.Parameters.AddWithValue("@importe_rem", Convertir(MontoPago))
+        COMANDO.ExecuteNonQuery()
+        COMANDO.Parameters.Clear()
+        COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_fp (ccid, forma_pago, detalle, transaccion, importe) VALUES (?, 'EFECTIVO', '', '', ?) "
+        COMANDO.Parameters.AddWithValue("@ccid", ccid)
+        COMANDO.Parameters.AddWithValue("@importe", Convertir(MontoPago))
         COMANDO.ExecuteNonQuery()
 
         '///////////// LOG

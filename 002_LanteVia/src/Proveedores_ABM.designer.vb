@@ -79,6 +79,7 @@ Partial Class Proveedores_ABM
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
         Me.PagoTotalDeFacturaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EliminarFacturaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.PagoParcialDeFacturaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.mov_cta_cte = New System.Windows.Forms.TabPage
         Me.tfac_nro = New System.Windows.Forms.TextBox
         Me.Label16 = New System.Windows.Forms.Label
@@ -861,7 +862,7 @@ Partial Class Proveedores_ABM
         '
         'ContextMenuGrillaCompras
         '
-        Me.ContextMenuGrillaCompras.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.PagoTotalDeFacturaToolStripMenuItem, Me.EliminarFacturaToolStripMenuItem})
+        Me.ContextMenuGrillaCompras.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.PagoTotalDeFacturaToolStripMenuItem, Me.PagoParcialDeFacturaToolStripMenuItem, Me.EliminarFacturaToolStripMenuItem})
         Me.ContextMenuGrillaCompras.Name = "ContextMenuStrip1"
         Me.ContextMenuGrillaCompras.Size = New System.Drawing.Size(249, 70)
         '
@@ -878,6 +879,13 @@ Partial Class Proveedores_ABM
         Me.PagoTotalDeFacturaToolStripMenuItem.Name = "PagoTotalDeFacturaToolStripMenuItem"
         Me.PagoTotalDeFacturaToolStripMenuItem.Size = New System.Drawing.Size(248, 22)
         Me.PagoTotalDeFacturaToolStripMenuItem.Text = "Pago Total de Factura en Efectivo"
+        '
+        'PagoParcialDeFacturaToolStripMenuItem
+        '
+        Me.PagoParcialDeFacturaToolStripMenuItem.Image = My.Resources.Resources.money_envelope
+        Me.PagoParcialDeFacturaToolStripMenuItem.Name = "PagoParcialDeFacturaToolStripMenuItem"
+        Me.PagoParcialDeFacturaToolStripMenuItem.Size = New System.Drawing.Size(248, 22)
+        Me.PagoParcialDeFacturaToolStripMenuItem.Text = "Pago Parcial de Factura"
         '
         'EliminarFacturaToolStripMenuItem
         '

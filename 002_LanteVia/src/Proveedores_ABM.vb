@@ -17,6 +17,7 @@ Partial Public Class Proveedores_ABM
     Friend WithEvents menuEliminarGrillaCtaCte As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tdia2 As System.Windows.Forms.TextBox
     Friend WithEvents PagoTotalDeFacturaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PagoParcialDeFacturaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents tfac_nro As System.Windows.Forms.TextBox
     Friend WithEvents EliminarFacturaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -27,6 +27,7 @@ Partial Class Proveedores_COMPRAS_LIST
         Me.ltitulo = New System.Windows.Forms.Label()
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
         Me.menuNuevo = New System.Windows.Forms.ToolStripButton()
+        Me.boton_Resumen_diario = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.menuExportar = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
@@ -66,12 +67,20 @@ Partial Class Proveedores_COMPRAS_LIST
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuNuevo, Me.ToolStripSeparator7, Me.menuExportar, Me.ToolStripSeparator4, Me.menuSalir})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuNuevo, Me.ToolStripSeparator7, Me.menuExportar, Me.ToolStripSeparator4, Me.menuSalir, Me.boton_Resumen_diario})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
         Me.ToolStrip.Size = New System.Drawing.Size(1092, 25)
         Me.ToolStrip.TabIndex = 15
         Me.ToolStrip.Text = "ToolStrip"
+        '
+        'boton_Resumen_diario
+        '
+        Me.boton_Resumen_diario.Image = My.Resources.Resources.pedido_prov
+        Me.boton_Resumen_diario.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.boton_Resumen_diario.Name = "boton_Resumen_diario"
+        Me.boton_Resumen_diario.Size = New System.Drawing.Size(170, 22)
+        Me.boton_Resumen_diario.Text = "Resumen Diario de Pedidos"
         '
         'menuNuevo
         '
@@ -311,4 +320,5 @@ Partial Class Proveedores_COMPRAS_LIST
     Friend WithEvents VerResumenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents tfac As System.Windows.Forms.TextBox
+    Friend WithEvents boton_Resumen_diario As System.Windows.Forms.ToolStripButton
 End Class

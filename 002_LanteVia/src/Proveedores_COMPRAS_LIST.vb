@@ -305,7 +305,7 @@ Public Class Proveedores_COMPRAS_LIST
 
     End Sub
 
-    Private Sub boton_Resumen_diario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub boton_Resumen_diario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boton_Resumen_diario.Click
         Dim ffecha As DateTime
         Dim frm As New Proveedores_Resumen_Diario
 

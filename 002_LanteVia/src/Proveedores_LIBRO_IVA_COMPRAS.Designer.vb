@@ -26,6 +26,7 @@ Partial Class Proveedores_LIBRO_IVA_COMPRAS
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Proveedores_LIBRO_IVA_COMPRAS))
         Me.ToolStrip = New System.Windows.Forms.ToolStrip()
         Me.menuNuevo = New System.Windows.Forms.ToolStripButton()
+        Me.boton_Resumen_diario = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.menuImprimirListadoIVA = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -65,12 +66,20 @@ Partial Class Proveedores_LIBRO_IVA_COMPRAS
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuNuevo, Me.ToolStripSeparator7, Me.menuImprimirListadoIVA, Me.ToolStripSeparator1, Me.ToolStripButton2, Me.ToolStripSeparator2, Me.menuExportar, Me.ToolStripSeparator4, Me.menuSalir, Me.ToolStripButton1})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuNuevo, Me.ToolStripSeparator7, Me.menuImprimirListadoIVA, Me.ToolStripSeparator1, Me.ToolStripButton2, Me.ToolStripSeparator2, Me.menuExportar, Me.ToolStripSeparator4, Me.menuSalir, Me.ToolStripButton1, Me.boton_Resumen_diario})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
         Me.ToolStrip.Size = New System.Drawing.Size(1122, 25)
         Me.ToolStrip.TabIndex = 15
         Me.ToolStrip.Text = "ToolStrip"
+        '
+        'boton_Resumen_diario
+        '
+        Me.boton_Resumen_diario.Image = My.Resources.Resources.pedido_prov
+        Me.boton_Resumen_diario.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.boton_Resumen_diario.Name = "boton_Resumen_diario"
+        Me.boton_Resumen_diario.Size = New System.Drawing.Size(170, 22)
+        Me.boton_Resumen_diario.Text = "Resumen Diario de Pedidos"
         '
         'menuNuevo
         '
@@ -410,4 +419,5 @@ Partial Class Proveedores_LIBRO_IVA_COMPRAS
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents cfecha As ComboBox
+    Friend WithEvents boton_Resumen_diario As System.Windows.Forms.ToolStripButton
 End Class

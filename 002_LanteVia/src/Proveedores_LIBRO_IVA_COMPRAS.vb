@@ -303,7 +303,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
 
     End Sub
 
-    Private Sub boton_Resumen_diario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub boton_Resumen_diario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boton_Resumen_diario.Click
 
         Dim variable1 As Date = Now
         Dim pantalla1 As New Proveedores_Resumen_Diario
