@@ -93,9 +93,9 @@ Partial Class Proveedores_COMPRAS_IMP
         'lcaja
         '
         Me.lcaja.Font = New System.Drawing.Font("Arial", 6.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lcaja.Location = New System.Drawing.Point(100, 248)
+        Me.lcaja.Location = New System.Drawing.Point(12, 246)
         Me.lcaja.Name = "lcaja"
-        Me.lcaja.Size = New System.Drawing.Size(368, 23)
+        Me.lcaja.Size = New System.Drawing.Size(456, 26)
         Me.lcaja.TabIndex = 16
         Me.lcaja.Text = "La suma de los importes debe coincidir con el total de la factura. Se guardan al guardar la compra"
         Me.lcaja.TextAlign = System.Drawing.ContentAlignment.BottomRight

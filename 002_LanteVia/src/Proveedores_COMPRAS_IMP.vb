@@ -15,7 +15,7 @@ Public Class Proveedores_COMPRAS_IMP
         ' KeyPreview is on, so Enter in any box moves to the next one.
         If e.KeyChar = Chr(13) Then
             e.Handled = True
-            SendKeys.Send("{TAB}")
+            Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
         End If
     End Sub
 

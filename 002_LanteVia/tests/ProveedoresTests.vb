@@ -57,6 +57,7 @@ Public Class ProveedoresTests
                  End Sub))
                  ResponderMensaje()
                  compra.bDatosAdicionales.PerformClick()
+                 LanteVia.My.MyProject.Forms.Proveedores_COMPRAS_IMP.Dispose()
                  Assert.Contains("no coincide", Mensajes(0))
 
                  ResponderMensaje(DialogResult.Yes)
