@@ -1,6 +1,6 @@
 #!/bin/bash
 # Prepares this machine to run LanteVia: MariaDB with the program's database, the ODBC DSN and the
-# DSN values the program reads from Mono's registry. Run as root; running it again changes nothing.
+# DSN values the program reads from Mono's registry, and the stand-ins for its remote services. Run as root; running it again changes nothing.
 # It installs no packages (see README.md for the apt packages). Each part is one step below; add
 # further steps (printers, mail, web stand-in...) as functions and call them at the end.
 set -e
@@ -11,6 +11,11 @@ DB=sccplat_demo
 DB_USER=sccplat
 DB_PASS=sccplat
 DB_SERVER=localhost
+REMOTE_DB=scc_remoto
+WEB_PORT=8086
+WEB_DIR=/var/lib/lantevia/web
+MAIL_PORT=2525
+MAIL_DIR=/var/lib/lantevia/correo
 
 sql() { mysql --protocol=socket -uroot "$@"; }
 
@@ -76,7 +81,44 @@ start_printers() {
     lpoptions -d PDF >/dev/null
 }
 
+# listening PORT: true when something accepts connections on 127.0.0.1:PORT.
+listening() { (exec 3<>/dev/tcp/127.0.0.1/"$1") 2>/dev/null; }
+
+# start_service NAME PORT COMMAND...: runs the command in the background (pid in /run/lantevia-NAME.pid,
+# output in /var/log/lantevia-NAME.log) unless something already listens on the port, then waits for it.
+start_service() {
+    local name=$1 port=$2; shift 2
+    listening "$port" && return
+    setsid "$@" >>"/var/log/lantevia-$name.log" 2>&1 < /dev/null &
+    echo $! > "/run/lantevia-$name.pid"
+    for _ in $(seq 50); do listening "$port" && return; sleep 0.2; done
+    echo "lantevia-$name did not start: /var/log/lantevia-$name.log" >&2; exit 1
+}
+
+# Web platform stand-in (stubs/WebPlatform/server.py) on 127.0.0.1:$WEB_PORT, with the user, password
+# and hash of the seeded conf_remoto; what it is sent is kept in $WEB_DIR (datos.json, imagenes/).
+start_web_platform() {
+    mkdir -p "$WEB_DIR"
+    start_service web "$WEB_PORT" /usr/bin/python3 stubs/WebPlatform/server.py --puerto "$WEB_PORT" \
+        --datos "$WEB_DIR" --usuario "$DB_USER" --clave "$DB_PASS" --hash "$REMOTE_DB"
+}
+
+# Mail: an SMTP sink (Debian python3-aiosmtpd) on 127.0.0.1:$MAIL_PORT, where the seeded
+# conf_remoto tmail_* point. Each message, attachments included, is a file in $MAIL_DIR/new (a
+# Maildir, made by the sink itself).
+start_mail_sink() {
+    mkdir -p "$(dirname "$MAIL_DIR")"
+    start_service correo "$MAIL_PORT" /usr/bin/python3 -m aiosmtpd -n -l "127.0.0.1:$MAIL_PORT" \
+        -c aiosmtpd.handlers.Mailbox "$MAIL_DIR"
+}
+
 start_mariadb
 create_database "$DB" 002_LanteVia/db/schema.sql
 write_dsn "$DSN" "$DB"
 start_printers
+# Remote databases (DSN sccprof): a second database on this MariaDB, and scc_obsabex beside it.
+create_database "$REMOTE_DB" 002_LanteVia/db/remoto.sql
+sql -e "GRANT ALL ON scc_obsabex.* TO '$DB_USER'@'localhost'"
+write_dsn sccprof "$REMOTE_DB"
+start_web_platform
+start_mail_sink

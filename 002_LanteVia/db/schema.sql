@@ -48,6 +48,7 @@ CREATE TABLE conf_com (
   com_host_pas varchar(50) DEFAULT '',
   com_host_sinc varchar(2) DEFAULT 'NO',
   com_emp_cod varchar(20) DEFAULT '',
+  com_host_db varchar(50) NOT NULL DEFAULT '',
   PRIMARY KEY (com_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
@@ -257,6 +258,7 @@ CREATE TABLE productos (
   fecha_alta datetime DEFAULT NULL,
   fecha_ult_mov datetime DEFAULT NULL,
   es_produccion int(11) NOT NULL DEFAULT 0,
+  fecha_ult_act datetime NOT NULL DEFAULT '2000-01-01',
   PRIMARY KEY (prod_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
@@ -584,10 +586,44 @@ CREATE TABLE tmp_tmp (
   PRIMARY KEY (exec_proc)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
+-- Created here with its seeded row, not by CREO_TABLA_CONFIGURACION_REMOTA, so productos.fecha_ult_act
+-- (that step's other work) is above; conf_tiempo, conf_host_act and tmail_* are here too, so their
+-- steps keep the seed. The upgrade pass adds conf_puerto, ent_id and fec_ult_act_img. The web
+-- platform, the cloud copy (database conf_hash on the host conf_url: set conf_url to localhost for it)
+-- and the mail are the stand-ins setup.sh starts on this machine.
+CREATE TABLE conf_remoto (
+  conf_id int(10) unsigned NOT NULL AUTO_INCREMENT,
+  conf_hash varchar(500) DEFAULT NULL,
+  conf_uso varchar(50) DEFAULT NULL,
+  conf_user varchar(50) DEFAULT NULL,
+  conf_pass varchar(60) DEFAULT NULL,
+  conf_url varchar(500) DEFAULT NULL,
+  fec_ult_act datetime DEFAULT '2000-01-01',
+  conf_tiempo int(11) NOT NULL DEFAULT 0,
+  conf_host_act varchar(80) NOT NULL DEFAULT '',
+  tmail_host varchar(100) NOT NULL DEFAULT '',
+  tmail_from varchar(100) NOT NULL DEFAULT '',
+  tmail_pas varchar(100) NOT NULL DEFAULT '',
+  tmail_user varchar(30) NOT NULL DEFAULT '',
+  tmail_port varchar(4) NOT NULL DEFAULT '',
+  tmail_cc varchar(100) NOT NULL DEFAULT '',
+  tmail_cuerpo varchar(9000) NOT NULL DEFAULT '',
+  tmail_firma varchar(2500) NOT NULL DEFAULT '',
+  PRIMARY KEY (conf_id)
+) ENGINE=InnoDB DEFAULT CHARSET=latin1;
+
 -- Seed ------------------------------------------------------------------------------------------
 
-INSERT INTO conf_com (com_id, com_nombre, com_direccion, com_telefono, com_cuit)
-VALUES (1, 'Comercio Demo', 'Calle 123', '0000-0000', '20-00000000-0');
+INSERT INTO conf_com (com_id, com_nombre, com_direccion, com_telefono, com_cuit, com_host, com_host_usu,
+  com_host_pas, com_host_db)
+VALUES (1, 'Comercio Demo', 'Calle 123', '0000-0000', '20-00000000-0', 'localhost', 'sccplat', 'sccplat',
+  'scc_remoto');
+
+INSERT INTO conf_remoto (conf_id, conf_hash, conf_uso, conf_user, conf_pass, conf_url, conf_tiempo,
+  tmail_host, tmail_from, tmail_pas, tmail_user, tmail_port, tmail_cuerpo, tmail_firma)
+VALUES (1, 'scc_remoto', '', 'sccplat', 'sccplat', 'http://127.0.0.1:8086/', 1,
+  '127.0.0.1', 'ventas@comercio.example', 'ventas', 'ventas', '2525',
+  'Estimado/a @Cliente: le enviamos adjunto su @Tipo.', 'Comercio Demo');
 
 INSERT INTO perfiles (id, descrip) VALUES (1, 'Administrador'), (2, 'Encargado'), (3, 'Vendedor');
 

@@ -83,8 +83,8 @@ Partial Module LIBRERIAS
 
 
     ''' <summary>
-    ''' Loads company details for the logged-in ent_id. com_id, com_host, com_host_usu,
-    ''' com_host_pas, com_host_sinc and com_host_db are selected, but only com_host_db is stored.
+    ''' Loads company details for the logged-in ent_id, with the web shop's host, user, password and
+    ''' database (com_host*). com_id and com_host_sinc are selected but not stored.
     ''' </summary>
     Public Sub RecuperoConf_Comercial()
         Dim unConfHtml As String = "SELECT com_id, com_nombre,com_direccion, com_telefono,com_cuit,com_host, com_host_usu,com_host_pas,com_host_sinc,com_emp_cod,com_host_db,com_ib,com_iniact,text_presup,com_mail,enc_remito,com_iva from conf_com " _
@@ -100,6 +100,9 @@ Partial Module LIBRERIAS
             inicioCentral.com_telefono = Convert.ToString(registro1("com_telefono"))
             inicioCentral.com_cuit = Convert.ToString(registro1("com_cuit"))
             inicioCentral.com_empcodigo = Convert.ToString(registro1("com_emp_cod"))
+            inicioCentral.com_host = Convert.ToString(registro1("com_host"))
+            inicioCentral.com_host_usu = Convert.ToString(registro1("com_host_usu"))
+            inicioCentral.com_host_pas = Convert.ToString(registro1("com_host_pas"))
             inicioCentral.com_host_db = Convert.ToString(registro1("com_host_db"))
             inicioCentral.com_IB = Convert.ToString(registro1("com_ib"))
             inicioCentral.com_INIACT = Convert.ToString(registro1("com_iniact"))

@@ -314,7 +314,7 @@ Partial Public Class inicioCentral
     ''' </summary>
     Private Sub GeneroBackup()
         Dim BACKUP_PATH As String = "C:\Backups\", WORKING_DIR As String
-        WORKING_DIR = Application.StartupPath + "\"
+        WORKING_DIR = Application.StartupPath
 
         If Not Directory.Exists(BACKUP_PATH) = True Then
             Directory.CreateDirectory(BACKUP_PATH)
