@@ -32,14 +32,14 @@ Public Class Conexiones_ABM
 
 
         ' Columns are read by position, so the table's column order must match the grid's order:
-        ' id, name, server, db, user, password.
+        ' id, name, server, db, user, password (def, the seventh, has no column in the grid).
         Comando = New OdbcCommand(SQLz, class_ConexionODBC.CONN)
         registro = Comando.ExecuteReader
 
         grilla.Rows.Clear()
         While registro.Read = True
             grilla.Rows.Add(registro.GetString(0), registro.GetString(1), registro.GetString(2), _
-            registro.GetString(3), registro.GetString(4), registro.GetString(5), registro.GetString(6))
+            registro.GetString(3), registro.GetString(4), registro.GetString(5))
         End While
 
         registro.Close()

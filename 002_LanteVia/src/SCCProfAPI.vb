@@ -37,6 +37,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             CargoEventoLog("Error al verificar Estado", "Se produjo el siguiente error: " & ex.Message)
@@ -126,6 +127,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             ' Failure is not logged here. The exception message is returned to the caller as plain
@@ -203,6 +205,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             ' Inside a Catch, Err.Description holds the message of the caught exception.
@@ -287,6 +290,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             CargoEventoLog("Error al Atualizar Imagen de Portada", "Se produjo el siguiente error: " & Err.Description)
@@ -349,6 +353,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             Return ex.Message
@@ -396,6 +401,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             Return ex.Message
@@ -832,6 +838,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             CargoEventoLog("Error al verificar Estado", "Se produjo el siguiente error: " & Err.Description)
@@ -878,6 +885,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             Return ex.Message
@@ -925,6 +933,7 @@ Module SCCProfAPI
                     dataRet = dataRet + sLine
                 End If
             Loop
+            objReader.Close()
 
         Catch ex As Exception
             Return ex.Message
