@@ -76,7 +76,8 @@ Public Class Clientes_BUS
             vclie_desc = Convert.ToString(grilla.Item(1, grilla.CurrentRow.Index).Value)
             vseleccion = True
         End If
-        Me.Close()
+        ' The grid is still inside its own event: the window closes once that event has returned.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick

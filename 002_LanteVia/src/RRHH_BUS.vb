@@ -65,7 +65,8 @@ Public Class RRHH_BUS
             vleg_id = vid
             vleg_desc = Convert.ToString(grilla.Item(2, grilla.CurrentRow.Index).Value)
         End If
-        Me.Close()
+        ' The grid is still inside its own event: the window closes once that event has returned.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
