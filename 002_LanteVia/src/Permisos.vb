@@ -82,6 +82,7 @@ Module Permisos
             inicioCentral.subMenuImagenProd.Enabled = False
             inicioCentral.MenuModificacionMasivaProductos2.Enabled = False
             inicioCentral.menuControlManualStock.Enabled = False
+            inicioCentral.ControlManualDeStockConLectoraToolStripMenuItem.Enabled = False
             '##########################################################################################
 
             'CLIENTES
@@ -205,6 +206,7 @@ Module Permisos
             inicioCentral.subMenuImagenProd.Enabled = True
             inicioCentral.MenuModificacionMasivaProductos2.Enabled = False
             inicioCentral.menuControlManualStock.Enabled = False
+            inicioCentral.ControlManualDeStockConLectoraToolStripMenuItem.Enabled = False
             '##########################################################################################
 
             'CLIENTES
@@ -319,6 +321,7 @@ Module Permisos
             inicioCentral.subMenuImagenProd.Enabled = True
             inicioCentral.MenuModificacionMasivaProductos2.Enabled = True
             inicioCentral.menuControlManualStock.Enabled = True
+            inicioCentral.ControlManualDeStockConLectoraToolStripMenuItem.Enabled = True
             '##########################################################################################
 
             'CLIENTES

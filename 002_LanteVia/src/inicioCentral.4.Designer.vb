@@ -35,6 +35,7 @@ Partial Class inicioCentral
     Friend WithEvents InformeDeVentasConTarjetasDeCreditoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuModificacionMasivaProductos2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuControlManualStock As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ControlManualDeStockConLectoraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SucesosRemotosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents vTimer As System.Windows.Forms.Timer
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator

@@ -268,7 +268,7 @@ Partial Public Class inicioCentral
         End If
         Productos_STOCK_CONTROL_MANUAL.Show()
     End Sub
-    Private Sub ControlManualDeStockConLectoraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ControlManualDeStockConLectoraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ControlManualDeStockConLectoraToolStripMenuItem.Click
         Productos_STOCK_CONTROL_MANUAL_PISTOLA_CODIGO.Show()
     End Sub
     ''' <summary>

@@ -61,6 +61,7 @@ Partial Class inicioCentral
         Me.SeguimientoDeProductosPorCambioDePreciosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.subMenuImagenProd = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuControlManualStock = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ControlManualDeStockConLectoraToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
         Me.SubProductoListaPrecios = New System.Windows.Forms.ToolStripMenuItem()
         Me.SubProductosEtiquetas = New System.Windows.Forms.ToolStripMenuItem()
@@ -397,7 +398,7 @@ Partial Class inicioCentral
         '
         'ProductosMenu
         '
-        Me.ProductosMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SubProductoAlta, Me.SubProductoBuscar, Me.SubProductoModificacionMasiva, Me.MenuModificacionMasivaProductos2, Me.SubMenuEliminacionMasiva, Me.ToolStripSeparator11, Me.ImportacionDeProductosToolStripMenuItem, Me.ListadoDeProductosToolStripMenuItem, Me.menuExportarProductos_ML_WEB, Me.SeguimientoDeProductosPorCambioDePreciosToolStripMenuItem, Me.subMenuImagenProd, Me.menuControlManualStock, Me.ToolStripMenuItem2, Me.SubProductoListaPrecios, Me.SubProductosEtiquetas, Me.ToolStripSeparator17, Me.GeneracionDeEtiquetasToolStripMenuItem, Me.ToolStripMenuProduccion, Me.ProduccionDeProductosToolStripMenuItem})
+        Me.ProductosMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SubProductoAlta, Me.SubProductoBuscar, Me.SubProductoModificacionMasiva, Me.MenuModificacionMasivaProductos2, Me.SubMenuEliminacionMasiva, Me.ToolStripSeparator11, Me.ImportacionDeProductosToolStripMenuItem, Me.ListadoDeProductosToolStripMenuItem, Me.menuExportarProductos_ML_WEB, Me.SeguimientoDeProductosPorCambioDePreciosToolStripMenuItem, Me.subMenuImagenProd, Me.menuControlManualStock, Me.ControlManualDeStockConLectoraToolStripMenuItem, Me.ToolStripMenuItem2, Me.SubProductoListaPrecios, Me.SubProductosEtiquetas, Me.ToolStripSeparator17, Me.GeneracionDeEtiquetasToolStripMenuItem, Me.ToolStripMenuProduccion, Me.ProduccionDeProductosToolStripMenuItem})
         Me.ProductosMenu.Name = "ProductosMenu"
         resources.ApplyResources(Me.ProductosMenu, "ProductosMenu")
         '
@@ -499,6 +500,12 @@ Partial Class inicioCentral
         Me.menuControlManualStock.Image = My.Resources.Resources.marcas
         Me.menuControlManualStock.Name = "menuControlManualStock"
         resources.ApplyResources(Me.menuControlManualStock, "menuControlManualStock")
+        '
+        'ControlManualDeStockConLectoraToolStripMenuItem
+        '
+        Me.ControlManualDeStockConLectoraToolStripMenuItem.Image = My.Resources.Resources.marcas
+        Me.ControlManualDeStockConLectoraToolStripMenuItem.Name = "ControlManualDeStockConLectoraToolStripMenuItem"
+        Me.ControlManualDeStockConLectoraToolStripMenuItem.Text = "Control Manual de Stock con Lectora"
         '
         'ToolStripMenuItem2
         '
