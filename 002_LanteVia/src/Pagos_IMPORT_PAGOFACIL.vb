@@ -67,9 +67,12 @@ Public Class Pagos_IMPORT_PAGOFACIL
                 r("Secuencia") = linea.Substring(70, 4).Trim
                 r("CodigoBarras") = linea.Substring(74).Trim
                 r("Registro") = linea.TrimEnd
-                Dim cmd As New OdbcCommand("SELECT clie_id, clie_nombres FROM clientes WHERE clie_cod_pago_cod = ? OR clie_id = ? LIMIT 1", CONN)
-                cmd.Parameters.Add(New OdbcParameter("?", r("CodigoBarras")))
-                cmd.Parameters.Add(New OdbcParameter("?", Val(r("IdentClie"))))
+                ' Un codigo de barras o una identificacion vacios no buscan nada; si dan clientes distintos vale el codigo.
+                Dim barras As Object = If(r("CodigoBarras") = "", DBNull.Value, r("CodigoBarras"))
+                Dim cmd As New OdbcCommand("SELECT clie_id, clie_nombres FROM clientes WHERE clie_cod_pago_cod = ? OR clie_id = ? ORDER BY clie_cod_pago_cod = ? DESC LIMIT 1", CONN)
+                cmd.Parameters.Add(New OdbcParameter("?", barras))
+                cmd.Parameters.Add(New OdbcParameter("?", If(r("IdentClie") = "", -1, Val(r("IdentClie")))))
+                cmd.Parameters.Add(New OdbcParameter("?", barras))
                 Dim dr As OdbcDataReader = cmd.ExecuteReader()
                 If dr.Read Then
                     r("ClienteID") = dr("clie_id").ToString

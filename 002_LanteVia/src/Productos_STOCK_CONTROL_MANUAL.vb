@@ -96,6 +96,7 @@ Public Class Productos_STOCK_CONTROL_MANUAL
 
     Private Sub menuGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuGuardar.Click
         grilla.EndEdit()
+        Me.BindingContext(tabla).EndCurrentEdit()
         Dim contados() As DataRow = tabla.Select("Contado IS NOT NULL")
         If contados.Length = 0 Then
             MsgBox("Ingrese la cantidad contada de al menos un producto", MsgBoxStyle.Critical, vsistema_nombre)
