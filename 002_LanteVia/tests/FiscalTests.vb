@@ -1,0 +1,115 @@
+''' <summary>
+''' A sale invoiced on the fiscal printer through LIBRERIA_FACTURACION_GRAL (GENERACION_DE_FACTURA with
+''' sys_FormaFactura "IMPRESORA FISCAL", then CIERRE_Z), once per fiscal printer library: the invoice
+''' reaches the printer's journal with its items and total, the number the printer gave is stored in
+''' factura, and the Z closing reports that invoice.
+''' </summary>
+Public Class FiscalTests
+
+    ''' <summary>Lines the printer's journal gained while the action ran.</summary>
+    Private Shared Function Diario(ByVal impresora As String, ByVal accion As Action) As String()
+        Dim carpeta = Environment.GetEnvironmentVariable("LANTEVIA_FISCAL_DIR")
+        If String.IsNullOrEmpty(carpeta) Then carpeta = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "fiscal")
+        Dim archivo = IO.Path.Combine(carpeta, impresora & ".journal")
+        Dim antes = If(IO.File.Exists(archivo), IO.File.ReadAllLines(archivo).Length, 0)
+        accion()
+        Return IO.File.ReadAllLines(archivo).Skip(antes).ToArray()
+    End Function
+
+    ''' <summary>A saved sale of two products, 181.50 in all, loaded as the program loads it.</summary>
+    Private Shared Function Venta() As VENTAS_Class
+        If CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = 'FIS-YER'")) = 0 Then
+            Valor("INSERT INTO productos (prod_id, prod_descrip, prod_precio_manual, es_servicio, prod_pre1, prod_precos, iva_id, prov_id, rubro_id, marca_id, prod_habilitado, prod_stock_act, vps_id, fecha_alta, fecha_ult_mov) VALUES " &
+                  "('FIS-YER', 'Yerba fiscal', 'NO', 0, 121, 60, 1, 1, 1, 1, 'SI', 100, 1, NOW(), NOW()), ('FIS-AZU', 'Azucar fiscal', 'NO', 0, 30.25, 15, 1, 1, 1, 1, 'SI', 100, 1, NOW(), NOW())")
+        End If
+        Valor("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_iva, fact_items, iva21, fact_fpago, fact_estado, fact_tipo, fact_vendedor, devol_stock, fact_talonario) " &
+              "VALUES (1, NOW(), 181.5, 181.5, 31.5, 3, 181.5, 'EFECTIVO', 'Inicial', 'FACTURA B', 'admin', 'NO', 0)")
+        Dim fact = CInt(Valor("SELECT LAST_INSERT_ID()"))
+        Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape, clie_iva, clie_transport) VALUES (?, 0, 'Consumidor Final', 'Consumidor Final', '')", fact)
+        Dim v As New VENTAS_Class
+        v.buscarUnaVenta(fact)
+        Return v
+    End Function
+
+    Private Shared Function Grilla() As DataGridView
+        Dim g As New DataGridView With {.AllowUserToAddRows = False}
+        For Each c In {"Codigo", "Producto", "Cant", "PUnit"}
+            g.Columns.Add(c, c)
+        Next
+        g.Rows.Add("FIS-YER", "Yerba fiscal", 1, 121)
+        g.Rows.Add("FIS-AZU", "Azucar fiscal", 2, 30.25)
+        Return g
+    End Function
+
+    ''' <summary>Runs the action with sys_imp_fis naming the fiscal printer the invoices go to.</summary>
+    Private Shared Sub ConImpresoraFiscal(ByVal sys_imp_fis As String, ByVal accion As Action)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim forma = Central.sys_FormaFactura, fiscal = Central.sys_imp_fis
+                 Try
+                     Central.sys_FormaFactura = "IMPRESORA FISCAL"
+                     Central.sys_imp_fis = sys_imp_fis
+                     Central.sys_imp_port = 1
+                     Central.com_INIACT = "01/01/2020" : Central.com_IB = "901-123456-7"
+                     Central.vWSDL_PTO_VTA = "0001" : Central.vWSDL_CONCEPTO = "Productos"
+                     accion()
+                 Finally
+                     Central.sys_FormaFactura = forma
+                     Central.sys_imp_fis = fiscal
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>Invoices a FACTURA B and closes the day on the printer sys_imp_fis names.</summary>
+    Private Shared Sub FacturaYCierreZ(ByVal sys_imp_fis As String, ByVal diarioImpresora As String, ByVal mensajesZ As Integer)
+        ConImpresoraFiscal(sys_imp_fis,
+            Sub()
+                Dim v = Venta()
+                ' A closing first, so the one after the invoice reports that invoice alone.
+                For i = 1 To mensajesZ * 2
+                    ResponderMensaje()
+                Next
+                CIERRE_Z()
+
+                Dim factura = Diario(diarioImpresora, Sub() GENERACION_DE_FACTURA("FACTURA B", v, Grilla(), Now, "", "0001"))
+                Assert.Contains(factura, Function(l) l.Contains("ITEM Yerba fiscal") And l.Contains("1.00 x 121.00"))
+                Assert.Contains(factura, Function(l) l.Contains("ITEM Azucar fiscal") And l.Contains("2.00 x 30.25"))
+                Dim cierre = factura.Last(Function(l) l.Contains("CIERRA Nro "))
+                Assert.Contains("| total 181.50 | IVA 31.50", cierre)
+                Dim numero = cierre.Split({"CIERRA Nro "}, StringSplitOptions.None)(1).Split(" "c)(0)
+                Assert.Equal(numero, CStr(Valor("SELECT fiscal_numero FROM factura WHERE fact_id = ?", v.factura_numero)))
+                Assert.Equal(181.5, CDbl(Valor("SELECT fiscal_total FROM factura WHERE fact_id = ?", v.factura_numero)))
+
+                Dim z = Diario(diarioImpresora, Sub() CIERRE_Z())
+                Assert.Contains(z, Function(l) l.Contains("CIERRE Z Nro") And l.Contains("DF_Total 181.50"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Hasar_primera_generacion()
+        FacturaYCierreZ("MODELO_P320", "hasar", 0)
+    End Sub
+
+    <Fact>
+    Public Sub Hasar_segunda_generacion()
+        FacturaYCierreZ("HASAR 1000F", "hasar2g", 1)
+    End Sub
+
+    <Fact>
+    Public Sub Sam4s()
+        FacturaYCierreZ("SAM4S", "sam4s", 1)
+    End Sub
+
+    ''' <summary>The 2nd generation Hasar gets a sale's discount as a discount, not as a surcharge.</summary>
+    <Fact>
+    Public Sub Hasar_segunda_generacion_resta_el_descuento()
+        ConImpresoraFiscal("HASAR 1000F",
+            Sub()
+                Dim v = Venta()
+                v.descuentos_porc = "10"
+                Dim factura = Diario("hasar2g", Sub() GENERACION_DE_FACTURA("FACTURA B", v, Grilla(), Now, "", "0001"))
+                Assert.Contains(factura, Function(l) l.Contains("AJUSTE Descuento") And l.EndsWith("| -18.15"))
+                Assert.Contains("| total 163.35", factura.Last(Function(l) l.Contains("CIERRA Nro ")))
+            End Sub)
+    End Sub
+End Class
