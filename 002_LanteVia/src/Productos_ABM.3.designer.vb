@@ -32,6 +32,7 @@ Partial Class Productos_ABM
     Friend WithEvents Label30 As System.Windows.Forms.Label
     Friend WithEvents crub3 As System.Windows.Forms.ComboBox
     Friend WithEvents bEnviarWeb As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bVerRemoto As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents lmoneda As System.Windows.Forms.Label
     Friend WithEvents cmoneda As System.Windows.Forms.ComboBox

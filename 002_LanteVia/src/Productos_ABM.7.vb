@@ -200,7 +200,7 @@ Partial Public Class Productos_ABM
 
 #End Region
 
-    Private Sub bVerRemoto_Click(sender As Object, e As EventArgs)
+    Private Sub bVerRemoto_Click(sender As Object, e As EventArgs) Handles bVerRemoto.Click
 
         ' The remote view does nothing when com_sincroniza is 0.
         If inicioCentral.com_sincroniza = 0 Then

@@ -28,6 +28,7 @@ Partial Class Productos_ABM
         Me.menuCambiarCodigo = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
         Me.bEnviarWeb = New System.Windows.Forms.ToolStripButton()
+        Me.bVerRemoto = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
         Me.bClonarProducto = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
@@ -302,7 +303,7 @@ Partial Class Productos_ABM
         '
         'ToolStrip
         '
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mrefresh, Me.ToolStripSeparator4, Me.menuNuevo, Me.ToolStripSeparator7, Me.menuGuardar, Me.ToolStripSeparator5, Me.menuEliminar, Me.ToolStripSeparator3, Me.menuSalir, Me.bEnviarEtiquetas, Me.ToolStripSeparator12, Me.menuCambiarCodigo, Me.ToolStripSeparator11, Me.bEnviarWeb, Me.ToolStripSeparator8, Me.bClonarProducto})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mrefresh, Me.ToolStripSeparator4, Me.menuNuevo, Me.ToolStripSeparator7, Me.menuGuardar, Me.ToolStripSeparator5, Me.menuEliminar, Me.ToolStripSeparator3, Me.menuSalir, Me.bEnviarEtiquetas, Me.ToolStripSeparator12, Me.menuCambiarCodigo, Me.ToolStripSeparator11, Me.bEnviarWeb, Me.bVerRemoto, Me.ToolStripSeparator8, Me.bClonarProducto})
         resources.ApplyResources(Me.ToolStrip, "ToolStrip")
         Me.ToolStrip.Name = "ToolStrip"
         '
@@ -388,6 +389,12 @@ Partial Class Productos_ABM
         Me.bEnviarWeb.Image = My.Resources.Resources.website
         resources.ApplyResources(Me.bEnviarWeb, "bEnviarWeb")
         Me.bEnviarWeb.Name = "bEnviarWeb"
+        '
+        'bVerRemoto
+        '
+        Me.bVerRemoto.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.bVerRemoto.Name = "bVerRemoto"
+        Me.bVerRemoto.Text = "Ver en la Web"
         '
         'ToolStripSeparator8
         '

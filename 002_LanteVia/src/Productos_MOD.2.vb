@@ -85,6 +85,7 @@ Partial Public Class Productos_MOD
 
             mSQL = "SELECT prod_id as Codigo, prod_descrip as Descripcion, costo_prov as CostoPro,tp1 as F1,tp2 as F2,tp3 as F3, costo_flete as Flete,prod_precos as Costo ,prod_pre1 as Precio, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre4 as Precio4, prod_pre5 as Precio5, prod_rent1 as Rent1, prod_rent2 as Rent2, prod_rent3 as Rent3, prod_rent4 as Rent4 , prod_rent5 as Rent5, prod_stock_act as Stock, prov_razsoc as Proveedor, vps_id, gestion_cos_subprod FROM view_productos " & Condiciones() & " ORDER BY prod_descrip"
             Dim da As New Odbc.OdbcDataAdapter(mSQL, class_ConexionODBC.CONN_STRING)
+            If vCompra <> "" Then da.SelectCommand.Parameters.AddWithValue("?", tbusqueda.Text)
 
             Dim dt As New DataTable
             da.Fill(dt)

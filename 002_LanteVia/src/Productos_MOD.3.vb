@@ -33,6 +33,7 @@ Partial Public Class Productos_MOD
         ' when empty.
         Consult += " and ((prod_descrip like '%" & tbus.Text.Replace("'", "''") & "%' ) AND (prod_id like '%" & tcod.Text.Replace("'", "''") & "%' )  " _
         + "AND (marca like '%" & cmar.Text.Replace("'", "''") & "%' ) AND (rubro like '%" & crub.Text.Replace("'", "''") & "%' )  ) "
+        If vCompra <> "" Then Consult += " AND prod_id IN (" & vCompra & ") "
         Condiciones = Consult
     End Function
 

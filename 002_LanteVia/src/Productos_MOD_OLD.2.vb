@@ -71,6 +71,7 @@ Partial Public Class Productos_MOD_OLD
             Me.Cursor = Cursors.WaitCursor
             Dim SQLc As String = "SELECT prod_id as Codigo, prod_descrip as Descripcion, prod_precos as Costo ,prod_pre1 as Precio, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre4 as Precio4, prod_pre5 as Precio5, prod_rent1 as Rent1, prod_rent2 as Rent2, prod_rent3 as Rent3, prod_rent4 as Rent4 , prod_rent5 as Rent5, prod_stock_act as Stock, prov_razsoc as Proveedor, prod_cod_alternativo FROM view_productos " & Condiciones() & " ORDER BY prod_descrip"
             Dim da As New OdbcDataAdapter(SQLc, class_ConexionODBC.CONN_STRING)
+            If vCompra <> "" Then da.SelectCommand.Parameters.AddWithValue("?", tbusqueda.Text)
             Dim dt As New DataTable
             da.Fill(dt)
             Me.grilla.DataSource = dt 'LLENO GRILLA PRINCIPAL
@@ -121,6 +122,7 @@ Partial Public Class Productos_MOD_OLD
         ' value but still drops rows where that column is NULL.
         condi += " and ((prod_descrip like '%" & tbus.Text.Replace("'", "''") & "%' ) AND (prod_id like '%" & tcod.Text.Replace("'", "''") & "%' )  AND (marca like '%" & cmar.Text.Replace("'", "''") & "%' ) AND (rubro like '%" & crub.Text.Replace("'", "''") & "%' )  ) "
 
+        If vCompra <> "" Then condi += " AND prod_id IN (" & vCompra & ") "
         Return condi
     End Function
 End Class

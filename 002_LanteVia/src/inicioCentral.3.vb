@@ -18,6 +18,12 @@ ByVal sender As System.Object, ByVal e As System.EventArgs) _
 Handles StatusBarToolStripMenuItem.Click
         StatusStrip.Visible = StatusBarToolStripMenuItem.Checked
     End Sub
+    ''' <summary>The toolbar is the three buttons at the right of the menu (products module only with sys_precios, as in Permisos).</summary>
+    Private Sub ToolBarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBarToolStripMenuItem.Click
+        menuAlerta.Visible = ToolBarToolStripMenuItem.Checked
+        menuAlertaCTA.Visible = ToolBarToolStripMenuItem.Checked
+        menuMODULO_PRODUCTOS.Visible = ToolBarToolStripMenuItem.Checked And sys_precios = 1
+    End Sub
     Private Sub CascadeToolStripMenuItem_Click( _
     ByVal sender As System.Object, ByVal e As System.EventArgs)
         LayoutMdi(MdiLayout.Cascade)

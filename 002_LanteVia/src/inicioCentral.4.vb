@@ -380,7 +380,7 @@ Partial Public Class inicioCentral
     ''' Writes the price list as a CSV into the same C:\Backups folder as the database dumps, then
     ''' calls ActualizoListPre. It runs from BackgroundWorker_LP, off the UI thread.
     ''' </summary>
-    Private Sub DescargarListaDePrecios()
+    Friend Sub DescargarListaDePrecios()
         Dim BACKUP_PATH As String = "C:\Backups\", WORKING_DIR As String
         WORKING_DIR = Application.StartupPath + "\"
 
