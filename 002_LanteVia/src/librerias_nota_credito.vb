@@ -4,8 +4,8 @@ Module LIBRERIAS_NOTA_CREDITO
   ''' <summary>
   ''' Copies the invoice into the credit-note tables under the same fact_id, adds a current-account
   ''' movement for account sales, and commits. It returns stock afterwards, outside the transaction,
-  ''' then logs. Errors are shown in a message box and not rethrown, so the caller cannot tell a
-  ''' failed save.
+  ''' then logs. Errors are shown in a message box and not rethrown; it returns True once the
+  ''' credit note is committed.
   ''' </summary>
   Function Guardo_Nota_de_Credito(ByVal vFactID As Double, ByVal vTotalNC As Double, ByVal vTotalIvaNC As Double, ByVal vNumeroFiscal As Double, ByVal vNCTipo As String, ByVal unaGrilla As DataGridView, ByVal vCAE As String, ByVal vCaeVenc As String, ByVal vCodigoAfip As String, ByVal unaVenta As VENTAS_Class, ByVal unPuntoVenta As String, ByVal vRemitoVinculante As Double, ByVal vFecha As Date) As Boolean
 
