@@ -497,9 +497,9 @@ Partial Public Class Clientes_ABM
             If cmovim.Text = "TODOS" Then
                 vcondicion = ""
             ElseIf cmovim.Text = "SALDOS A FAVOR" Then
-                vcondicion = " AND fact_id=0 "
+                vcondicion = " AND c1.fact_id=0 "
             Else
-                vcondicion = " AND operacion = '" & cmovim.Text & "'  "
+                vcondicion = " AND c1.operacion = '" & cmovim.Text & "'  "
             End If
 
             ' Running balance by self-join: each row sums every movement of the customer with an
@@ -509,7 +509,7 @@ Partial Public Class Clientes_ABM
             Dim query As String = "SELECT c1.ID, c1.Fecha, c1.Operacion, c1.Monto," + _
                                "round(Sum(IF(c2.operacion = 'DEUDA', c2.Monto*-1, c2.Monto)),2)as Acumulado ,c1.fact_id as Remito, c1.autoriza" + _
                                " from cuenta_corriente c1" + _
-                               " inner join cuenta_corriente c2 on (c1.id >= c2.id) where c1.cliente_id = ? and c2.cliente_id = ? Group By " + _
+                               " inner join cuenta_corriente c2 on (c1.id >= c2.id) where c1.cliente_id = ? and c2.cliente_id = ? " + vcondicion + " Group By " + _
                                " c1.id, c1.operacion,  c1.monto , fecha order by c1.fecha ; "
 
             ' The adapter opens its own connection from CONN_STRING, not CONN, so it does not

@@ -7,6 +7,10 @@ Public Class Clientes_PAGO_CTA_CTE_DET
     Dim AdaptadorDeDatos As New SqlDataAdapter()
     Public vCliente As String
     Public vClieID As Double
+    ''' <summary>
+    ''' The row chosen with "Seleccionar Remito" or a double click; Nothing when the window closes without one.
+    ''' </summary>
+    Public vRemito As DataRowView
 
     Private Sub FACTURA_COMPACTACION_DET_CLIE_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = ChrW(Keys.Escape) Then
@@ -127,6 +131,12 @@ Public Class Clientes_PAGO_CTA_CTE_DET
     End Sub
 
     Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click
+        Me.Close()
+    End Sub
+
+    Private Sub AgregarRemitoACompactacionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AgregarRemitoACompactacionToolStripMenuItem.Click, grilla.DoubleClick
+        If grilla.Rows.Count = 0 Then Exit Sub
+        vRemito = grilla.CurrentRow.DataBoundItem
         Me.Close()
     End Sub
 
