@@ -67,8 +67,8 @@ Partial Public Class Clientes_ABM
 
     Private Sub MenuPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPDF.Click
         If Not IsNumeric(tcod.Text) Then Exit Sub
-        Dim ruta As String = RutaDeArhivo_Exportado("PDF")
-        If ruta <> "" Then Configuracion_IMPRESION.Impresion_CLIENTE_FICHA(tcod.Text, ruta)
+        Dim dialogo As New SaveFileDialog With {.Title = "Guardar Archivo PDF", .DefaultExt = "PDF", .Filter = "Archivos de (*.PDF)|*.PDF", .FileName = "Ficha_" & tcod.Text}
+        If dialogo.ShowDialog() = DialogResult.OK Then Configuracion_IMPRESION.Impresion_CLIENTE_FICHA(tcod.Text, dialogo.FileName)
     End Sub
 
     '   -----------------   CONTACTOS TELEFONICOS    ------------------
@@ -78,7 +78,6 @@ Partial Public Class Clientes_ABM
         Dim dt As New DataTable
         da.Fill(dt)
         grilla_contacto.DataSource = dt
-        grilla_contacto.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         lreg_3.Text = "Cantidad de Registros: " & grilla_contacto.RowCount.ToString
     End Sub
 
@@ -121,14 +120,13 @@ Partial Public Class Clientes_ABM
         Dim dt As New DataTable
         da.Fill(dt)
         grilla_compras.DataSource = dt
-        grilla_compras.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         lreg_4.Text = "Cantidad de Registros: " & grilla_compras.RowCount.ToString
     End Sub
 
     Private Sub MenuHistoricoCompra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHistoricoCompra.Click
         If grilla_hist_com.Rows.Count = 0 Then Exit Sub
         Ventas_GESTION.Show()
-        Ventas_GESTION.tipobus.Text = "Remito"
+        Ventas_GESTION.tipobus.Text = "INT"
         Ventas_GESTION.SeleccionoVentaRemotamente(grilla_hist_com.Item(0, grilla_hist_com.CurrentRow.Index).Value)
     End Sub
 
