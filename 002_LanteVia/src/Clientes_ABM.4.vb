@@ -24,12 +24,12 @@ Partial Public Class Clientes_ABM
     End Function
 
     ''' <summary>
-    ''' Los CUIT con guiones o sin ellos: 11 digitos cuya suma con los pesos 5,4,3,2,7,6,5,4,3,2,1 es
-    ''' multiplo de 11.
+    ''' A CUIT, with or without dashes, is 11 digits whose sum with the weights 5,4,3,2,7,6,5,4,3,2,1 is
+    ''' a multiple of 11 (as the copies in VENTAS_ABM and CHEQUES_ABM check it).
     ''' </summary>
     Private Function mkf_validacuit(ByVal mk_p_nro As String) As Boolean
         mk_p_nro = mk_p_nro.Replace("-", "")
-        If Not IsNumeric(mk_p_nro) Or mk_p_nro.Length <> 11 Then Return False
+        If Not mk_p_nro Like "###########" Then Return False
         Dim pesos() As Integer = {5, 4, 3, 2, 7, 6, 5, 4, 3, 2, 1}
         Dim suma As Integer = 0
         For i As Integer = 0 To 10
