@@ -99,6 +99,7 @@ Public Class Pagos_IMPORT_PAGOFACIL
             grilla.Columns(col).Visible = False
         Next
         grilla.Columns("Importe").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        grilla.Columns("Importe").DefaultCellStyle.Format = "N2"
         grilla.AutoResizeColumns()
         For Each fila As DataGridViewRow In grilla.Rows
             If CStr(fila.Cells("Estado").Value) <> "A IMPORTAR" Then fila.DefaultCellStyle.BackColor = Color.Salmon

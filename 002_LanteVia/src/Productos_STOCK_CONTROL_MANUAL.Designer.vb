@@ -110,7 +110,7 @@ Partial Class Productos_STOCK_CONTROL_MANUAL
         '
         Me.Label2.Location = New System.Drawing.Point(5, 24)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(65, 16)
+        Me.Label2.Size = New System.Drawing.Size(75, 16)
         Me.Label2.Text = "Deposito"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -118,24 +118,24 @@ Partial Class Productos_STOCK_CONTROL_MANUAL
         '
         Me.cvps.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cvps.FormattingEnabled = True
-        Me.cvps.Location = New System.Drawing.Point(75, 20)
+        Me.cvps.Location = New System.Drawing.Point(85, 20)
         Me.cvps.Name = "cvps"
-        Me.cvps.Size = New System.Drawing.Size(170, 24)
+        Me.cvps.Size = New System.Drawing.Size(160, 24)
         Me.cvps.TabIndex = 1
         '
         'Label3
         '
         Me.Label3.Location = New System.Drawing.Point(250, 24)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(70, 16)
+        Me.Label3.Size = New System.Drawing.Size(75, 16)
         Me.Label3.Text = "Producto"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'tbus
         '
-        Me.tbus.Location = New System.Drawing.Point(325, 21)
+        Me.tbus.Location = New System.Drawing.Point(330, 21)
         Me.tbus.Name = "tbus"
-        Me.tbus.Size = New System.Drawing.Size(180, 22)
+        Me.tbus.Size = New System.Drawing.Size(175, 22)
         Me.tbus.TabIndex = 2
         '
         'bBuscar

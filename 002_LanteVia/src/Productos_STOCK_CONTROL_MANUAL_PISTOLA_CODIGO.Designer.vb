@@ -14,7 +14,7 @@ Partial Class Productos_STOCK_CONTROL_MANUAL_PISTOLA_CODIGO
         '
         Me.Label4.Location = New System.Drawing.Point(600, 24)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(95, 16)
+        Me.Label4.Size = New System.Drawing.Size(105, 16)
         Me.Label4.Text = "Codigo Leido"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '

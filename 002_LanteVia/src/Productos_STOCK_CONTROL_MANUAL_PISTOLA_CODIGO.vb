@@ -6,6 +6,9 @@
 Public Class Productos_STOCK_CONTROL_MANUAL_PISTOLA_CODIGO
 
     Private Sub Productos_STOCK_CONTROL_MANUAL_PISTOLA_CODIGO_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' A la derecha de Agregar, que la escala de la fuente del formulario base pudo haber corrido.
+        Label4.Location = New Point(bBuscar.Right + 6, Label3.Top)
+        tcodigo.Location = New Point(Label4.Right + 4, tbus.Top)
         tcodigo.Focus()
     End Sub
 
@@ -22,6 +25,6 @@ Public Class Productos_STOCK_CONTROL_MANUAL_PISTOLA_CODIGO
         End If
         Dim fila As DataRow = tabla.Rows.Find(New Object() {leido.Rows(0)(0), leido.Rows(0)(4)})
         fila("Contado") = IIf(IsDBNull(fila("Contado")), 0, fila("Contado")) + 1
-        grilla.CurrentCell = grilla.Rows(tabla.Rows.IndexOf(fila)).Cells("Contado")
+        grilla.CurrentCell = grilla.Rows(tabla.Rows.IndexOf(fila)).Cells("Codigo")
     End Sub
 End Class

@@ -26,6 +26,7 @@ Public Class ProductosFormsTests
             Valor("DELETE FROM " & t & " WHERE prod_id LIKE ?", Prefijo & "%")
         Next
         Valor("DELETE FROM control_stock_man_det WHERE prod_id LIKE ?", Prefijo & "%")
+        Valor("DELETE FROM control_stock_man WHERE control_id NOT IN (SELECT control_id FROM control_stock_man_det)")
     End Sub
 
     Private Shared Function Stock(ByVal cod As String) As Double
