@@ -76,7 +76,17 @@ start_printers() {
     lpoptions -d PDF >/dev/null
 }
 
+# The test certificate and key of this machine for the electronic invoicing stand-ins (stubs/Afip), in
+# the folder where those stand-ins keep their tickets and ledger; the seeded conf_afip points at them.
+make_afip_certificate() {
+    local dir=/var/lib/lantevia/afip
+    mkdir -p "$dir"
+    [ -f "$dir/prueba.key" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=lantevia prueba" \
+        -keyout "$dir/prueba.key" -out "$dir/prueba.crt" 2>/dev/null
+}
+
 start_mariadb
 create_database "$DB" 002_LanteVia/db/schema.sql
 write_dsn "$DSN" "$DB"
 start_printers
+make_afip_certificate

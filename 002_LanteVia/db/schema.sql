@@ -48,7 +48,21 @@ CREATE TABLE conf_com (
   com_host_pas varchar(50) DEFAULT '',
   com_host_sinc varchar(2) DEFAULT 'NO',
   com_emp_cod varchar(20) DEFAULT '',
+  afip_mod_hab varchar(60) DEFAULT NULL,
+  com_ib varchar(20) DEFAULT NULL,
+  com_iniact varchar(50) DEFAULT NULL,
   PRIMARY KEY (com_id)
+) ENGINE=InnoDB DEFAULT CHARSET=latin1;
+
+-- conf_afip and the three conf_com columns above are what the upgrade's AGREGO_TABLA_CONF_AFIP makes;
+-- they are here so the seed can point conf_afip at the test certificate and key setup.sh makes.
+CREATE TABLE conf_afip (
+  afip_id int(10) unsigned NOT NULL AUTO_INCREMENT,
+  afip_wsaa varchar(300) NOT NULL DEFAULT '',
+  afip_wsfe varchar(300) NOT NULL DEFAULT '',
+  afip_wspfd varchar(300) NOT NULL DEFAULT '',
+  afip_wspas varchar(200) NOT NULL DEFAULT '',
+  PRIMARY KEY (afip_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE conf_sistema (
@@ -588,6 +602,9 @@ CREATE TABLE tmp_tmp (
 
 INSERT INTO conf_com (com_id, com_nombre, com_direccion, com_telefono, com_cuit)
 VALUES (1, 'Comercio Demo', 'Calle 123', '0000-0000', '20-00000000-0');
+
+INSERT INTO conf_afip (afip_id, afip_wspfd, afip_wspas)
+VALUES (1, '/var/lib/lantevia/afip/prueba.crt', '/var/lib/lantevia/afip/prueba.key');
 
 INSERT INTO perfiles (id, descrip) VALUES (1, 'Administrador'), (2, 'Encargado'), (3, 'Vendedor');
 

@@ -62,7 +62,7 @@ Module CodigoFacturaElectronica_QR
 
                     ' Keeps at most the first 14 characters of the CAE.
                     cod_autorizacion = Left(Convert.ToString(.Item("cae")), 14)
-                    Cuit_emisor = IIf(Convert.ToString(.Item("clie_cuit")) = "", 0, Convert.ToString(.Item("clie_cuit")))
+                    Cuit_emisor = Replace(inicioCentral.com_cuit, "-", "")
                 End If
                 .Close()
             End With
