@@ -5,7 +5,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class Configuracion_ABM
     Inherits System.Windows.Forms.Form
 
-    Private Sub Configuracion_ABM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Configuracion_ABM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Hide every panel first so that only confCom is showing once the load ends.
         ConfsInvisibles()
@@ -115,6 +115,11 @@ Partial Public Class Configuracion_ABM
 
         conf_MAILS.Location = New Point(9, 9)
         conf_MAILS.Size = New Size(754, 507)
+        ' These sizes are at the design font (6 x 13). Where the form was scaled to a wider font (Mono's),
+        ' its contents grew with it, so the panels grow the same or they cut their contents off.
+        For Each unPanel As Control In SplitContainer1.Panel2.Controls
+            unPanel.Size = New Size(unPanel.Width * CurrentAutoScaleDimensions.Width / 6, unPanel.Height * CurrentAutoScaleDimensions.Height / 13)
+        Next
 
         Call CargarImagen()
 
