@@ -80,7 +80,7 @@ Partial Public Class Configuracion_ABM
 
 
         Dim vsegstock_ven As Integer = IIf(seg_etiqueta_ven.Checked = True, 1, 0)
-        Dim vsegstock_enc As Integer = IIf(seg_etiqueta_ven.Checked = True, 1, 0)
+        Dim vsegstock_enc As Integer = IIf(seg_etiqueta_enc.Checked = True, 1, 0)
 
         Dim vsegedit_ven As Integer = IIf(seg_gedit_ven.Checked = True, 1, 0)
         Dim vsegedit_enc As Integer = IIf(seg_gedit_enc.Checked = True, 1, 0)

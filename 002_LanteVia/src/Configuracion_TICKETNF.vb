@@ -8,98 +8,98 @@ Public Class Configuracion_TICKETNF
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bdia.Click
         Configuracion_PARAM.lcampo.Text = "Campo DIA"
         Configuracion_PARAM.vcampo = "Dia"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bmes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bmes.Click
         Configuracion_PARAM.lcampo.Text = "Campo MES"
         Configuracion_PARAM.vcampo = "Mes"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub banio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles banio.Click
         Configuracion_PARAM.lcampo.Text = "Campo AÑO"
         Configuracion_PARAM.vcampo = "Anio"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bclie_dat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bclie_dat.Click
         Configuracion_PARAM.lcampo.Text = "Datos del Cliente"
         Configuracion_PARAM.vcampo = "DatosCliente"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bclie_dir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bclie_dir.Click
         Configuracion_PARAM.lcampo.Text = "Datos del Domicilio y Localidad"
         Configuracion_PARAM.vcampo = "DatosDomicilio"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bcuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bcuit.Click
         Configuracion_PARAM.lcampo.Text = "Datos del Cuit"
         Configuracion_PARAM.vcampo = "DatosCuit"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bcantidad.Click
         Configuracion_PARAM.lcampo.Text = "Datos de la Cantidad"
         Configuracion_PARAM.vcampo = "Cantidad"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bdetalle.Click
         Configuracion_PARAM.lcampo.Text = "Detalle del Producto"
         Configuracion_PARAM.vcampo = "Producto"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bunitario.Click
         Configuracion_PARAM.lcampo.Text = "Precio Unitario"
         Configuracion_PARAM.vcampo = "PUnitario"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bimporte.Click
         Configuracion_PARAM.lcampo.Text = "Importe"
         Configuracion_PARAM.vcampo = "Importe"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub btotal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btotal.Click
         Configuracion_PARAM.lcampo.Text = "Total a Pagar"
         Configuracion_PARAM.vcampo = "Total"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub blocalidad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blocalidad.Click
         Configuracion_PARAM.lcampo.Text = "Localidad"
         Configuracion_PARAM.vcampo = "Localidad"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bcondiva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bcondiva.Click
         Configuracion_PARAM.lcampo.Text = "Condicion IVA"
         Configuracion_PARAM.vcampo = "CondIVA"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
 
     Private Sub bCodigo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCodigo.Click
         Configuracion_PARAM.lcampo.Text = "Codigo"
         Configuracion_PARAM.vcampo = "Codigo"
-        Configuracion_PARAM.vfactura = "FacturaB"
+        Configuracion_PARAM.vfactura = "Ticket"
         Configuracion_PARAM.ShowDialog()
     End Sub
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.Data.Odbc
 Public Class Configuracion_WEB
 
-    Private Sub Configuracion_WEB_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Configuracion_WEB_Load(sender As Object, e As EventArgs) Handles Me.Load, mrefresh.Click
 
         CargarImagenPortada()
         Call CargoDatosConfiguracion()
@@ -135,6 +135,10 @@ salir:
 
     Private Sub menuGuardar_Click(sender As Object, e As EventArgs) Handles menuGuardar.Click
         Call GUARDO_DATOS()
+    End Sub
+
+    Private Sub menuSalir_Click(sender As Object, e As EventArgs) Handles menuSalir.Click
+        Me.Close()
     End Sub
 
     Private Sub bContactoTelefonico_Click(sender As Object, e As EventArgs) Handles bContactoTelefonico.Click
