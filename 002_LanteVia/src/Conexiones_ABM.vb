@@ -39,7 +39,7 @@ Public Class Conexiones_ABM
         grilla.Rows.Clear()
         While registro.Read = True
             grilla.Rows.Add(registro.GetString(0), registro.GetString(1), registro.GetString(2), _
-            registro.GetString(3), registro.GetString(4), registro.GetString(5), registro.GetString(6))
+            registro.GetString(3), registro.GetString(4), registro.GetString(5))
         End While
 
         registro.Close()

@@ -16,6 +16,7 @@ Public Class FacturaElectronica
     Public Sub SolicitoAutorizacionTA()
         Dim login_TRA As String, login_CMS As String, afip_ca_info As String
         cache = "" ' ninguno
+        VerificoVencimientoCertificado()
         LIBRERIAS_NOTA_CREDITO.recuperoUltimoTA_AFIP()
         vLogWSAA = "Inicio Log WSAA"
         WSAA = CreateObject("WSAA")
@@ -392,8 +393,8 @@ Public Class FacturaElectronica
     ''' </summary>
     Public Sub VerificoVencimientoCertificado()
         On Error Resume Next
-        Dim cert As New Security.Cryptography.X509Certificates.X509Certificate2
-        cert.Import(inicioCentral.vWSDL_CERT_PFX)
+        ' Loaded by the constructor: Mono refuses Import on an X509Certificate2 already made.
+        Dim cert As New Security.Cryptography.X509Certificates.X509Certificate2(inicioCentral.vWSDL_CERT_PFX)
         Dim f As String = cert.GetExpirationDateString
         If f Is Nothing Then Exit Sub
         ' Notifies when 30 days or fewer remain, including when the certificate has already

@@ -307,7 +307,7 @@ Partial Class TALONARIOS_ABM
         '
         'tcod
         '
-        Me.tcod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.tcod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         Me.tcod.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tcod.FormattingEnabled = True
         Me.tcod.Items.AddRange(New Object() {"FACTURA A", "FACTURA B", "PEDIDO (X)", "PRESUPUESTO", "NOTA DE CREDITO", "PRODUCCION"})
