@@ -367,6 +367,15 @@ CREATE TABLE cuenta_corriente_prov (
   KEY idx_ccp_prov (prov_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
+-- The customers' statements read this and the upgrade pass does not make it: the balance of
+-- f_cliente_deuda (payments by their forms of payment, less debts) limited to fecha1..fecha2.
+CREATE FUNCTION f_cliente_saldo_fechas(unClie_id varchar(200), fecha1 datetime, fecha2 datetime) RETURNS double
+  DETERMINISTIC
+  RETURN round(ifnull((SELECT sum(ff.importe) FROM cuenta_corriente cc INNER JOIN cuenta_corriente_clie_fp ff ON cc.id = ff.ccid
+                       WHERE operacion LIKE 'PAGO%' AND cliente_id = unClie_id AND fecha BETWEEN fecha1 AND fecha2), 0)
+             - ifnull((SELECT sum(monto) FROM cuenta_corriente
+                       WHERE operacion LIKE 'DEUDA%' AND cliente_id = unClie_id AND fecha BETWEEN fecha1 AND fecha2), 0), 2);
+
 CREATE TABLE factura (
   fact_id int(10) unsigned NOT NULL AUTO_INCREMENT,
   fact_fecha datetime DEFAULT NULL,

@@ -228,7 +228,8 @@ Public Class Proveedores_BUS
         Else
             RetornoProveedorID()
         End If
-        Me.Close()
+        ' The grid is still inside its own event: the window closes once that event has returned.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     ''' <summary>
