@@ -17,6 +17,7 @@ Public Class CHEQUES_ABM
         timp.Text = "0"
         tobs.Text = ""
         temitido.Text = ""
+        tcuit.Text = ""
         ctipo.Text = ""
 
         temitido.Enabled = False
