@@ -811,7 +811,7 @@ Public Class ENTREGAS_V2
         Dim vStockProductoSolicitado As Double
 
         vStockProductoSolicitado = 0
-        If Not unProd.habilitado_producto Then
+        If unProd.habilitado_producto = False Then
             Call MsgBox("Error, el producto NO esta Habilitado para la venta.", MsgBoxStyle.Critical, vsistema_nombre)
             vseguir = False
         Else

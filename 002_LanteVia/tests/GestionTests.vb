@@ -38,29 +38,46 @@ Public Class GestionTests
         Responder(Of T)(Sub(f) f.BeginInvoke(Sub() accion(f)))
     End Sub
 
+    ''' <summary>
+    ''' Clicks the menu item, whose job opens a modal window of type T, and works that window with the
+    ''' action; an error inside it fails the test once the window has closed.
+    ''' </summary>
+    Private Shared Sub AbroModal(Of T As Form)(ByVal item As ToolStripItem, ByVal accion As Action(Of T))
+        Dim falla As Exception = Nothing
+        EnDialogo(Of T)(Sub(f)
+                            Try
+                                accion(f)
+                            Catch ex As Exception
+                                falla = ex
+                                If f.Visible Then f.Close()
+                            End Try
+                        End Sub)
+        item.PerformClick()
+        If falla IsNot Nothing Then Throw New Exception(falla.ToString(), falla)
+    End Sub
+
     <Fact>
     Public Sub Gastos_guarda_dos_gastos_y_rechaza_un_monto_no_numerico()
         Dim textos As New List(Of String)
         EnUI(Sub()
                  IngresoAdministrador()
                  Valor("DELETE FROM gastos WHERE gasto_descrip LIKE ?", Marca & "%")
-                 EnDialogo(Of GASTOS_ABM)(Sub(f)
+                 AbroModal(Of GASTOS_ABM)(Central.AlgaDeGastosToolStripMenuItem, Sub(f)
                                               f.tgas_monto.Text = "12a"
+                                              ResponderMensaje()
                                               Clic(f, "menuGuardar")
                                               f.tgas_monto.Text = "1500,50"
                                               f.tgas_det.Text = Marca & " 1"
+                                              ResponderMensaje()
                                               Clic(f, "menuGuardar")
                                               f.tgas_monto.Text = "20"
                                               f.tgas_det.Text = Marca & " 2"
                                               f.ccaja.Text = "NO"
+                                              ResponderMensaje()
                                               Clic(f, "menuGuardar")
                                               textos.AddRange(Mensajes)
                                               Clic(f, "menuSalir")
                                           End Sub)
-                 ResponderMensaje()
-                 ResponderMensaje()
-                 ResponderMensaje()
-                 Central.AlgaDeGastosToolStripMenuItem.PerformClick()
              End Sub)
         Assert.Equal({"Ingrese un monto  válido.", "La operacion fue guardada exitosamente", "La operacion fue guardada exitosamente"}, textos.ToArray())
         Assert.Equal("1500.5 SI Varios|20 NO Varios", Valor("SELECT group_concat(concat(gasto_monto, ' ', caja, ' ', d.descrip) ORDER BY gasto_id SEPARATOR '|') FROM gastos g JOIN gastos_det d ON d.id = g.gasto_det_id WHERE gasto_descrip LIKE ?", Marca & "%"))
@@ -233,5 +250,142 @@ Public Class GestionTests
         Assert.Contains(CStr(ventas(1)), impreso)
         Assert.Contains(Marca, resumen)
         BorroVentas()
+    End Sub
+
+    ''' <summary>A product of depot 1 with its stock, price and cost; rental products are marked as such.</summary>
+    Private Shared Sub Producto(ByVal cod As String, ByVal descrip As String, ByVal stock As Double, ByVal precio As Double, ByVal costo As Double, Optional ByVal alquiler As Integer = 0)
+        Valor("DELETE FROM productos WHERE prod_id = ?", cod)
+        Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, mon_id, vps_id, prod_habilitado, prod_stock_act, prod_pre1, prod_pre2, prod_precos, prod_alquiler, prod_estado) " &
+              "VALUES (?, ?, 1, 1, 1, 1, 1, 1, 'SI', ?, ?, ?, ?, ?, 'DISPONIBLE')", cod, descrip, stock, precio, precio, costo, alquiler)
+    End Sub
+
+    ''' <summary>A click on the control, as the mouse gives it (a check box toggles and raises its events).</summary>
+    Private Shared Sub Clico(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Filas(ByVal g As DataGridView, ByVal ParamArray columnas() As Integer) As String()
+        Return g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", columnas.Select(Function(c) CStr(r.Cells(c).Value & "")))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub La_busqueda_general_de_productos_filtra_por_palabras_y_stock_exporta_y_abre_el_producto()
+        Dim todos, termo, conStock, csv As String(), abierto As String = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESENT-A", "Termo acero GESENT", 5, 1000, 600)
+                 Producto("GESENT-B", "Mate calabaza GESENT", 0, 300, 150)
+                 Central.BusquedaGeneralDeProductosToolStripMenuItem.PerformClick()
+                 Dim f = LanteVia.My.MyProject.Forms.Productos_BUS_ENTIDADES
+                 Try
+                     f.tbus.Text = "GESENT"
+                     conStock = Filas(f.grilla, 0)
+                     Clico(f.cSoloStock)
+                     todos = Filas(f.grilla, 0, 7, 8)
+                     f.tbus.Text = "gesent termo"
+                     termo = Filas(f.grilla, 0)
+                     csv = Exporto(f, "productos_ent")
+                     f.grilla.CurrentCell = f.grilla(0, 0)
+                     f.AbrirProductoToolStripMenuItem.PerformClick()
+                     Dim p = Application.OpenForms.OfType(Of Productos_ABM)().Last()
+                     abierto = p.tcod.Text
+                     p.Close()
+                 Finally
+                     Clic(f, "menuSalir")
+                 End Try
+             End Sub)
+        Assert.Equal({"GESENT-B 0 Deposito 1", "GESENT-A 5 Deposito 1"}, todos)
+        Assert.Equal({"GESENT-A"}, termo)
+        Assert.Equal({"GESENT-A"}, conStock)
+        Assert.Equal(2, csv.Length)
+        Assert.StartsWith("Codigo;Descripcion;Precio;Precio2;", csv(0))
+        Assert.Equal("GESENT-A", abierto)
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
+    End Sub
+
+    ''' <summary>A key typed on the form, which sees it first (KeyPreview).</summary>
+    Private Shared Sub Tecla(ByVal f As Form, ByVal c As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {New KeyPressEventArgs(c)})
+    End Sub
+
+    ''' <summary>The customer search gets this customer typed in and chosen with Enter on the grid.</summary>
+    Private Shared Sub EligoEnBusqueda(Of T As Clientes_BUS)(ByVal nombre As String)
+        EnDialogo(Of T)(Sub(b)
+                            b.tbus.Text = nombre
+                            b.grilla.CurrentCell = b.grilla(1, 0)
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b.grilla, New Object() {New KeyEventArgs(Keys.Enter)})
+                        End Sub)
+    End Sub
+
+    ''' <summary>The save dialog gets this file name and is accepted.</summary>
+    Private Shared Sub GuardoComo(ByVal archivo As String)
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                   If d Is Nothing Then Exit Sub
+                                   reloj.Dispose()
+                                   Dim todos = New List(Of Control)({d})
+                                   For i = 0 To 1000
+                                       If i >= todos.Count Then Exit For
+                                       todos.AddRange(todos(i).Controls.Cast(Of Control)())
+                                   Next
+                                   todos.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.Text <> "" AndAlso Not c.Text.Contains("(*.")).Text = archivo
+                                   d.AcceptButton.PerformClick()
+                               End Sub
+        reloj.Start()
+    End Sub
+
+    <Fact>
+    Public Sub La_entrega_a_un_destinatario_guarda_el_documento_baja_el_stock_y_exporta_el_remito()
+        Dim textos As New List(Of String), pdf = Path.Combine(Path.GetTempPath(), "entrega_" & Now.ToString("HHmmssfff") & ".pdf")
+        Dim clie = 0, nombre = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESENT-A", "Termo acero GESENT", 5, 1000, 600)
+                 Producto("GESENT-B", "Mate calabaza GESENT", 10, 300, 150)
+                 clie = Cliente(Marca)
+                 nombre = CStr(Valor("SELECT clie_nombres FROM clientes WHERE clie_id = ?", clie))
+                 AbroModal(Of ENTREGAS_V2)(Central.EntregaDToolStripMenuItem, Sub(f)
+                                               Try
+                                                   ResponderMensaje()
+                                                   Clic(f, "menuGuardar")
+                                                   f.cTipoEntrega.Text = "ENTREGA A DESTINATARIO"
+                                                   f.tcod.Text = "GESENT-A"
+                                                   Tecla(f, ChrW(13))
+                                                   ResponderMensaje()
+                                                   f.tcod.Text = "GESENT-X"
+                                                   Tecla(f, ChrW(13))
+                                                   f.tcant.Text = "3"
+                                                   f.tcod.Text = "GESENT-B"
+                                                   Tecla(f, ChrW(13))
+                                                   ResponderMensaje()
+                                                   Clic(f, "menuGuardar")
+                                                   EligoEnBusqueda(Of Clientes_BUS)(nombre)
+                                                   f.bBuscar.PerformClick()
+                                                   ResponderMensaje()
+                                                   Clic(f, "menuGuardar")
+                                                   GuardoComo(pdf)
+                                                   Clic(f, "menuExportarPDF")
+                                                   textos.AddRange(Mensajes)
+                                                   textos.Add(f.tdestino.Text)
+                                               Finally
+                                                   Clic(f, "menuSalir")
+                                               End Try
+                                           End Sub)
+             End Sub)
+        Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio",
+                      "Error, el producto NO esta Habilitado para la venta.",
+                      "ERROR, debe incorporar un destinatario",
+                      "La operación fue realizada correctamente", nombre}, textos.ToArray())
+        Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
+        Assert.Equal("ENTREGA Pendiente 1900 4", Valor("SELECT concat_ws(' ', fact_tipo, fact_estado, fact_total, fact_items) FROM factura WHERE fact_id = ?", fact))
+        Assert.Equal("GESENT-A 1|GESENT-B 3", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("4 7", Valor("SELECT group_concat(prod_stock_act ORDER BY prod_id SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESENT-A', 'GESENT-B')"))
+        Dim lineas = File.ReadAllLines(pdf)
+        Assert.Equal("imp_REMITO_ENTREGA_v2.rpt", lineas(0))
+        Assert.Contains(lineas, Function(l) l.Contains("Mate calabaza GESENT"))
+        Valor("UPDATE factura SET fact_obs = ? WHERE fact_id = ?", Marca, fact)
+        BorroVentas()
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
 End Class
