@@ -388,4 +388,51 @@ Public Class GestionTests
         BorroVentas()
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
+
+    <Fact>
+    Public Sub La_baja_por_defecto_toma_un_pedido_web_y_productos_de_la_busqueda_masiva_y_finaliza_el_pedido()
+        Dim grilla As String() = Nothing, masiva As String() = Nothing, ped = 0, fact = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESENT-A", "Termo acero GESENT", 5, 1000, 600)
+                 Producto("GESENT-B", "Mate calabaza GESENT", 10, 300, 150)
+                 Producto("GESENT-C", "Bombilla GESENT", 10, 80, 40)
+                 ped = Id("INSERT INTO pedidos_web (fecha, estado) VALUES (NOW(), 'Inicial')")
+                 Valor("INSERT INTO pedidos_web_det (ped_id, prod_id, cant, prod_preciou, operador, host) VALUES (?, 'GESENT-A', 2, 900, 'web', 'tienda')", ped)
+                 AbroModal(Of ENTREGAS_V2)(Central.EntregaDToolStripMenuItem, Sub(f)
+                                                                                  Try
+                                                                                      f.cTipoEntrega.Text = "BAJA STOCK POR DEFECTUOSO"
+                                                                                      EnDialogo(Of BUSCAR_ENTREGA_INICIAL)(Sub(b)
+                                                                                                                               b.grilla.CurrentCell = b.grilla.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = ped).Cells(0)
+                                                                                                                               b.AgregarRemitoACompactacionToolStripMenuItem.PerformClick()
+                                                                                                                           End Sub)
+                                                                                      Clic(f, "bImportarWeb")
+                                                                                      EnDialogo(Of BUSQUEDA_MASIVA)(Sub(m)
+                                                                                                                        Clico(m.ctodos)
+                                                                                                                        m.tbus.Text = "GESENT b"
+                                                                                                                        masiva = Filas(m.grilla, 0)
+                                                                                                                        Clic(m, "menuAgregarTodos")
+                                                                                                                    End Sub)
+                                                                                      Clic(f, "bBusMASIVA")
+                                                                                      grilla = Filas(f.grilla, 0, 2, 3)
+                                                                                      ResponderMensaje()
+                                                                                      Clic(f, "menuGuardar")
+                                                                                  Finally
+                                                                                      Clic(f, "menuSalir")
+                                                                                  End Try
+                                                                              End Sub)
+                 fact = CInt(Valor("SELECT max(fact_id) FROM factura WHERE fact_tipo = 'BAJA POR DEFECTO'"))
+             End Sub)
+        Assert.Equal({"GESENT-B", "GESENT-C"}, masiva.OrderBy(Function(x) x))
+        Assert.Equal({"GESENT-A 2 900", "GESENT-C 1 80", "GESENT-B 1 300"}, grilla)
+        Assert.Equal("Baja de Stock por producto defectuoso 0", Valor("SELECT concat(clie_nomyape, ' ', clie_id) FROM factura_cliente WHERE fact_id = ?", fact))
+        Assert.Equal("GESENT-A 2|GESENT-B 1|GESENT-C 1", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("3 9 9", Valor("SELECT group_concat(prod_stock_act ORDER BY prod_id SEPARATOR ' ') FROM productos WHERE prod_id LIKE 'GESENT-%'"))
+        Assert.Equal("Finalizado", Valor("SELECT estado FROM pedidos_web WHERE ped_id = ?", ped))
+        Valor("DELETE FROM pedidos_web_det WHERE ped_id = ?", ped)
+        Valor("DELETE FROM pedidos_web WHERE ped_id = ?", ped)
+        Valor("UPDATE factura SET fact_obs = ? WHERE fact_id = ?", Marca, fact)
+        BorroVentas()
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
+    End Sub
 End Class
