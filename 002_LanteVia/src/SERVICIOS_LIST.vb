@@ -136,9 +136,8 @@ Public Class SERVICIOS_LIST
     End Sub
 
     Private Sub menuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImprimir.Click
-        ' The report reuses the grid's filter text, so every column named in Condiciones must also
-        ' exist in view_ventas.
-        Dim Sql As String = "SELECT * FROM view_ventas " & Condiciones()
+        ' The report reuses the grid's filter text, so it reads the same table as the grid.
+        Dim Sql As String = "SELECT * FROM servicios " & Condiciones()
         CrystalReport.AbroReporte_INFORME_VENTAS(Sql, rep_titulo)
         CrystalReport.Show()
     End Sub

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
 ''' The jobs of the Gestión, Alquileres and Informes menus that open a form of their own: expenses,
@@ -434,5 +435,127 @@ Public Class GestionTests
         Valor("UPDATE factura SET fact_obs = ? WHERE fact_id = ?", Marca, fact)
         BorroVentas()
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
+    End Sub
+
+    ''' <summary>Runs the action with the service menus shown (sys_serv 1, as the configuration form sets it), then restores them.</summary>
+    Private Shared Sub ConServicios(ByVal accion As Action)
+        Dim antes = Central.sys_serv
+        Central.sys_serv = 1
+        Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+        Try
+            Assert.True(Central.GestionDeServicioToolStripMenuItem.Available And Central.ListadoDeServiciosToolStripMenuItem.Available)
+            accion()
+        Finally
+            Central.sys_serv = antes
+            Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub El_servicio_tecnico_guarda_dos_ordenes_cambia_el_estado_lleva_su_historial_imprime_y_pide_el_cliente()
+        Dim textos As New List(Of String), ordenes As New List(Of Integer), historial As String() = Nothing, impreso As String = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 ConServicios(Sub()
+                                  Central.GestionDeServicioToolStripMenuItem.PerformClick()
+                                  Dim f = LanteVia.My.MyProject.Forms.SERVICIOS_ABM
+                                  Try
+                                      f.tcel.Text = "Celular X1"
+                                      f.tfalla.Text = "No enciende"
+                                      ResponderMensaje()
+                                      Clic(f, "menuGuardar")
+                                      f.tclie.Text = Marca & " Uno"
+                                      f.tdni.Text = "30111222"
+                                      f.ctecnico.Text = "TECNICO PRUEBA"
+                                      f.timporte.Text = "1500,5"
+                                      f.cestado.Text = "INGRESO"
+                                      ResponderMensaje()
+                                      Clic(f, "menuGuardar")
+                                      ordenes.Add(CInt(f.tnroorden.Text))
+                                      f.cestado.Text = "REPARADO"
+                                      f.tdetalle_rep.Text = "Cambio de bateria"
+                                      f.tclie.Text = Marca & " Uno B"
+                                      ResponderMensaje()
+                                      Clic(f, "menuGuardar")
+                                      Clic(f, "bimprimir")
+                                      impreso = ReportDocument.LastPrinted
+                                      Clic(f, "menuNuevo")
+                                      f.tclie.Text = Marca & " Dos"
+                                      f.tcel.Text = "Notebook"
+                                      f.tfalla.Text = "Pantalla"
+                                      ResponderMensaje()
+                                      Clic(f, "menuGuardar")
+                                      ordenes.Add(CInt(f.tnroorden.Text))
+                                      f.tnro.Text = CStr(ordenes(0))
+                                      Clic(f, "menuBuscar")
+                                      f.Tab.SelectedIndex = 1
+                                      historial = Filas(f.grilla_pagos, 1)
+                                      textos.AddRange(Mensajes)
+                                  Finally
+                                      f.Tab.SelectedIndex = 0
+                                      Clic(f, "menuSalir")
+                                  End Try
+                              End Sub)
+             End Sub)
+        Assert.Equal({"El Campo Apellido y Nombres no puede ser vacio"}.Concat(Enumerable.Repeat("La operación fue realizada correctamente", 3)), textos)
+        Assert.Equal(Marca & " Uno B REPARADO Cambio de bateria 1500.5 TECNICO PRUEBA|" & Marca & " Dos INGRESO  0 ",
+                     Valor("SELECT group_concat(concat_ws(' ', clie_razsoc, serv_estado, serv_reparacion, serv_importe, serv_tecnico) ORDER BY serv_id SEPARATOR '|') FROM servicios WHERE serv_id IN (?, ?)", ordenes(0), ordenes(1)))
+        Assert.Equal(2, historial.Length)
+        Assert.Contains(historial, Function(h) h.Contains("Modifica Cliente: " & Marca & " Uno B"))
+        Assert.Contains(historial, Function(h) h.StartsWith("Alta de Orden de Servicio - Importe1500,5 | Tecnico: TECNICO PRUEBA"))
+        Assert.StartsWith("SERVICIOS_IMPR.rpt", impreso)
+        Assert.Contains("Celular X1", impreso)
+        Valor("DELETE FROM servicios_hist WHERE hist_id IN (?, ?)", ordenes(0), ordenes(1))
+        Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
+    End Sub
+
+    <Fact>
+    Public Sub El_listado_de_servicios_filtra_por_estado_y_cliente_exporta_e_imprime_la_orden()
+        Dim lista, reparados As String(), csv As String() = Nothing, impreso = "", abierto = "", listado = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
+                 For Each s In {New Object() {"A", "2003-07-01", "REPARADO"}, New Object() {"B", "2003-07-02", "INGRESO"}, New Object() {"C", "2003-08-01", "REPARADO"}}
+                     Valor("INSERT INTO servicios (clie_razsoc, clie_dni, clie_tel, clie_mail, serv_fing, serv_equipo, serv_sn, serv_falla, serv_tecnico, serv_estado, serv_reparacion, serv_importe, user_alta, fecha_alta, ent_id) " &
+                           "VALUES (?, '', '', '', ?, 'Equipo', 'SN', 'Falla', 'TEC', ?, '', 100, 'admin', NOW(), 1)", Marca & " " & s(0), s(1), s(2))
+                 Next
+                 ConServicios(Sub()
+                                  Central.ListadoDeServiciosToolStripMenuItem.PerformClick()
+                                  Dim f = LanteVia.My.MyProject.Forms.SERVICIOS_LIST
+                                  Try
+                                      f.fecha1.Value = New Date(2003, 7, 1)
+                                      f.fecha2.Value = New Date(2003, 7, 31)
+                                      f.tclie.Text = Marca
+                                      Clic(f, "menuNuevo")
+                                      lista = Filas(f.grilla, 1, 10)
+                                      f.cestado.Text = "REPARADO"
+                                      Clic(f, "menuNuevo")
+                                      reparados = Filas(f.grilla, 1, 10)
+                                      csv = Exporto(f, "servicios_list")
+                                      Clic(f, "menuImprimir")
+                                      listado = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
+                                      LanteVia.My.MyProject.Forms.CrystalReport.Close()
+                                      f.grilla.CurrentCell = f.grilla(1, 0)
+                                      f.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                                      impreso = ReportDocument.LastPrinted
+                                      f.VerGestionDeVentaToolStripMenuItem.PerformClick()
+                                      abierto = LanteVia.My.MyProject.Forms.SERVICIOS_ABM.tclie.Text
+                                      LanteVia.My.MyProject.Forms.SERVICIOS_ABM.Close()
+                                  Finally
+                                      Clic(f, "menuSalir")
+                                  End Try
+                              End Sub)
+             End Sub)
+        Assert.Equal({Marca & " A REPARADO", Marca & " B INGRESO", " "}, lista)
+        Assert.Equal({Marca & " A REPARADO", " "}, reparados)
+        Assert.Equal(3, csv.Length)
+        Assert.StartsWith("ServID;Cliente;DNI;", csv(0))
+        Assert.Contains("Listado de Ventas", listado)
+        Assert.Contains(Marca & " A", listado)
+        Assert.DoesNotContain(Marca & " B", listado)
+        Assert.StartsWith("SERVICIOS_IMPR.rpt", impreso)
+        Assert.Contains(Marca & " A", impreso)
+        Assert.Equal(Marca & " A", abierto)
+        Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
     End Sub
 End Class
