@@ -190,10 +190,10 @@ Public Class GASTOS_INFORME_AGRUPADO
 
     Private Sub menuImprimir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuImprimir.Click
 
-        Dim nombre_report As String = "INFORME DE GANANCIA POR MARCAS"
-        Dim sql As String = "SELECT marca as prod_desc, sum((prod_preciou*prod_cant)- prod_precos) as prod_cant " & _
-                            " FROM view_ventas_detalle " & Condiciones() & _
-                            "  GROUP by marca ORDER BY sum((prod_preciou*prod_cant)- prod_precos) desc"
+        Dim nombre_report As String = vtitulo
+        Dim sql As String = "SELECT descrip as prod_desc, sum(gasto_monto) as prod_cant " & _
+                            " FROM gastos g INNER JOIN gastos_det gd ON g.gasto_det_id = gd.id " & Condiciones() & _
+                            "  GROUP by descrip ORDER BY sum(gasto_monto) desc"
 
         CrystalReport.AbroReporte_INFORME_GANANCIA_PROV_MAR_RUB(sql, nombre_report)
 

@@ -42,13 +42,13 @@ Public Class Ventas_CONTABLES_LIST
                     "cast(concat(IF(pto_venta ='','0001',pto_venta),'-',LPAD(numero,'8','0')) as CHAR) as " & _
                     "   RemitoNro,fact_tipo as Tipo, Cliente as Cliente, clie_cuit as Cuit, " & _
                     "(total) as TotalRemito, " & _
-                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva10/1.27,2) as Neto27, iva0 as NoGrav ," & _
+                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva27/1.27,2) as Neto27, iva0 as NoGrav ," & _
                     "fiscal_total as TotalFiscal FROM view_ventas " & Condiciones() & " AND (fact_tipo <> 'NOTA DE CREDITO') " & _
                     "  UNION SELECT numero, Fecha as Fecha, " & _
                     " cast(concat(IF(pto_venta ='','0001',pto_venta),'-',LPAD(numero,'8','0')) as CHAR) as    " & _
                     "RemitoNro,fact_tipo as Tipo, Cliente as Cliente, clie_cuit as Cuit, " & _
                     "(total) as TotalRemito, " & _
-                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva10/1.27,2) as Neto27, iva0 as NoGrav ," & _
+                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva27/1.27,2) as Neto27, iva0 as NoGrav ," & _
                     "fiscal_total as TotalFiscal FROM view_ventas_nc " & Condiciones() & "  "
             Else
                 ' Invoice-date layout: this uses fiscal_numero and fact_fecha_facturacion, and the
@@ -59,13 +59,13 @@ Public Class Ventas_CONTABLES_LIST
                     " cast(concat(IF(pto_venta ='','0001',pto_venta),'-',LPAD(fiscal_numero,'8','0')) as CHAR) as    " & _
                     "FactNumero,fact_tipo as Tipo, Cliente as Cliente, clie_cuit as Cuit, " & _
                     "(fiscal_total- fiscal_iva) as TotalNeto, " & _
-                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva10/1.27,2) as Neto27, iva0 as NoGrav ," & _
+                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva27/1.27,2) as Neto27, iva0 as NoGrav ," & _
                     "fiscal_total as TotalFiscal FROM view_ventas " & Condiciones() & "  AND (fact_tipo <> 'NOTA DE CREDITO')  " & _
                     "  UNION SELECT numero, fact_fecha_facturacion as Fecha, " & _
                     " cast(concat(IF(pto_venta ='','0001',pto_venta),'-',LPAD(fiscal_numero,'8','0')) as CHAR) as " & _
                     "FactNumero,fact_tipo as Tipo, Cliente as Cliente, clie_cuit as Cuit, " & _
                     "(fiscal_total- fiscal_iva) as TotalNeto, " & _
-                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva10/1.27,2) as Neto27, iva0 as NoGrav ," & _
+                    "fiscal_iva as TotIVA, round(iva21/1.21,2) as Neto21, round(iva10/1.105,2) as Neto105, round(iva27/1.27,2) as Neto27, iva0 as NoGrav ," & _
                     "fiscal_total as TotalFiscal FROM view_ventas_nc " & Condiciones() & "  "
             End If
 
@@ -95,9 +95,8 @@ Public Class Ventas_CONTABLES_LIST
 
         'Clientes
         If LCase(cclie.Text) <> LCase("Todos") Then
-            ' Quotes are doubled and backslashes are doubled so the name stays a single string
-            ' literal.
-            Condiciones = Condiciones & " AND cliente = '" & Replace(Replace(cclie.Text, "\", "\\"), "'", "''") & "' "
+            ' The list shows "name (Cod.id)": the sales are found by the id behind it.
+            Condiciones = Condiciones & " AND clie_id = '" & Convert.ToString(cclie.SelectedValue) & "' "
         End If
         'Tipo de Venta
         If LCase(ctipo.Text) <> LCase("Todos") Then

@@ -357,8 +357,8 @@ Public Class Ventas_LIBRO_IVA
         ' The loop stops at Rows.Count - 2 so the TOTAL row is skipped. Matching rows are set back
         ' to white, so running the check again clears earlier marks.
         For fila As Integer = 0 To grilla.Rows.Count - 2
-            suma = grilla.Item(6, fila).Value + grilla.Item(7, fila).Value + grilla.Item(8, fila).Value + grilla.Item(9, fila).Value + grilla.Item(10, fila).Value + grilla.Item(11, fila).Value + grilla.Item(12, fila).Value
-            If Math.Round(suma, 2) <> grilla.Item(13, fila).Value Then
+            suma = grilla.Item(6, fila).Value + grilla.Item(7, fila).Value + grilla.Item(8, fila).Value + grilla.Item(9, fila).Value + grilla.Item(10, fila).Value + grilla.Item(11, fila).Value + grilla.Item(12, fila).Value + grilla.Item(13, fila).Value
+            If Math.Round(suma, 2) <> grilla.Item(14, fila).Value Then
                 grilla.Rows(fila).DefaultCellStyle.BackColor = Color.Salmon
             Else
                 grilla.Rows(fila).DefaultCellStyle.BackColor = Color.White
