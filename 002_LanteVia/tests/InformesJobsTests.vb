@@ -27,6 +27,21 @@ Public Class InformesJobsTests
         p2.Value = d2.Date + p2.Value.TimeOfDay
     End Sub
 
+    ''' <summary>The next save dialog (Mono's) gets this file name and is accepted.</summary>
+    Private Shared Sub GuardoComo(ByVal ruta As String)
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                   If d Is Nothing Then Exit Sub
+                                   reloj.Stop()
+                                   Dim campo = Function(o As Object, t As Type, n As String) t.GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+                                   Dim dialogo = campo(d, d.GetType(), "owner")
+                                   CType(campo(dialogo, GetType(FileDialog), "fileNameComboBox"), ComboBox).Text = ruta
+                                   CType(campo(dialogo, GetType(FileDialog), "openSaveButton"), Button).PerformClick()
+                               End Sub
+        reloj.Start()
+    End Sub
+
     ''' <summary>Picks the item of the list that starts with the text.</summary>
     Private Shared Sub Elijo(ByVal combo As ComboBox, ByVal texto As String)
         combo.SelectedIndex = combo.FindString(texto)
@@ -45,8 +60,10 @@ Public Class InformesJobsTests
         ResponderMensaje()
         Dim antes = Now.AddSeconds(-1)
         Clic(f, "menuExportar")
-        Dim csv = New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).OrderBy(Function(x) x.LastWriteTime).Last()
-        Return File.ReadAllLines(csv.FullName)
+        ' The temporary folder is shared with other runs: the file is the one that starts with this grid's columns.
+        Dim cabecera = String.Join(";", CType(Control(f, "grilla"), DataGridView).Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name))
+        Return New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).
+            Select(Function(x) File.ReadAllLines(x.FullName)).Last(Function(l) l.Length > 0 AndAlso l(0) = cabecera)
     End Function
 
     ''' <summary>Runs the print action; returns the lines of what the report viewer shows, and closes it.</summary>
@@ -384,9 +401,27 @@ Public Class InformesJobsTests
                     Assert.Equal("rep_libro_iva_ventas.rpt", rep(0))
                     Assert.Contains("Fecha: 11/03/2002 al 12/03/2002", String.Join(vbLf, rep))
                     Assert.Equal(2, rep.Count(Function(l) l.Contains("InfJobs Cliente")))
+                    ' The figures of B changed through the context menu: 127 at 27% more.
+                    f.grilla.CurrentCell = f.grilla(1, 1)
+                    Responder(Of VENTAS_Libro_IVA_MOD)(Sub(d) d.BeginInvoke(Sub()
+                                                                                d.t27.Text = "127"
+                                                                                d.menuGuardar.PerformClick()
+                                                                            End Sub))
+                    ResponderMensaje(DialogResult.Yes)
+                    ResponderMensaje()
+                    f.ModificarValoresToolStripMenuItem.PerformClick()
                     Elijo(f.cclie, "InfJobs Cliente 2")
                     Clic(f, "menuNuevo")
                     Assert.Equal({CStr(v(1)), "0"}, Columna(Grilla(f), "numero"))
+                    Assert.Equal({"100", "100"}, Columna(Grilla(f), "Neto27"))
+                    Assert.Equal({"427", "427"}, Columna(Grilla(f), "ImpTotal"))
+                    ' The AFIP files of the range: one line per voucher, one per voucher and rate.
+                    Dim txt = Path.Combine(Path.GetTempPath(), "infjobs_ventas.txt")
+                    File.Delete(txt)
+                    GuardoComo(txt)
+                    CType(f.ToolStripButton1, ToolStripDropDownItem).DropDownItems(0).PerformClick()
+                    Assert.Equal(2, File.ReadAllLines(txt).Length)
+                    Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
