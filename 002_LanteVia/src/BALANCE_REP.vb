@@ -37,5 +37,8 @@ Public Class BALANCE_REP
 
 
     End Sub
+    Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click
+        Me.Close()
+    End Sub
 
 End Class

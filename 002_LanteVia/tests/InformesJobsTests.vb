@@ -438,6 +438,8 @@ Public Class InformesJobsTests
                     Assert.Equal("Balance_report.rpt", rep(0))
                     Assert.Equal("Ingreso por Ventas" & vbTab & "770" & vbTab & "Costos" & vbTab & "460", rep(2))
                     Assert.Contains(vbTab & "0" & vbTab & "Gastos" & vbTab & "400", rep)
+                    Clic(f, "menuSalir")
+                    Assert.False(f.Visible)
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
