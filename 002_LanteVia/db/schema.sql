@@ -288,7 +288,7 @@ CREATE TABLE productos_temp (
   prod_id varchar(200) NOT NULL,
   prod_descrip varchar(250) DEFAULT NULL,
   prod_precio double DEFAULT 0,
-  PRIMARY KEY (prod_id)
+  KEY (prod_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE clientes (
@@ -625,4 +625,4 @@ INSERT INTO gastos_det (id, descrip) VALUES (1, 'Varios');
 
 -- prov_id 0 stands for "no supplier" (Proveedores_ABM sets it when a supplier is deleted).
 INSERT INTO proveedores (prov_id, prov_razsoc, prov_cativa, prov_habilitado)
-VALUES (0, 'Sin Proveedor', 'Consumidor Final', 'SI'), (1, 'Proveedor General', 'Consumidor Final', 'SI');
+VALUES (0, 'Sin Especificar', 'Consumidor Final', 'SI'), (1, 'Proveedor General', 'Consumidor Final', 'SI');
