@@ -52,6 +52,8 @@ Public Class ProductosTests
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.tdes.Text = "PRUEBA " & codigo
+                 f.crub.Text = "Sin Especificar"
+                 f.ctipo.Text = ""
                  f.tcostoProv.Text = "100"
                  f.crent.Checked = True
                  f.tren1.Text = "30"
@@ -81,5 +83,116 @@ Public Class ProductosTests
         Assert.Equal("0>10|10>7|0>4", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
         Assert.Equal("TALLE M", CStr(Valor("SELECT concat(att1, ' ', att1_desc) FROM productos_att WHERE prod_id = ?", codigo)))
+    End Sub
+    <Fact> Public Sub La_busqueda_filtra_por_descripcion_y_stock_abre_el_producto_y_lo_manda_a_etiquetas()
+        Dim codigo = "BUS" & Now.ToString("HHmmssfff")
+        Dim filas As New List(Of Integer)
+        Dim ficha = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("BuscarProductoToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_BUS_AT)()
+                 f.ctodos.Checked = True
+                 f.tbus.Text = codigo
+                 filas.Add(f.grilla.RowCount)
+                 f.cstock.Checked = True
+                 filas.Add(f.grilla.RowCount)
+                 Cantidad("2")
+                 ResponderMensaje()
+                 f.EnviarAEtiquetasCantidadToolStripMenuItem.PerformClick()
+                 f.AbrirProductoToolStripMenuItem.PerformClick()
+                 Dim abm = Abierto(Of Productos_ABM)()
+                 ficha = abm.tcod.Text & " " & abm.tpre1.Text
+                 abm.Close()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal({2, 1}, filas)
+        Assert.Equal(codigo & "A 150", ficha)
+        Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ? AND prod_precio = 150", codigo & "A")))
+    End Sub
+
+    <Fact> Public Sub El_cambio_de_codigo_rechaza_un_codigo_existente_y_pasa_historia_y_listas_al_nuevo()
+        Dim codigo = "CCO" & Now.ToString("HHmmssfff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 10, 3)
+                 Valor("INSERT INTO productos_hist (prod_id, forma_act, stock_ant, stock_nue, vps_id) VALUES (?, 'Alta', 0, 3, 1)", codigo)
+                 Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, vps_id) VALUES (1, ?, 100, 'SI', 1)", codigo)
+                 Abrir("AltaDeProductoToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_ABM)()
+                 f.RecuperoDatosProducto(codigo, 1)
+                 Responder(Of PRODUCTOS_CAMBIO_CODIGO)(Sub(d) d.BeginInvoke(Sub()
+                                                                                 d.tcod.Text = "ART01"
+                                                                                 d.menuAplicar.PerformClick()
+                                                                                 d.tcod.Text = codigo & "N"
+                                                                                 d.menuAplicar.PerformClick()
+                                                                             End Sub))
+                 ResponderMensaje()
+                 Clave("admin")
+                 f.menuCambiarCodigo.PerformClick()
+                 Assert.Equal(codigo & "N", f.tcod.Text)
+                 f.menuSalir.PerformClick()
+                 Assert.Equal("ERROR. codigo ingresado existe otro producto", Mensajes(0))
+             End Sub)
+        Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = ?", codigo)))
+        Assert.Equal({1, 1, 1}, {"productos", "productos_hist", "proveedores_listas"}.Select(Function(t) CInt(Valor("SELECT count(*) FROM " & t & " WHERE prod_id = ?", codigo & "N"))))
+    End Sub
+
+    <Fact> Public Sub La_modificacion_masiva_rechaza_un_valor_no_numerico_y_guarda_el_stock_critico()
+        Dim codigo = "MAS" & Now.ToString("HHmmssfff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 10, 1)
+                 Producto(codigo & "B", 20, 1)
+                 Abrir("MenuModificacionMasivaProductos2_Click")
+                 Dim f = Abierto(Of Productos_MASIVO)()
+                 Responder(Of Productos_MULTISELECT)(Sub(d)
+                                                         d.tbus.Text = codigo
+                                                         d.bAplicar.PerformClick()
+                                                     End Sub)
+                 f.mnuAgregarProductos.PerformClick()
+                 Assert.Equal(2, f.grilla.RowCount)
+                 f.ccampo.Text = "Stock Critico"
+                 f.tval.Text = "x"
+                 ResponderMensaje()
+                 f.bAplicar.PerformClick()
+                 f.tval.Text = "5"
+                 f.bAplicar.PerformClick()
+                 Clave("admin")
+                 ResponderMensaje()
+                 f.MenuGuarda.PerformClick()
+                 f.menuSalir.PerformClick()
+                 Assert.Equal({"Error, el campo debe ser numerico.", "La operación fue realizada correctamente"}, Mensajes)
+             End Sub)
+        Assert.Equal({5.0, 5.0}, {CDbl(Campo(codigo & "A", "prod_stock_cri")), CDbl(Campo(codigo & "B", "prod_stock_cri"))})
+    End Sub
+
+    <Fact> Public Sub La_eliminacion_masiva_pide_clave_y_borra_los_productos_buscados()
+        Dim codigo = "ELI" & Now.ToString("HHmmssfff")
+        Dim filas = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 10, 1)
+                 Producto(codigo & "B", 20, 1)
+                 Responder(Of Productos_ELIMINACION_MASIVA)(Sub(f) f.BeginInvoke(Sub()
+                                                                                      f.tbus.Text = codigo
+                                                                                      f.bquery.PerformClick()
+                                                                                      filas = f.grilla.RowCount
+                                                                                      f.menuEliminar.PerformClick()
+                                                                                      f.menuEliminar.PerformClick()
+                                                                                      f.menuSalir.PerformClick()
+                                                                                  End Sub))
+                 Clave("mala")
+                 ResponderMensaje()
+                 Clave("admin")
+                 ResponderMensaje()
+                 Abrir("EliminacionMasivaDeToolStripMenuItem_Click")
+                 Assert.Equal("La clave ingresada es incorrecta, Ud. no posee permisos", Mensajes(0))
+             End Sub)
+        Assert.Equal(2, filas)
+        Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id LIKE ?", codigo & "%")))
+        Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_del WHERE prod_id LIKE ?", codigo & "%")))
     End Sub
 End Class
