@@ -41,6 +41,13 @@ Public Class ProductosTests
                                     End Sub)
     End Sub
 
+    ''' <summary>Lines of the newest file of the temp folder named like the pattern, written since the given time.</summary>
+    Private Shared Function Exportado(ByVal patron As String, ByVal desde As Date) As String()
+        Dim archivo = New DirectoryInfo(Path.GetTempPath()).GetFiles(patron).Where(Function(a) a.LastWriteTime >= desde.AddSeconds(-1)) _
+            .OrderBy(Function(a) a.LastWriteTime).Last()
+        Return File.ReadAllLines(archivo.FullName)
+    End Function
+
     <Fact> Public Sub El_alta_de_producto_calcula_precios_y_guarda_stock_historia_bulto_y_atributo()
         Dim codigo = "ABM" & Now.ToString("HHmmssfff")
         EnUI(Sub()
@@ -194,5 +201,99 @@ Public Class ProductosTests
         Assert.Equal(2, filas)
         Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id LIKE ?", codigo & "%")))
         Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_del WHERE prod_id LIKE ?", codigo & "%")))
+    End Sub
+    <Fact> Public Sub El_listado_de_productos_parcial_y_total_se_exporta_a_csv()
+        Dim codigo = "EXP" & Now.ToString("HHmmssfff")
+        Dim desde = Now
+        Dim columnas As New List(Of Integer)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("ListadoDeProductosToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_EXPORT)()
+                 f.tbus.Text = codigo
+                 f.menuRequerir.PerformClick()
+                 columnas.Add(f.grilla.ColumnCount)
+                 f.cTipo.Text = "Total"
+                 f.menuRequerir.PerformClick()
+                 columnas.Add(f.grilla.ColumnCount)
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal({13, 22}, columnas)
+        Dim lineas = Exportado("export_*.csv", desde)
+        Assert.Equal(3, lineas.Length)
+        Assert.StartsWith("Codigo;Producto;Costo;Precio1", lineas(0))
+        Assert.StartsWith(ChrW(160) & codigo & "A;PRUEBA " & codigo & "A  ;100;150;", lineas(1))
+    End Sub
+
+    <Fact> Public Sub La_exportacion_web_y_mercadolibre_arma_sus_columnas_y_el_archivo()
+        Dim codigo = "ECO" & Now.ToString("HHmmssfff")
+        Dim desde = Now
+        Dim columnas As New List(Of Integer)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Valor("UPDATE productos SET prod_pre3 = 40 WHERE prod_id = ?", codigo & "A")
+                 Abrir("menuExportarProductos_ML_WEB_Click")
+                 Dim f = Abierto(Of Productos_EXPORT_E_COMMERCE)()
+                 f.tbus.Text = codigo
+                 f.Reporte1ToolStripMenuItem.PerformClick()
+                 columnas.Add(f.grilla.ColumnCount)
+                 f.Reporte2ToolStripMenuItem.PerformClick()
+                 columnas.Add(f.grilla.ColumnCount)
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal({14, 4}, columnas)
+        Assert.Equal({"Codigo;Producto;CalcPrecio3;StockActual", "'" & codigo & "A;PRUEBA " & codigo & "A  ;40;5"}, Exportado("export_ML_*.csv", desde))
+    End Sub
+
+    <Fact> Public Sub El_informe_de_movimiento_de_precios_lista_los_productos_con_cambio_anterior_a_la_fecha()
+        Dim codigo = "MOV" & Now.ToString("HHmmssfff")
+        Dim filas As String() = Nothing
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Valor("INSERT INTO productos_prehis (fecha, prod_id, nuevo_precio, vps_id) VALUES ('2020-01-02', ?, 100, 1)", codigo & "A")
+                 Abrir("SeguimientoDeProductosPorCambioDePreciosToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_Informe_Movim_Precios)()
+                 f.tbus.Text = codigo
+                 f.menuRequerir.PerformClick()
+                 filas = f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value) & " " & CDate(r.Cells(9).Value).ToString("yyyy-MM-dd")).ToArray()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal({codigo & "A 2020-01-02"}, filas)
+    End Sub
+
+    <Fact> Public Sub La_asignacion_masiva_de_imagenes_pide_una_imagen_y_la_guarda_en_cada_producto()
+        Dim codigo = "IMG" & Now.ToString("HHmmssfff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("subMenuImagenProd_Click")
+                 Dim f = Abierto(Of Productos_IMAGENES_MASIVO)()
+                 ResponderMensaje(DialogResult.Yes)
+                 f.menuNuevo.PerformClick()
+                 Responder(Of Productos_MULTISELECT)(Sub(d)
+                                                         d.tbus.Text = codigo
+                                                         d.bAplicar.PerformClick()
+                                                     End Sub)
+                 f.menuAgregarProductos.PerformClick()
+                 Assert.Equal(2, f.grilla.RowCount)
+                 ResponderMensaje()
+                 f.MenuImportar.PerformClick()
+                 f.pImagenTipo.Image = New Drawing.Bitmap(8, 8)
+                 ResponderMensaje()
+                 f.MenuImportar.PerformClick()
+                 f.menuSalir.PerformClick()
+                 Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes)
+             End Sub)
+        Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_imagen WHERE prod_id LIKE ? AND length(imagen) > 0", codigo & "%")))
     End Sub
 End Class
