@@ -250,6 +250,8 @@ Public Class Productos_PRODUCCION
             CMD.Connection = class_ConexionODBC.CONN
             CMD.Transaction = tr
             For i = 0 To grilla.Rows.Count - 1
+                ' Stock of the column 5 product before this row changes it, for the history row.
+                STOCK_ANT = Stock_Producto(grilla.Item(5, i).Value, 0, tr)
                 ' Existence is checked on column 0. For serial rows this is the new code; for
                 ' single items it equals the origin code.
                 If Not Existe_Producto_(grilla(0, i).Value, tr) Then
@@ -331,9 +333,6 @@ Public Class Productos_PRODUCCION
 
                 '
                 'registro historico...
-                STOCK_ANT = Stock_Producto(grilla.Item(5, i).Value, 0, tr)
-                ' STOCK_ANT is read inside tr after this row's insert or update and the
-                ' raw-material deduction above.
                 STOCK_SUMA = STOCK_ANT + CDbl(grilla.Item(2, i).Value)
                 vhist_descrip = "Alta por Produccion "
                 vsql = "INSERT INTO productos_hist ( prod_id, forma_act, stock_ant,stock_nue, usuario, host, vps_id) " & _

@@ -48,6 +48,24 @@ Public Class ProductosTests
         Return File.ReadAllLines(archivo.FullName)
     End Function
 
+    ''' <summary>What a user's double click, row click or key does: the control's own event.</summary>
+    Private Shared Sub Evento(ByVal c As Control, ByVal nombre As String, ByVal args As EventArgs)
+        GetType(Control).GetMethod(nombre, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {args})
+    End Sub
+
+    Private Shared Sub Fila(ByVal g As DataGridView, ByVal col As Integer, ByVal texto As String)
+        Dim i = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(col).Value) = texto).Index
+        g.CurrentCell = g.Rows(i).Cells(col)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, New Object() {New DataGridViewCellEventArgs(col, i)})
+    End Sub
+
+    Private Shared Function Visor() As String
+        Dim v = LanteVia.My.MyProject.Forms.CrystalReport
+        Dim texto = v.CrystalReportViewer1.Text
+        v.Close()
+        Return texto
+    End Function
+
     <Fact> Public Sub El_alta_de_producto_calcula_precios_y_guarda_stock_historia_bulto_y_atributo()
         Dim codigo = "ABM" & Now.ToString("HHmmssfff")
         EnUI(Sub()
@@ -295,5 +313,233 @@ Public Class ProductosTests
                  Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes)
              End Sub)
         Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_imagen WHERE prod_id LIKE ? AND length(imagen) > 0", codigo & "%")))
+    End Sub
+    <Fact> Public Sub La_lista_de_precios_filtra_por_stock_e_imprime_la_lista_1()
+        Dim codigo = "LPR" & Now.ToString("HHmmssfff")
+        Dim filas = 0
+        Dim texto = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("ListasDePreciosToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_LIST_PRECIOS)()
+                 f.tbus.Text = codigo
+                 f.cstock.Text = "Con Stock"
+                 f.menuRequerir.PerformClick()
+                 filas = f.grilla.RowCount
+                 f.ImprimirLista1ToolStripMenuItem.PerformClick()
+                 texto = Visor()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal(1, filas)
+        Assert.Contains(codigo & "A", texto)
+        Assert.Contains("150", texto)
+        Assert.DoesNotContain(codigo & "B", texto)
+    End Sub
+
+    <Fact> Public Sub Las_etiquetas_de_gondola_listan_los_productos_filtrados()
+        Dim codigo = "BAR" & Now.ToString("HHmmssfff")
+        Dim filas = 0
+        Dim texto = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("EtiquetasParaGondolaToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_LIST_BARRAS)()
+                 f.tbus.Text = codigo
+                 f.menuRequerir.PerformClick()
+                 filas = f.grilla.RowCount
+                 f.bEtiquetaGondola.PerformClick()
+                 texto = Visor()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal(2, filas)
+        Assert.Contains(codigo & "A", texto)
+        Assert.Contains(codigo & "B", texto)
+    End Sub
+
+    <Fact> Public Sub La_generacion_de_etiquetas_arma_la_cola_y_la_imprime()
+        Dim codigo = "GEN" & Now.ToString("HHmmssfff")
+        Dim filas As New List(Of Integer)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "A", 150, 5)
+                 Producto(codigo & "B", 80, 0)
+                 Abrir("GeneracionDeEtiquetasToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_GESTION_ETIQUETAS)()
+                 ResponderMensaje(DialogResult.Yes)
+                 f.menuEliminar.PerformClick()
+                 Responder(Of Productos_MULTISELECT)(Sub(d)
+                                                         d.tbus.Text = codigo
+                                                         d.bAplicar.PerformClick()
+                                                     End Sub)
+                 f.MenuBUSCAR_PRODUCTOS.PerformClick()
+                 filas.Add(f.grilla.RowCount)
+                 ResponderMensaje()
+                 f.AgregarUnoIgualToolStripMenuItem.PerformClick()
+                 filas.Add(f.grilla.RowCount)
+                 f.cetiqueta.Text = "SATO 54x24.5"
+                 ResponderMensaje()
+                 f.Button1.PerformClick()
+                 f.MenuContextualEliminar.PerformClick()
+                 filas.Add(f.grilla.RowCount)
+                 f.cetiqueta.Text = "ZEBRA 38x20"
+                 f.Button1.PerformClick()
+                 f.menuSalir.PerformClick()
+                 Assert.Equal("Atencion, el numero de etiquetas tiene que ser par", Mensajes(2))
+             End Sub)
+        Assert.Equal({2, 3, 2}, filas)
+        Assert.Contains(codigo & "A", ReportDocument.LastPrinted)
+        Assert.Contains(codigo & "B", ReportDocument.LastPrinted)
+        Assert.Contains("150", ReportDocument.LastPrinted)
+    End Sub
+
+    <Fact> Public Sub La_produccion_suma_el_producto_y_descuenta_su_materia_prima()
+        Dim codigo = "PRD" & Now.ToString("HHmmssfff")
+        Dim materias = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo & "P", 150, 2)
+                 Producto(codigo & "M", 10, 10)
+                 Valor("UPDATE productos SET es_produccion = 1 WHERE prod_id = ?", codigo & "P")
+                 Valor("UPDATE productos SET es_matprim = 1 WHERE prod_id = ?", codigo & "M")
+                 Valor("INSERT INTO productos_matprim (prod_id, matprim_id, prod_descrip, cant, vps_id) VALUES (?, ?, 'MATERIA', 3, 1)", codigo & "P", codigo & "M")
+                 Abrir("ProduccionDeProductosToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_PRODUCCION)()
+                 f.bEnvioGrilla.PerformClick()
+                 Assert.Equal(0, f.grilla.RowCount)
+                 Responder(Of Productos_BUS_OBJ)(Sub(d)
+                                                     d.tbus.Text = codigo
+                                                     Evento(d.grilla, "OnDoubleClick", EventArgs.Empty)
+                                                 End Sub)
+                 f.ToolStripButton1.PerformClick()
+                 Assert.Equal("Produccion Maxima: 3", f.lCantMaxProd.Text)
+                 Responder(Of Productos_MATPRIM_BUS)(Sub(d) d.BeginInvoke(Sub()
+                                                                             materias = d.grilla.RowCount
+                                                                             d.menuSalir.PerformClick()
+                                                                         End Sub))
+                 f.bVerMatPrim.PerformClick()
+                 f.tcan.Text = "2"
+                 f.bEnvioGrilla.PerformClick()
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 f.menuSalir.PerformClick()
+                 Assert.Equal("La operación fue realizada correctamente", Mensajes(0))
+             End Sub)
+        Assert.Equal(1, materias)
+        Assert.Equal({4.0, 4.0}, {CDbl(Campo(codigo & "P", "prod_stock_act")), CDbl(Campo(codigo & "M", "prod_stock_act"))})
+        Assert.Equal(2.0, CDbl(Valor("SELECT prod_cant FROM productos_producidos WHERE prod_id = ?", codigo & "P")))
+        Assert.Equal("2>4", CStr(Valor("SELECT concat(stock_ant, '>', stock_nue) FROM productos_hist WHERE prod_id = ?", codigo & "P")))
+        Assert.Equal("10>4", CStr(Valor("SELECT concat(stock_ant, '>', stock_nue) FROM productos_hist WHERE prod_id = ?", codigo & "M")))
+    End Sub
+
+    <Fact> Public Sub Los_atributos_de_un_tipo_de_producto_se_agregan_y_modifican()
+        Dim tipo = "TIPO " & Now.ToString("HHmmssfff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Valor("INSERT INTO productos_tipo (descrip, vps_id) VALUES (?, 1)", tipo)
+                 Responder(Of TIPO_MERCADERIA_ABM)(Sub(t) t.BeginInvoke(Sub()
+                                                                           Fila(t.grilla, 1, tipo)
+                                                                           t.AgregarSubRubroToolStripMenuItem.PerformClick()
+                                                                           t.menuSalir.PerformClick()
+                                                                       End Sub))
+                 Responder(Of ATRIBUTOS_DE_PRODUCTOS)(Sub(a) a.BeginInvoke(Sub()
+                                                                              a.menuGuardar.PerformClick()
+                                                                              a.tdes.Text = "COLOR"
+                                                                              a.corden.Text = "Atributo 1"
+                                                                              a.menuGuardar.PerformClick()
+                                                                              a.tdes.Text = "TALLE"
+                                                                              a.corden.Text = "Atributo 2"
+                                                                              a.menuGuardar.PerformClick()
+                                                                              Fila(a.grilla, 1, "TALLE")
+                                                                              a.tdes.Text = "TALLE ROPA"
+                                                                              a.cfecha_valida.Checked = True
+                                                                              a.menuGuardar.PerformClick()
+                                                                              a.menuSalir.PerformClick()
+                                                                          End Sub))
+                 For i = 1 To 4
+                     ResponderMensaje()
+                 Next
+                 Abrir("TipoDeProductosToolStripMenuItem_Click")
+                 Assert.Equal("El Atributo Nombre no puede ser vacio", Mensajes(0))
+             End Sub)
+        Assert.Equal("COLOR Atributo 1 NO|TALLE ROPA Atributo 2 SI", CStr(Valor("SELECT group_concat(concat_ws(' ', att_desc, orden, valida_fecha) ORDER BY att_id SEPARATOR '|') " &
+                                                                         "FROM atributos a JOIN productos_tipo t ON a.tipo_id = t.tipo_id WHERE t.descrip = ?", tipo)))
+    End Sub
+
+    <Fact> Public Sub El_consultador_de_precios_muestra_el_producto_leido_o_inexistente()
+        Dim codigo = "CON" & Now.ToString("HHmmssfff")
+        Dim vistos As New List(Of String)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 150, 5)
+                 Abrir("menuMODULO_PRODUCTOS_Click")
+                 Dim f = Abierto(Of CONSULTADOR_PRECIOS)()
+                 For Each leido In {codigo & "X", codigo}
+                     f.tcod.Text = leido
+                     Evento(f.tcod, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                     vistos.Add(f.ldetalle.Text & " " & f.lprecio.Text)
+                 Next
+                 f.Close()
+             End Sub)
+        Assert.Equal({"Producto Inexistente $ 0.00", "PRUEBA " & codigo & " $150"}, vistos)
+    End Sub
+
+    <Fact> Public Sub Los_productos_a_subir_a_la_web_se_listan_exportan_y_van_a_etiquetas()
+        Dim codigo = "WEB" & Now.ToString("HHmmssfff")
+        Dim desde = Now
+        Dim filas = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 150, 5)
+                 Valor("UPDATE productos SET fecha_ult_mov = NOW() WHERE prod_id = ?", codigo)
+                 Responder(Of CONF_PROD_BUS_ACTUALIZAR)(Sub(f) f.BeginInvoke(Sub()
+                                                                                f.fecha1.Value = Today
+                                                                                f.menuNuevo.PerformClick()
+                                                                                f.tbus.Text = codigo
+                                                                                filas = f.grilla.RowCount
+                                                                                f.menuExportar.PerformClick()
+                                                                                f.EnviarAEtiquetasToolStripMenuItem.PerformClick()
+                                                                                f.menuSalir.PerformClick()
+                                                                            End Sub))
+                 ResponderMensaje()
+                 ResponderMensaje()
+                 Dim conf As New Configuracion_ABM
+                 conf.GetType().GetMethod("bListarProductosSinActualizar_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(conf, New Object() {Nothing, EventArgs.Empty})
+                 conf.Dispose()
+             End Sub)
+        Assert.Equal(1, filas)
+        Assert.Contains(Exportado("productos_*.csv", desde), Function(l) l.StartsWith(codigo & ";PRUEBA " & codigo))
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
+    End Sub
+
+    <Fact> Public Sub El_aviso_de_producto_muestra_su_texto_y_se_cierra()
+        Dim texto = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Responder(Of MSGBOX_PRODUCTO)(Sub(m)
+                                                   texto = m.Label4.Text
+                                                   m.bcerrar.PerformClick()
+                                               End Sub)
+                 LanteVia.My.MyProject.Forms.MSGBOX_PRODUCTO.Label4.Text = "Error, el producto NO esta Habilitado para la venta"
+                 LanteVia.My.MyProject.Forms.MSGBOX_PRODUCTO.ShowDialog()
+             End Sub)
+        Assert.Equal("Error, el producto NO esta Habilitado para la venta", texto)
+    End Sub
+
+    <Fact> Public Sub La_importacion_pide_un_archivo_antes_de_comprobar_o_importar()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("ImportacionSimpleToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_IMPORT)()
+                 ResponderMensaje()
+                 f.MenuControl.PerformClick()
+                 ResponderMensaje()
+                 f.MenuImportar.PerformClick()
+                 f.menuSalir.PerformClick()
+                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes)
+             End Sub)
     End Sub
 End Class
