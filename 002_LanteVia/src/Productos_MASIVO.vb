@@ -501,8 +501,9 @@ L0:
                 cmd.CommandText = sql
                 cmd.Parameters.Clear()
                 ' Column 2 holds the value set by Aplicar, or the value loaded from the database
-                ' if Aplicar was not used.
-                cmd.Parameters.AddWithValue("valor", Convertir(grilla.Item(2, i).Value))
+                ' if Aplicar was not used. Convertir makes decimal commas points, so a product name
+                ' goes as it is (its commas are text).
+                cmd.Parameters.AddWithValue("valor", IIf(Campo = "prod_descrip", grilla.Item(2, i).Value, Convertir(grilla.Item(2, i).Value)))
                 cmd.Parameters.AddWithValue("prod_id", grilla.Item(0, i).Value)
                 cmd.Parameters.AddWithValue("vps_id", vclass_login.VPS_ID)
                 cmd.ExecuteNonQuery()

@@ -165,7 +165,7 @@ Public Class ProductosTests
         Assert.Equal({1, 1, 1}, {"productos", "productos_hist", "proveedores_listas"}.Select(Function(t) CInt(Valor("SELECT count(*) FROM " & t & " WHERE prod_id = ?", codigo & "N"))))
     End Sub
 
-    <Fact> Public Sub La_modificacion_masiva_rechaza_un_valor_no_numerico_y_guarda_el_stock_critico()
+    <Fact> Public Sub La_modificacion_masiva_rechaza_un_valor_no_numerico_y_guarda_stock_critico_y_nombres_con_coma()
         Dim codigo = "MAS" & Now.ToString("HHmmssfff")
         EnUI(Sub()
                  IngresoAdministrador()
@@ -188,10 +188,18 @@ Public Class ProductosTests
                  Clave("admin")
                  ResponderMensaje()
                  f.MenuGuarda.PerformClick()
+                 f.ccampo.Text = "Reemplazar en Nombre del Articulo"
+                 f.tcad.Text = "PRUEBA"
+                 f.tval.Text = "CAJA, ROJA"
+                 f.bAplicar.PerformClick()
+                 Clave("admin")
+                 ResponderMensaje()
+                 f.MenuGuarda.PerformClick()
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Error, el campo debe ser numerico.", "La operación fue realizada correctamente"}, Mensajes)
+                 Assert.Equal({"Error, el campo debe ser numerico.", "La operación fue realizada correctamente", "La operación fue realizada correctamente"}, Mensajes)
              End Sub)
         Assert.Equal({5.0, 5.0}, {CDbl(Campo(codigo & "A", "prod_stock_cri")), CDbl(Campo(codigo & "B", "prod_stock_cri"))})
+        Assert.Equal("CAJA, ROJA " & codigo & "A", CStr(Campo(codigo & "A", "prod_descrip")))
     End Sub
 
     <Fact> Public Sub La_eliminacion_masiva_pide_clave_y_borra_los_productos_buscados()
@@ -541,5 +549,31 @@ Public Class ProductosTests
                  f.menuSalir.PerformClick()
                  Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes)
              End Sub)
+    End Sub
+    <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_y_abre_otro_producto()
+        Dim codigo = "BF1" & Now.ToString("HHmmssfff")
+        Dim filas = 0
+        Dim ficha = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 150, 5)
+                 Abrir("AltaDeProductoToolStripMenuItem_Click")
+                 Dim abm = Abierto(Of Productos_ABM)()
+                 Evento(abm, "OnKeyDown", New KeyEventArgs(Keys.F1))
+                 Dim b = Abierto(Of Productos_BUS)()
+                 b.tbus.Text = codigo
+                 filas = b.grilla.RowCount
+                 ResponderMensaje()
+                 b.EnviarAEtiquetasToolStripMenuItem.PerformClick()
+                 b.AbrirProductoToolStripMenuItem.PerformClick()
+                 Dim otro = Abierto(Of Productos_ABM)()
+                 ficha = otro.tcod.Text & " " & otro.tdes.Text
+                 otro.Close()
+                 b.menuSalir.PerformClick()
+                 abm.Close()
+             End Sub)
+        Assert.Equal(1, filas)
+        Assert.Equal(codigo & " PRUEBA " & codigo, ficha)
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
     End Sub
 End Class
