@@ -61,8 +61,7 @@ Public Class Ventas_NOTA_CREDITO
                                Math.Round(r("prod_iva_xcant") * vFactor, 2), Math.Round(r("prod_preciou_sin_iva") * vFactor, 2), r("prod_precos"), 0, 0, r("cant_ponderada_unit"))
         Next
 
-        Guardo_Nota_de_Credito(unaVenta_id, vMonto, Math.Round(unaVenta.total_iva_venta * vFactor, 2), unaVenta_id, "NOTA CREDITO R", unaGrilla, "", "", "", unaVenta, "", 0, Now)
-        If Tiene_Nota_Credito(unaVenta_id) = "" Then Return vMontoOrig
+        If Not Guardo_Nota_de_Credito(unaVenta_id, vMonto, Math.Round(unaVenta.total_iva_venta * vFactor, 2), unaVenta_id, "NOTA CREDITO R", unaGrilla, "", "", "", unaVenta, "", 0, Now) Then Return vMontoOrig
 
         CargoLogFacturaHIST(unaVenta_id, "Generacion de Nota de Credito R " & IIf(vMonto < unaVenta.total_venta, "Parcial", "Total") & " Importe $ " & vMonto.ToString)
         Return vMonto
