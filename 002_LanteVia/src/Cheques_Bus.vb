@@ -114,7 +114,7 @@ Public Class Cheques_Bus
         ' Column indexes follow the SELECT order. Column 0 is cheque_id, hidden but read by
         ' AbroCHEQUE and RetornoProducto. Columns 2 and 4 receive the TOTAL label and sum, so
         ' reordering the SELECT breaks all of these.
-        grilla.Columns.Item(0).Width = 0
+        grilla.Columns.Item(0).Width = 5
         grilla.Columns.Item(0).Visible = False
         grilla.Columns.Item(1).Width = 80
         grilla.Columns.Item(2).Width = 200

@@ -77,7 +77,7 @@ Public Class Cheques_SELECT
     Private Sub TamanioColumnas()
         ' Column 0 is cheque_id and stays hidden, but Recupero_Cheque_Nro reads the id from column
         ' 0, so the SELECT must keep cheque_id first.
-        grilla.Columns(0).Width = 0
+        grilla.Columns(0).Width = 5
 
         grilla.Columns(0).Visible = False ' id
 

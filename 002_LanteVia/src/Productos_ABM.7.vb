@@ -368,7 +368,7 @@ Partial Public Class Productos_ABM
 
             ' Widths and the Item(1), Item(2) and Item(3) reads elsewhere rely on the SELECT
             ' column order: ProdID, Codigo, Descripcion, Cantidad.
-            grilla_produccion.Columns(0).Width = 0
+            grilla_produccion.Columns(0).Width = 5
             grilla_produccion.Columns(0).Visible = False
             grilla_produccion.Columns(1).Width = 120
             grilla_produccion.Columns(2).Width = 400
@@ -499,7 +499,7 @@ Partial Public Class Productos_ABM
             Dim costo As Double = 0
 
             grilla_subprod.DataSource = table
-            grilla_subprod.Columns(0).Width = 0
+            grilla_subprod.Columns(0).Width = 5
             grilla_subprod.Columns(0).Visible = False
             grilla_subprod.Columns(1).Width = 120
             grilla_subprod.Columns(2).Width = 400

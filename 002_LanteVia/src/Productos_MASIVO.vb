@@ -128,7 +128,7 @@ Public Class Productos_MASIVO
             Case "Usar Rentabilidad"
                 grilla.Columns(2).Width = 100
             Case Else
-                grilla.Columns(2).Width = 0
+                grilla.Columns(2).Width = 5
         End Select
     End Sub
     Private Sub tbus_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)

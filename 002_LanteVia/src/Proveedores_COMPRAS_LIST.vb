@@ -72,7 +72,7 @@ Public Class Proveedores_COMPRAS_LIST
         grilla.Columns(4).Width = 80
         grilla.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         grilla.Columns(5).Width = 110
-        grilla.Columns(6).Width = 0
+        grilla.Columns(6).Width = 5
         grilla.Columns(6).Visible = False
         grilla.Columns(7).Width = 60
         grilla.Columns(8).Width = 60

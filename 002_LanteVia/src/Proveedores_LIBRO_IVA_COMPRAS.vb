@@ -108,7 +108,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
 
     Private Sub TamanioColumnas()
         grilla.Columns(0).Width = 50
-        grilla.Columns(0).Width = 0
+        grilla.Columns(0).Width = 5
         grilla.Columns(1).Width = 100
         grilla.Columns(2).Width = 150
         grilla.Columns(3).Width = 80
@@ -146,7 +146,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
         grilla.Columns(15).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         grilla.Columns(16).Width = 80
         grilla.Columns(16).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        grilla.Columns(17).Width = 0
+        grilla.Columns(17).Width = 5
         grilla.Columns(17).Visible = 0
 
     End Sub

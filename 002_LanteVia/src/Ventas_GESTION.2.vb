@@ -41,11 +41,11 @@ Partial Public Class Ventas_GESTION
         grilla.Columns(4).Width = 80 'prod total
         grilla.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         ' Columns are hidden rather than removed so the positions of later columns stay the same.
-        grilla.Columns(5).Width = 0  'subTotal
+        grilla.Columns(5).Width = 5  'subTotal
         grilla.Columns(5).Visible = False
-        grilla.Columns(6).Width = 0 'unitario sin iva .. lo uso para NC a veces
+        grilla.Columns(6).Width = 5 'unitario sin iva .. lo uso para NC a veces
         grilla.Columns(6).Visible = False
-        grilla.Columns(7).Width = 0 'precio de costo unitario del artículo
+        grilla.Columns(7).Width = 5 'precio de costo unitario del artículo
         grilla.Columns(7).Visible = False
         grilla.Columns(8).Visible = False 'atributo_id
         grilla.Columns(9).Width = 50

@@ -224,15 +224,15 @@ Partial Public Class RESTO_ABM
         grilla.Columns(4).Width = 90
         grilla.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         grilla.Columns(4).ReadOnly = True
-        grilla.Columns(5).Width = 0
+        grilla.Columns(5).Width = 5
         grilla.Columns(5).Visible = False
-        grilla.Columns(6).Width = 0
+        grilla.Columns(6).Width = 5
         grilla.Columns(6).Visible = False
-        grilla.Columns(7).Width = 0
+        grilla.Columns(7).Width = 5
         grilla.Columns(7).Visible = False
-        grilla.Columns(8).Width = 0
+        grilla.Columns(8).Width = 5
         grilla.Columns(8).Visible = False
-        grilla.Columns(9).Width = 0
+        grilla.Columns(9).Width = 5
         grilla.Columns(9).Visible = False
 
         grilla.Columns(vcol_codatrib).Width = 50
@@ -246,7 +246,7 @@ Partial Public Class RESTO_ABM
         grilla.Columns(vcol_att2_desc).Width = 50
         grilla.Columns(vcol_att2_desc).Visible = False
 
-        grilla.Columns(vcol_ivapro).Width = 0
+        grilla.Columns(vcol_ivapro).Width = 5
         grilla.Columns(vcol_ivapro).Visible = False
 
     End Sub
