@@ -18,6 +18,12 @@ ByVal sender As System.Object, ByVal e As System.EventArgs) _
 Handles StatusBarToolStripMenuItem.Click
         StatusStrip.Visible = StatusBarToolStripMenuItem.Checked
     End Sub
+    ''' <summary>The toolbar is the three buttons at the right of the menu (products module only with sys_precios, as in Permisos).</summary>
+    Private Sub ToolBarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBarToolStripMenuItem.Click
+        menuAlerta.Visible = ToolBarToolStripMenuItem.Checked
+        menuAlertaCTA.Visible = ToolBarToolStripMenuItem.Checked
+        menuMODULO_PRODUCTOS.Visible = ToolBarToolStripMenuItem.Checked And sys_precios = 1
+    End Sub
     Private Sub CascadeToolStripMenuItem_Click( _
     ByVal sender As System.Object, ByVal e As System.EventArgs)
         LayoutMdi(MdiLayout.Cascade)
@@ -56,8 +62,10 @@ Handles StatusBarToolStripMenuItem.Click
         Thread.CurrentThread.CurrentUICulture = New CultureInfo("es")
         ' Clearing the controls and calling InitializeComponent again rebuilds the whole form
         ' after the UI culture is switched to Spanish, so any localized resources are read in that
-        ' culture. This also replaces every menu item created by the designer.
+        ' culture. This also replaces every menu item created by the designer. Clear also takes
+        ' away the MDI client area; dropping the flag lets InitializeComponent make a new one.
         Controls.Clear()
+        IsMdiContainer = False
         InitializeComponent()
         ' Repeated because the items rebuilt by InitializeComponent come back enabled. The first
         ' call only affected the discarded items.
