@@ -88,6 +88,8 @@ make_afip_certificate() {
     mkdir -p "$dir"
     [ -f "$dir/prueba.key" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=lantevia prueba" \
         -keyout "$dir/prueba.key" -out "$dir/prueba.crt" 2>/dev/null
+}
+
 # listening PORT: true when something accepts connections on 127.0.0.1:PORT.
 listening() { (exec 3<>/dev/tcp/127.0.0.1/"$1") 2>/dev/null; }
 
