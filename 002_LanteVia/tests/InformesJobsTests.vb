@@ -186,6 +186,11 @@ Public Class InformesJobsTests
                     Dim rep = Impreso(Sub() Clic(f, "menuImprimir"))
                     Assert.Equal("rep_detallado_ventas.rpt", rep(0))
                     Assert.Equal(4, rep.Count(Function(l) l.Contains(Marca)))
+                    Assert.Equal("rep_detallado_ventas_ganancia.rpt", Impreso(Sub() Clic(f, "bImprimirGanancia"))(0))
+                    ' The product of the first row left out, from the grid's context menu.
+                    f.grilla.CurrentCell = f.grilla(1, 0)
+                    f.ExluriProductoToolStripMenuItem.PerformClick()
+                    Assert.Equal({"IJ-P2", "IJ-P2", "0"}, Columna(Grilla(f), "Codigo"))
                     ' One seller only.
                     CType(Control(f, "cvend"), ComboBox).Text = "Ana Vendedora"
                     Clic(f, "menuNuevo")
@@ -251,6 +256,13 @@ Public Class InformesJobsTests
                     f.cneg.Checked = True
                     Clic(f, "menuNuevo")
                     Assert.Equal({"IJ-S3"}, Columna(Grilla(f), "Codigo"))
+                    ' A text no product has: nothing listed, nothing exported.
+                    f.tbus.Text = "InfJobs Ninguno"
+                    Clic(f, "menuNuevo")
+                    Assert.Equal(0, Grilla(f).Rows.Count)
+                    Dim antes = Now
+                    Clic(f, "menuExportar")
+                    Assert.Empty(New DirectoryInfo(Path.GetTempPath()).GetFiles("productos_stock_*.csv").Where(Function(x) x.LastWriteTime >= antes))
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -274,6 +286,9 @@ Public Class InformesJobsTests
                     Assert.Equal({"60", "300"}, rep.Skip(3).Select(Function(l) l.Split(vbTab)(2)))
                     rep = Impreso(Sub() Clic(f, "ToolStripButton2"))
                     Assert.Equal({"100", "500"}, rep.Skip(3).Select(Function(l) l.Split(vbTab)(2)))
+                    f.tbus.Text = "InfJobs Ninguno"
+                    Clic(f, "menuRequerir")
+                    Assert.Equal({"0"}, Columna(Grilla(f), "SValPrecio"))
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -297,6 +312,9 @@ Public Class InformesJobsTests
                     f.cprov.Text = "Proveedor General"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"Proveedor General", "TOTAL"}, Columna(Grilla(f), "Proveedor"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Proveedor"))
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -320,6 +338,9 @@ Public Class InformesJobsTests
                     f.crub.Text = "Sin Especificar"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"Sin Especificar", "TOTAL"}, Columna(Grilla(f), "Rubros"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Rubros"))
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -345,6 +366,9 @@ Public Class InformesJobsTests
                     Clic(f, "menuNuevo")
                     Assert.Equal({"IJ-P1", ""}, Columna(Grilla(f), "Codigo"))
                     Assert.Equal("InfJobs Cliente 2", Columna(Grilla(f), "Cliente")(0))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Producto"))
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -376,6 +400,9 @@ Public Class InformesJobsTests
                     f.cFecTip.Text = "Fecha Factura"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"0002-00000011"}, Columna(Grilla(f), "FactNumero"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal(0, Grilla(f).Rows.Count)
                 End Sub)
         Finally
             EnUI(AddressOf Borro)
@@ -396,6 +423,12 @@ Public Class InformesJobsTests
                     Assert.Equal(4, Exporto(f).Length)
                     Clic(f, "bControlConsistencias")
                     Assert.Equal(Drawing.Color.White, f.grilla.Rows(0).DefaultCellStyle.BackColor)
+                    Assert.Equal(Drawing.Color.White, f.grilla.Rows(1).DefaultCellStyle.BackColor)
+                    ' A total that is not the sum of its parts is marked.
+                    Valor("UPDATE factura SET fiscal_total = 340 WHERE fact_id = ?", v(0))
+                    Clic(f, "menuNuevo")
+                    Clic(f, "bControlConsistencias")
+                    Assert.Equal(Drawing.Color.Salmon, f.grilla.Rows(0).DefaultCellStyle.BackColor)
                     Assert.Equal(Drawing.Color.White, f.grilla.Rows(1).DefaultCellStyle.BackColor)
                     Dim rep = Impreso(Sub() Clic(f, "bImprimirLibroIva"))
                     Assert.Equal("rep_libro_iva_ventas.rpt", rep(0))
