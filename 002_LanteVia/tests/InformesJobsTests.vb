@@ -124,6 +124,7 @@ Public Class InformesJobsTests
     Private Shared Sub Borro()
         Valor("DELETE fd FROM factura_detalle fd JOIN factura f ON f.fact_id = fd.fact_id WHERE f.fact_obs = ?", Marca)
         Valor("DELETE fc FROM factura_cliente fc JOIN factura f ON f.fact_id = fc.fact_id WHERE f.fact_obs = ?", Marca)
+        Valor("DELETE h FROM factura_hist h JOIN factura f ON f.fact_id = h.fact_id WHERE f.fact_obs = ?", Marca)
         Valor("DELETE FROM factura WHERE fact_obs = ?", Marca)
         Valor("DELETE FROM clientes WHERE clie_nombres LIKE 'InfJobs Cliente%'")
         Valor("DELETE FROM gastos WHERE gasto_descrip = ?", Marca)
