@@ -101,6 +101,7 @@ Public Class InformesJobsTests
                  Loop
              End Sub)
         If falla IsNot Nothing Then Throw New Exception(falla.Message, falla)
+        Assert.True(listo, GetType(T).Name & " did not open")
     End Sub
 
     ''' <summary>A sale of ent 1 with its lines {code, description, quantity, price, cost, supplier, category}.</summary>
@@ -444,6 +445,8 @@ Public Class InformesJobsTests
                     ResponderMensaje(DialogResult.Yes)
                     ResponderMensaje()
                     f.ModificarValoresToolStripMenuItem.PerformClick()
+                    ' Left undisposed, Mono's finalizer disposes it at exit after its owner and fails.
+                    LanteVia.My.MyProject.Forms.VENTAS_Libro_IVA_MOD.Dispose()
                     Elijo(f.cclie, "InfJobs Cliente 2")
                     Clic(f, "menuNuevo")
                     Assert.Equal({CStr(v(1)), "0"}, Columna(Grilla(f), "numero"))
