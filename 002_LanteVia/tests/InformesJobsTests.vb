@@ -61,9 +61,13 @@ Public Class InformesJobsTests
         Dim antes = Now.AddSeconds(-1)
         Clic(f, "menuExportar")
         ' The temporary folder is shared with other runs: the file is the one that starts with this grid's columns.
+        ' It is removed once read, so no later export mistakes it for its own.
         Dim cabecera = String.Join(";", CType(Control(f, "grilla"), DataGridView).Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name))
-        Return New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).
-            Select(Function(x) File.ReadAllLines(x.FullName)).Last(Function(l) l.Length > 0 AndAlso l(0) = cabecera)
+        Dim csv = New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).
+            Last(Function(x) File.ReadLines(x.FullName).FirstOrDefault() = cabecera)
+        Dim lineas = File.ReadAllLines(csv.FullName)
+        csv.Delete()
+        Return lineas
     End Function
 
     ''' <summary>Runs the print action; returns the lines of what the report viewer shows, and closes it.</summary>
@@ -122,6 +126,12 @@ Public Class InformesJobsTests
         Return fact
     End Function
 
+    ''' <summary>Removes the rows made and lets another run of these tests (the database is shared) go on.</summary>
+    Private Shared Sub Fin()
+        Borro()
+        Valor("SELECT RELEASE_LOCK('InformesJobsTests')")
+    End Sub
+
     Private Shared Sub Borro()
         Valor("DELETE fd FROM factura_detalle fd JOIN factura f ON f.fact_id = fd.fact_id WHERE f.fact_obs = ?", Marca)
         Valor("DELETE fc FROM factura_cliente fc JOIN factura f ON f.fact_id = fc.fact_id WHERE f.fact_obs = ?", Marca)
@@ -142,6 +152,7 @@ Public Class InformesJobsTests
         Dim ids As Integer() = Nothing
         EnUI(Sub()
                  IngresoAdministrador()
+                 Valor("SELECT GET_LOCK('InformesJobsTests', 600)")
                  Borro()
                  clientes = {0, 0, 0}
                  For i = 1 To 2
@@ -204,7 +215,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Producto"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -234,7 +245,7 @@ Public Class InformesJobsTests
                     Assert.Empty(New DirectoryInfo(Path.GetTempPath()).GetFiles("Transport_*.csv").Where(Function(x) x.LastWriteTime >= antes))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -267,7 +278,7 @@ Public Class InformesJobsTests
                     Assert.Empty(New DirectoryInfo(Path.GetTempPath()).GetFiles("productos_stock_*.csv").Where(Function(x) x.LastWriteTime >= antes))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -293,7 +304,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"0"}, Columna(Grilla(f), "SValPrecio"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -319,7 +330,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Proveedor"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -345,7 +356,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Rubros"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -373,7 +384,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Producto"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -407,7 +418,7 @@ Public Class InformesJobsTests
                     Assert.Equal(0, Grilla(f).Rows.Count)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -461,7 +472,7 @@ Public Class InformesJobsTests
                     Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -479,7 +490,7 @@ Public Class InformesJobsTests
                     Assert.False(f.Visible)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -502,7 +513,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "descrip"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 End Class
