@@ -403,6 +403,11 @@ Public Class InformesJobsTests
                     Dim rep = Impreso(Sub() Clic(f, "menuImprimir"))
                     Assert.Equal("rep_fiscal.rpt", rep(0))
                     Assert.Equal(4, rep.Count(Function(l) l.Contains(Marca)))
+                    ' The detail of the sale on the second row (A, two products), from the context menu.
+                    f.grilla.CurrentCell = f.grilla(1, 1)
+                    rep = Impreso(Sub() f.VerResumenToolStripMenuItem.PerformClick())
+                    Assert.Equal("rep_ventas_detalle.rpt", rep(0))
+                    Assert.Equal({"IJ-P1", "IJ-P2"}, rep.Where(Function(l) l.Contains(Marca)).Select(Function(l) l.Split(vbTab)(9)))
                     ' One customer.
                     Elijo(f.cclie, "InfJobs Cliente 2")
                     Clic(f, "menuNuevo")
