@@ -48,8 +48,22 @@ CREATE TABLE conf_com (
   com_host_pas varchar(50) DEFAULT '',
   com_host_sinc varchar(2) DEFAULT 'NO',
   com_emp_cod varchar(20) DEFAULT '',
+  afip_mod_hab varchar(60) DEFAULT NULL,
+  com_ib varchar(20) DEFAULT NULL,
+  com_iniact varchar(50) DEFAULT NULL,
   com_host_db varchar(50) NOT NULL DEFAULT '',
   PRIMARY KEY (com_id)
+) ENGINE=InnoDB DEFAULT CHARSET=latin1;
+
+-- conf_afip and the three conf_com columns above are what the upgrade's AGREGO_TABLA_CONF_AFIP makes;
+-- they are here so the seed can point conf_afip at the test certificate and key setup.sh makes.
+CREATE TABLE conf_afip (
+  afip_id int(10) unsigned NOT NULL AUTO_INCREMENT,
+  afip_wsaa varchar(300) NOT NULL DEFAULT '',
+  afip_wsfe varchar(300) NOT NULL DEFAULT '',
+  afip_wspfd varchar(300) NOT NULL DEFAULT '',
+  afip_wspas varchar(200) NOT NULL DEFAULT '',
+  PRIMARY KEY (afip_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE conf_sistema (
@@ -290,7 +304,7 @@ CREATE TABLE productos_temp (
   prod_id varchar(200) NOT NULL,
   prod_descrip varchar(250) DEFAULT NULL,
   prod_precio double DEFAULT 0,
-  PRIMARY KEY (prod_id)
+  KEY (prod_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE clientes (
@@ -354,6 +368,15 @@ CREATE TABLE cuenta_corriente_prov (
   PRIMARY KEY (id),
   KEY idx_ccp_prov (prov_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
+
+-- The customers' statements read this and the upgrade pass does not make it: the balance of
+-- f_cliente_deuda (payments by their forms of payment, less debts) limited to fecha1..fecha2.
+CREATE FUNCTION f_cliente_saldo_fechas(unClie_id varchar(200), fecha1 datetime, fecha2 datetime) RETURNS double
+  DETERMINISTIC
+  RETURN round(ifnull((SELECT sum(ff.importe) FROM cuenta_corriente cc INNER JOIN cuenta_corriente_clie_fp ff ON cc.id = ff.ccid
+                       WHERE operacion LIKE 'PAGO%' AND cliente_id = unClie_id AND fecha BETWEEN fecha1 AND fecha2), 0)
+             - ifnull((SELECT sum(monto) FROM cuenta_corriente
+                       WHERE operacion LIKE 'DEUDA%' AND cliente_id = unClie_id AND fecha BETWEEN fecha1 AND fecha2), 0), 2);
 
 CREATE TABLE factura (
   fact_id int(10) unsigned NOT NULL AUTO_INCREMENT,
@@ -625,6 +648,9 @@ VALUES (1, 'scc_remoto', '', 'sccplat', 'sccplat', 'http://127.0.0.1:8086/', 1,
   '127.0.0.1', 'ventas@comercio.example', 'ventas', 'ventas', '2525',
   'Estimado/a @Cliente: le enviamos adjunto su @Tipo.', 'Comercio Demo');
 
+INSERT INTO conf_afip (afip_id, afip_wspfd, afip_wspas)
+VALUES (1, '/var/lib/lantevia/afip/prueba.crt', '/var/lib/lantevia/afip/prueba.key');
+
 INSERT INTO perfiles (id, descrip) VALUES (1, 'Administrador'), (2, 'Encargado'), (3, 'Vendedor');
 
 INSERT INTO usuarios (usu_id, usu_nombre, usu_nomyap, usu_clave, usu_perfil, usu_dir, usu_tel, usu_activo)
@@ -661,4 +687,4 @@ INSERT INTO gastos_det (id, descrip) VALUES (1, 'Varios');
 
 -- prov_id 0 stands for "no supplier" (Proveedores_ABM sets it when a supplier is deleted).
 INSERT INTO proveedores (prov_id, prov_razsoc, prov_cativa, prov_habilitado)
-VALUES (0, 'Sin Proveedor', 'Consumidor Final', 'SI'), (1, 'Proveedor General', 'Consumidor Final', 'SI');
+VALUES (0, 'Sin Especificar', 'Consumidor Final', 'SI'), (1, 'Proveedor General', 'Consumidor Final', 'SI');
