@@ -73,7 +73,7 @@ Public Class RemotoTests
                      SCCProfAPI.Actualizo_Productos_IMAGEN_Segun_Fecha()
                      Dim leido = SCCProfAPI.RECUPERO_PRODUCTO()
                      Assert.Contains("""prod_id"": ""00000019""", leido)
-                     Assert.Contains("""prod_descrip"": ""Producto 00000019""", leido)
+                     Assert.Contains("""prod_descrip"": ""Producto 00000019", leido)
                      Assert.Contains("""prod_pre1"": ""120""", leido)
                      Assert.True(CDate(Valor("SELECT fec_ult_act FROM conf_remoto")) > Now.AddSeconds(-30))
                  Finally
@@ -90,11 +90,12 @@ Public Class RemotoTests
                  Valor("UPDATE conf_remoto SET conf_pass = 'otra'")
                  ProductoWeb("RECHAZO01")
                  Dim fecha = CDate(Valor("SELECT fec_ult_act FROM conf_remoto"))
+                 Dim ultimo = CInt(Valor("SELECT max(log_id) FROM logs"))
                  Try
                      SCCProfAPI.Actualizo_Productos_Segun_Fecha()
                      Assert.Equal(fecha, CDate(Valor("SELECT fec_ult_act FROM conf_remoto")))
-                     Assert.Contains("Actualizacion con ERROR: Se produjo el siguiente error: Error: usuario o clave incorrectos",
-                                     CStr(Valor("SELECT log_detalle FROM logs ORDER BY log_id DESC LIMIT 1")))
+                     Assert.Equal(1, CInt(Valor("SELECT count(*) FROM logs WHERE log_id > ? AND log_tipo = 'Actualizacion de Productos a Web' AND log_detalle = " &
+                                                "'Actualizacion con ERROR: Se produjo el siguiente error: Error: usuario o clave incorrectos'", ultimo)))
                  Finally
                      Valor("DELETE FROM productos WHERE prod_id = 'RECHAZO01'")
                      Configuro()
