@@ -644,7 +644,7 @@ VALUES (1, 'Comercio Demo', 'Calle 123', '0000-0000', '20-00000000-0', 'localhos
 
 INSERT INTO conf_remoto (conf_id, conf_hash, conf_uso, conf_user, conf_pass, conf_url, conf_tiempo,
   tmail_host, tmail_from, tmail_pas, tmail_user, tmail_port, tmail_cuerpo, tmail_firma)
-VALUES (1, 'scc_remoto', '', 'sccplat', 'sccplat', 'http://127.0.0.1:8086/', 1,
+VALUES (1, 'scc_remoto', 'Productos', 'sccplat', 'sccplat', 'http://127.0.0.1:8086/', 30,
   '127.0.0.1', 'ventas@comercio.example', 'ventas', 'ventas', '2525',
   'Estimado/a @Cliente: le enviamos adjunto su @Tipo.', 'Comercio Demo');
 

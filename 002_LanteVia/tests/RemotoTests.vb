@@ -263,7 +263,10 @@ Public Class RemotoTests
                  Formas.Ventas_MAIL_SENDER.Dispose()
                  Valor("DELETE FROM factura_hist WHERE fact_id = 0 AND hst_accion = 'Envio de Mail a Cliente: cliente@cliente.example | Tipo FACTURA B'")
                  Assert.Equal("El mail fue enviado correctamente", Mensajes(0))
-                 Dim mail = Directory.GetFiles(Correo).Select(Function(a) File.ReadAllText(a)).Single(Function(t) t.Contains("Subject: " & asunto))
+                 Dim archivo = Directory.GetFiles(Correo).Single(Function(a) File.ReadAllText(a).Contains("Subject: " & asunto))
+                 Dim mail = File.ReadAllText(archivo)
+                 File.Delete(archivo)
+                 File.Delete(pdf)
                  Assert.Contains("To: cliente@cliente.example", mail)
                  Assert.Contains("Estimado/a Cliente Mail: le enviamos adjunto su FACTURA B.", mail)
                  Assert.Contains("FacturaElectronica_Cliente Mail.PDF", mail)
@@ -285,6 +288,7 @@ Public Class RemotoTests
                  Dim volcado = New DirectoryInfo("/Backups").GetFiles("BACKUP_*.sql").Single(Function(a) a.LastWriteTime >= desde).FullName
                  Assert.Contains("CREATE TABLE `conf_remoto`", File.ReadAllText(volcado))
                  Assert.StartsWith("-- Dump completed", File.ReadLines(volcado).Last(Function(l) l <> ""))
+                 File.Delete(volcado)
              End Sub)
     End Sub
 

@@ -40,6 +40,8 @@ class Plataforma:
         if not cuerpo.startswith("imagen="):
             return False
         datos = base64.b64decode(unquote(cuerpo[len("imagen="):]).lstrip("\\"))
+        if not datos:
+            return False
         with open(os.path.join(self.carpeta, nombre), "wb") as f:
             f.write(datos)
         return True
@@ -62,7 +64,7 @@ class Plataforma:
             d["productos"][p["prod_id"]] = {k: v for k, v in p.items() if k not in ("user", "pass", "hash", "method")}
         elif metodo == "actualizoImagenesProductos":
             if not p.get("prod_id") or not self.imagen(os.path.join("imagenes", quote(p["prod_id"], safe="") + ".jpg"), cuerpo):
-                return "Error: falta prod_id o imagen"
+                return "Error: falta prod_id o la imagen"
         elif metodo == "actualizoDatosEmpresa":
             d["empresa"] = {k: p.get(k, "") for k in ("com_nombre", "com_telefono", "com_direccion")}
             d["empresa"]["logo"] = self.imagen("logo.jpg", cuerpo)
