@@ -83,6 +83,14 @@ Public Class VENTAS_Libro_IVA_MOD
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The callers show the default instance and never dispose it; letting go of the owner on close
+    ''' keeps its later finalization from laying out the owner's disposed controls (Mono does).
+    ''' </summary>
+    Private Sub VENTAS_Libro_IVA_MOD_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Me.Owner = Nothing
+    End Sub
+
     Private Sub VENTAS_Libro_IVA_MOD_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = Chr(Keys.Escape) Then
             e.Handled = True

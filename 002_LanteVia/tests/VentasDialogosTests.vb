@@ -4,15 +4,42 @@
 ''' credit note), the VAT book, the sellers' past settlements and the grouping of remitos.
 ''' </summary>
 Public Class VentasDialogosTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        EnUI(AddressOf Borro)
+    End Sub
+
+    ''' <summary>Everything the tests add goes after each one, so other reports see none of it.</summary>
+    Private Shared Sub Borro()
+        Dim ventas As New List(Of Object)
+        Using cmd As New OdbcCommand("SELECT fact_id FROM factura_detalle WHERE prod_id LIKE 'VDT-%' UNION SELECT fact_id FROM factura_cliente WHERE clie_nomyape = 'Cliente VDT'", class_ConexionODBC.CONN)
+            Using dr = cmd.ExecuteReader()
+                While dr.Read() : ventas.Add(dr(0)) : End While
+            End Using
+        End Using
+        For Each v In ventas
+            For Each tabla In {"factura_hist", "factura_notas_credito_det", "factura_notas_credito", "factura_cliente", "factura_detalle", "factura"}
+                Valor("DELETE FROM " & tabla & " WHERE fact_id = ?", v)
+            Next
+        Next
+        Valor("DELETE FROM productos_hist WHERE prod_id LIKE 'VDT-%'")
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'VDT-%'")
+        Valor("DELETE FROM formas_pago_det WHERE descrip = '3 CUOTAS VDT'")
+        Valor("DELETE FROM transportista WHERE nomyape = 'Transportes VDT'")
+        Valor("DELETE FROM vendedores WHERE nomyape = 'Vendedor VDT'")
+        Valor("DELETE FROM liquidaciones WHERE vendedor = 'Vendedor VDT'")
+        Valor("DELETE FROM clientes WHERE clie_nombres = 'Cliente VDT'")
+    End Sub
 
     ''' <summary>Products, an instalment plan, carriers, a seller and a customer the tests use.</summary>
     Private Shared Sub Datos()
-        If CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = 'VDT-MAN'")) > 0 Then Exit Sub
+        Borro()
         Valor("INSERT INTO productos (prod_id, prod_descrip, prod_precio_manual, es_servicio, prod_pre1, prod_precos, iva_id, prov_id, rubro_id, marca_id, prod_habilitado, prod_stock_act, vps_id, fecha_alta, fecha_ult_mov) VALUES " &
               "('VDT-MAN', 'Corte a medida', 'SI', 0, 100, 50, 1, 1, 1, 1, 'SI', 100, 1, NOW(), NOW()), ('VDT-SRV', 'Servicio tecnico', 'NO', 1, 500, 300, 1, 1, 1, 1, 'SI', 100, 1, NOW(), NOW()), " &
               "('VDT-ART', 'Articulo comun', 'NO', 0, 200, 120, 1, 1, 1, 1, 'SI', 100, 1, NOW(), NOW())")
         Valor("UPDATE formas_pago SET en_uso = 'SI' WHERE descrip = 'TARJETA DE CREDITO'")
-        Valor("INSERT INTO formas_pago_det (fpago_id, descrip, valor) SELECT id, '3 CUOTAS', 10 FROM formas_pago WHERE descrip = 'TARJETA DE CREDITO'")
+        Valor("INSERT INTO formas_pago_det (fpago_id, descrip, valor) SELECT id, '3 CUOTAS VDT', 10 FROM formas_pago WHERE descrip = 'TARJETA DE CREDITO'")
         Valor("INSERT INTO transportista (nomyape) VALUES ('Transportes VDT')")
         Valor("INSERT INTO vendedores (nomyape, activo, comision) VALUES ('Vendedor VDT', 'SI', 5)")
         Valor("INSERT INTO clientes (clie_nombres, clie_habilitado, ent_id, clie_iva) VALUES ('Cliente VDT', 'SI', 1, 'Consumidor Final')")
@@ -137,7 +164,7 @@ Public Class VentasDialogosTests
                  Dim f = Ventas()
                  f.BuscoProducto_EXTERNO("VDT-ART", 0)
                  Responder(Of VENTAS_FORMA_PAGO)(Sub(d)
-                                                     d.cfpago.Text = "TARJETA DE CREDITO" : d.cfpagodet.Text = "3 CUOTAS"
+                                                     d.cfpago.Text = "TARJETA DE CREDITO" : d.cfpagodet.Text = "3 CUOTAS VDT"
                                                      d.ctar.Text = "VISA" : d.tpostnet.Text = "4521"
                                                      d.menuAplicar.PerformClick()
                                                  End Sub)
@@ -145,7 +172,7 @@ Public Class VentasDialogosTests
                  Assert.Equal("TARJETA DE CREDITO", f.lformapago.Text)
                  f.bcerrar.PerformClick()
                  Dim fact = VentaCerrada()
-                 Assert.Equal("TARJETA DE CREDITO|3 CUOTAS|VISA|4521", Columna("concat_ws('|', fact_fpago, fact_fpago_det, tarjeta, postnet)", fact))
+                 Assert.Equal("TARJETA DE CREDITO|3 CUOTAS VDT|VISA|4521", Columna("concat_ws('|', fact_fpago, fact_fpago_det, tarjeta, postnet)", fact))
                  Assert.Equal(220.0, CDbl(Columna("fact_total", fact)))
                  f.Dispose()
              End Sub)
@@ -253,6 +280,7 @@ Public Class VentasDialogosTests
 
                  Assert.Equal("242|58|300", Columna("concat_ws('|', iva21, iva0, fiscal_total)", fact))
                  Assert.Equal(42.0, CDbl(Columna("fiscal_iva", fact)))
+                 LanteVia.My.MyProject.Forms.VENTAS_Libro_IVA_MOD.Dispose()
                  f.Close()
              End Sub)
     End Sub
