@@ -21,7 +21,7 @@ Public Class Ventas_NOTA_CREDITO
         ldatos.Text = unaVenta.venta_tipo & " Nro Interno: " & unaVenta_id.ToString & " | Cliente: " & unaVenta.cliente_desc_venta & " | Total $ " & unaVenta.total_venta.ToString
         If vMontoOrig = 0 Then tcant.Text = unaVenta.total_venta
 
-        Dim da As New OdbcDataAdapter("SELECT prod_id, prod_desc, prod_cant, prod_preciou, prod_cant*prod_preciou as total, prod_iva_xcant, prod_preciou_sin_iva, prod_precos, cant_ponderada_unit FROM factura_detalle WHERE fact_id = ?", CONN_STRING)
+        Dim da As New OdbcDataAdapter("SELECT prod_id as Codigo, prod_desc as Descripcion, prod_cant as Cant, prod_preciou as PUnitario, prod_cant*prod_preciou as PTotal, prod_iva_xcant, prod_preciou_sin_iva, prod_precos, cant_ponderada_unit FROM factura_detalle WHERE fact_id = ?", CONN_STRING)
         da.SelectCommand.Parameters.AddWithValue("fact_id", CStr(unaVenta_id))
         da.Fill(vDetalle)
         grilla.DataSource = vDetalle
@@ -50,18 +50,19 @@ Public Class Ventas_NOTA_CREDITO
     Public Function GuardoNotaCredito() As Double
         If Not vAplicado Then Return vMontoOrig
 
-        ' Each line keeps its quantity and gets its prices scaled by amount / total, so the lines
-        ' add up to the credited amount: 300 of a 1000 sale scales every price by 0.3.
-        Dim vFactor As Double = vMonto / unaVenta.total_venta
+        ' Each line keeps its quantity and gets its prices scaled by amount / sum of the lines, so
+        ' the lines add up to the credited amount: 300 of lines worth 1000 scales every price by 0.3.
+        Dim vLineas As Object = vDetalle.Compute("SUM(PTotal)", "")
+        Dim vFactor As Double = If(IsDBNull(vLineas) OrElse CDbl(vLineas) = 0, 1, vMonto / CDbl(vLineas))
         Dim unaGrilla As New DataGridView
         unaGrilla.AllowUserToAddRows = False
         unaGrilla.ColumnCount = 11
         For Each r As DataRow In vDetalle.Rows
-            unaGrilla.Rows.Add(r("prod_id"), r("prod_desc"), r("prod_cant"), Math.Round(r("prod_preciou") * vFactor, 2), Math.Round(r("total") * vFactor, 2),
+            unaGrilla.Rows.Add(r("Codigo"), r("Descripcion"), r("Cant"), Math.Round(r("PUnitario") * vFactor, 2), Math.Round(r("PTotal") * vFactor, 2),
                                Math.Round(r("prod_iva_xcant") * vFactor, 2), Math.Round(r("prod_preciou_sin_iva") * vFactor, 2), r("prod_precos"), 0, 0, r("cant_ponderada_unit"))
         Next
 
-        If Not Guardo_Nota_de_Credito(unaVenta_id, vMonto, Math.Round(unaVenta.total_iva_venta * vFactor, 2), unaVenta_id, "NOTA CREDITO R", unaGrilla, "", "", "", unaVenta, "", 0, Now) Then Return vMontoOrig
+        If Not Guardo_Nota_de_Credito(unaVenta_id, vMonto, Math.Round(unaVenta.total_iva_venta * vMonto / unaVenta.total_venta, 2), unaVenta_id, "NOTA CREDITO R", unaGrilla, "", "", "", unaVenta, "", 0, Now) Then Return vMontoOrig
 
         CargoLogFacturaHIST(unaVenta_id, "Generacion de Nota de Credito R " & IIf(vMonto < unaVenta.total_venta, "Parcial", "Total") & " Importe $ " & vMonto.ToString)
         Return vMonto
