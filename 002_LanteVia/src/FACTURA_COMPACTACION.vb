@@ -104,6 +104,9 @@ Public Class FACTURA_COMPACTACION
         Dim dt As New DataTable
         da.Fill(dt)
         grilla.DataSource = dt
+        For i As Integer = 5 To grilla.ColumnCount - 1
+            grilla.Columns(i).Visible = False
+        Next
     End Sub
 
     Private Sub ActualizoDetalle() Handles grilla_remitos.RowsRemoved

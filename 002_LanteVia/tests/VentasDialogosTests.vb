@@ -347,4 +347,41 @@ Public Class VentasDialogosTests
                  Assert.Equal("FACTURADO|FACTURADO", Valor("SELECT group_concat(fact_tipo SEPARATOR '|') FROM factura WHERE fact_id IN (?, ?)", r1, r2))
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub El_comprobante_autorizado_se_consulta_en_AFIP()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Datos()
+                 Dim fact = Remito()
+                 Valor("UPDATE factura_cliente SET clie_iva = 'Resp. Inscripto', clie_cuit = '20123456786', clie_tipo_doc = 'CUIT', clie_direccion = 'Calle 1' WHERE fact_id = ?", fact)
+                 ' The shop set for electronic invoicing while the test runs.
+                 Dim antes = {Central.sys_FormaFactura, Central.vWSDL_PTO_VTA, Central.vWSDL_CONCEPTO, Central.com_IB, Central.com_INIACT}
+                 Central.sys_FormaFactura = "FACTURA ELECTRONICA" : Central.vWSDL_PTO_VTA = "0007" : Central.vWSDL_CONCEPTO = "Productos"
+                 Central.com_IB = "901-000001-1" : Central.com_INIACT = "01/01/2020"
+                 Try
+                     Dim v As New VENTAS_Class
+                     v.buscarUnaVenta(fact)
+                     ResponderMensaje()
+                     GENERACION_DE_FACTURA("FACTURA A", v, New DataGridView, Now, "Todo", "0007", 0)
+                     Dim nro = CStr(Valor("SELECT fiscal_numero FROM factura WHERE fact_id = ?", fact))
+                     Dim resultado As String = ""
+                     Responder(Of VENTAS_FISCAL_BUSCO_AFIP)(Sub(d) d.BeginInvoke(Sub()
+                                                                                     d.ctipo.Text = "FACTURA A" : d.cpto.Text = "0007" : d.tnro.Text = nro
+                                                                                     d.menuBuscar.PerformClick()
+                                                                                     resultado = d.tresultado.Text
+                                                                                     d.Close()
+                                                                                 End Sub))
+                     Dim f = LanteVia.My.MyProject.Forms.Ventas_LIBRO_IVA
+                     f.Show()
+                     f.bInfoFE.PerformClick()
+                     f.Close()
+                     Assert.Contains("CAE: " & CStr(Valor("SELECT cae FROM factura WHERE fact_id = ?", fact)).Split(" "c)(0), resultado)
+                     Assert.Contains("Importe: 300", resultado)
+                 Finally
+                     Central.sys_FormaFactura = antes(0) : Central.vWSDL_PTO_VTA = antes(1) : Central.vWSDL_CONCEPTO = antes(2)
+                     Central.com_IB = antes(3) : Central.com_INIACT = antes(4)
+                 End Try
+             End Sub)
+    End Sub
 End Class
