@@ -61,6 +61,24 @@ Public Class CuentasTests
         Return File.ReadAllLines(New DirectoryInfo(Path.GetTempPath()).GetFiles(prefijo & "_*.csv").OrderBy(Function(x) x.LastWriteTime).Last().FullName)
     End Function
 
+    Private Shared Function Proveedor(ByVal nombre As String) As Integer
+        Return Ejecuto("INSERT INTO proveedores (prov_razsoc, prov_contacto, prov_habilitado, permisos, ent_id) VALUES (?, 'Contacto', 'SI', 'Publico', 1)", nombre)
+    End Function
+
+    ''' <summary>A purchase of the supplier put on its account, dated some days back.</summary>
+    Private Shared Function Compra(ByVal prov As Integer, ByVal monto As Double, Optional ByVal dias As Integer = 0) As Integer
+        Dim id = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto_fact, fact_tipo, ent_id) VALUES (?, NOW() - INTERVAL ? DAY, ?, ?, 'A', 1)", prov, dias, "0001-" & Now.ToString("ffffff") & dias, monto)
+        Valor("INSERT INTO cuenta_corriente_prov (operacion, monto, prov_id, compra_id, fecha, ent_id) VALUES ('DEUDA', ?, ?, ?, NOW() - INTERVAL ? DAY, 1)", monto, prov, id, dias)
+        Return id
+    End Function
+
+    Private Shared Sub Clave()
+        Responder(Of Password_CONF)(Sub(p)
+                                        p.tclave.Text = "admin"
+                                        p.menuAplicar.PerformClick()
+                                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub El_cliente_se_modifica_y_se_borra_solo_sin_ventas()
         EnUI(Sub()
@@ -84,6 +102,8 @@ Public Class CuentasTests
                  Assert.Equal(nombre & " B|San Martin 10|1500.5", Valor("SELECT concat_ws('|', clie_nombres, clie_direccion, importe_max_cta) FROM clientes WHERE clie_id = ?", sinVenta))
 
                  f.RecuperoDatosCLIENTE(conVenta)
+                 f.Tab.SelectedIndex = 1
+                 Assert.Equal(1, f.grilla_ctacte.RowCount)
                  ResponderMensaje()
                  f.menuEliminar.PerformClick()
                  Assert.Equal("El cliente no puede ser eliminado ya que esta asociado a ventas", Mensajes.Last())
@@ -92,6 +112,7 @@ Public Class CuentasTests
                  f.menuEliminar.PerformClick()
                  Assert.Equal(conVenta, CInt(Valor("SELECT group_concat(clie_id) FROM clientes WHERE clie_id IN (?, ?)", sinVenta, conVenta)))
                  Assert.Equal("", f.tcod.Text)
+                 Assert.Equal(0, f.grilla_ctacte.RowCount)
                  f.Close()
              End Sub)
     End Sub
@@ -258,6 +279,170 @@ Public Class CuentasTests
                  Assert.StartsWith("Nro;RazonSocial;Direccion", filas(0).TrimStart(ChrW(&HFEFF)))
                  Assert.Matches("^" & c1 & ";" & nombre & " A;.*;20123456786;.*;-120$", filas(1))
                  f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_proveedor_se_da_de_alta_se_modifica_se_le_paga_una_factura_se_inicializa_y_se_borra()
+        Dim nombre = Unico("Proveedor ABM")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("NuevoProveedorToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_ABM
+                 f.traz.Text = nombre
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("El Campo contacto no puede ser vacio", Mensajes(0))
+                 f.tcon.Text = "Juan"
+                 f.tcuit.Text = "30-71234567-1"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim prov = CInt(f.tcod.Text)
+                 f.tdir.Text = "Ruta 5"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal(nombre & "|Juan|30-71234567-1|Ruta 5", Valor("SELECT concat_ws('|', prov_razsoc, prov_contacto, prov_cuit, prov_direccion) FROM proveedores WHERE prov_id = ?", prov))
+
+                 Dim c = Compra(prov, 1000)
+                 f.Tab.SelectedTab = f.tab_his_comp
+                 ElijoFila(f.grilla_compras, 0, c)
+                 Clave()
+                 ResponderMensaje()
+                 f.PagoTotalDeFacturaToolStripMenuItem.PerformClick()
+                 Assert.Equal("Saldo $0", f.lsaldo.Text)
+                 Assert.Equal(0.0, CDbl(f.grilla_compras.Item(6, 0).Value))
+
+                 Responder(Of Proveedores_PAGO_MAN_FECHA)(Sub(m) m.BeginInvoke(Sub()
+                                                                               m.tcant.Text = "abc"
+                                                                               m.menuAplicar.PerformClick()
+                                                                               m.tcant.Text = "-300"
+                                                                               m.cDeleteAnt.Checked = True
+                                                                               m.menuAplicar.PerformClick()
+                                                                           End Sub))
+                 ResponderMensaje()
+                 Clave()
+                 f.InicializarCuentaCorrienteToolStripMenuItem.PerformClick()
+                 Assert.Contains("El importe ingresado es incorrecto.", Mensajes)
+                 Assert.Equal("INICIALIZACION 0,DEUDA 300", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
+                 Assert.Equal("Saldo $-300", f.lsaldo.Text)
+
+                 f.RecuperoDatosProveedor(1)
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal("El proveedor no puede ser eliminado ya que esta asociado a productos", Mensajes.Last())
+                 f.RecuperoDatosProveedor(prov)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal(0, CInt(Valor("SELECT count(*) FROM proveedores WHERE prov_id = ?", prov)))
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_busqueda_de_proveedores_filtra_y_abre_el_elegido()
+        Dim nombre = Unico("Proveedor Busqueda")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Proveedor(nombre & " A")
+                 Dim b = Proveedor(nombre & " B")
+                 Abrir("BusquedaDeProveedoresToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_BUS
+                 f.tbus.Text = nombre
+                 Assert.Equal(2, f.grilla.RowCount)
+                 ElijoFila(f.grilla, 0, b)
+                 Disparo(f.grilla, "OnDoubleClick", EventArgs.Empty)
+                 Application.DoEvents()
+                 Assert.False(f.Visible)
+                 Dim abm = Application.OpenForms.OfType(Of Proveedores_ABM)().Single(Function(x) x.tcod.Text = CStr(b))
+                 Assert.Equal(nombre & " B", abm.traz.Text)
+                 abm.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_orden_de_pago_al_proveedor_reparte_el_total_entre_las_compras_elegidas()
+        Dim nombre = Unico("Proveedor Pago")
+        Dim prov, c1, c2 As Integer
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 prov = Proveedor(nombre)
+                 c1 = Compra(prov, 800, 3)
+                 c2 = Compra(prov, 400, 1)
+                 Responder(Of PROVEEDOR_PAGOS_V2)(Sub(p) p.BeginInvoke(Sub()
+                     p.bAgregoRemito.PerformClick()
+                     p.bProveedor.PerformClick()
+                     p.menuGuardar.PerformClick()
+                     p.bAgregoRemito.PerformClick()
+                     p.bAgregoRemito.PerformClick()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.timpEfe.Text = "850"
+                     p.cimp.Checked = True
+                     p.menuGuardar.PerformClick()
+                     p.Close()
+                 End Sub))
+                 ResponderMensaje()
+                 Responder(Of Proveedores_BUS)(Sub(b)
+                                                   b.tbus.Text = nombre
+                                                   Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                               End Sub)
+                 ResponderMensaje()
+                 For Each c In {c1, c2}
+                     Dim compraId = c
+                     Responder(Of BUSCAR_REMITO_PROV)(Sub(b)
+                                                          ElijoFila(b.grilla, 0, compraId)
+                                                          Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                                      End Sub)
+                 Next
+                 Responder(Of PROVEEDOR_PAGOS_V2_det)(Sub(d)
+                                                          d.cfpago.Text = "RETENCIONES"
+                                                          d.ttiporet.Text = "IIBB"
+                                                          d.timpret.Text = "50"
+                                                          d.menuAplicar.PerformClick()
+                                                      End Sub)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 Abrir("PagoDeCuentaCorrienteToolStripMenuItem_Click")
+                 Assert.Equal({"Seleccione un Proveedor", "ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero"}, Mensajes.Take(2).ToArray())
+                 Assert.StartsWith("imp_RECIBO_OProv", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+             End Sub)
+        Assert.Equal("900|EFECTIVO 850,RETENCIONES 50", Valor("SELECT concat(c.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM cuenta_corriente_prov c INNER JOIN cuenta_corriente_prov_fp f ON f.ccid = c.id WHERE prov_id = ? AND operacion = 'PAGO' GROUP BY c.id", prov))
+        Assert.Equal({0.0, 300.0}, {CDbl(Valor("SELECT 800 - f_pagos_proveedor(?, ?)", prov, c1)), CDbl(Valor("SELECT 400 - f_pagos_proveedor(?, ?)", prov, c2))})
+    End Sub
+
+    <Fact>
+    Public Sub El_resumen_y_los_saldos_por_periodo_de_un_proveedor()
+        Dim nombre = Unico("Proveedor Resumen")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Compra(prov, 700, 60)
+                 Compra(prov, 200, 3)
+                 Abrir("ResumenDeCtaCteToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.PROVEEDORES_RESUMEN_CTACTE
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 Assert.Equal("SALDO $ -900", f.lsaldo.Text)
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal(1, f.grilla.RowCount)
+                 f.menuImprimir.PerformClick()
+                 Assert.Matches("\t200\t[^\r\n]*\t-900\t-700\t", Informe())
+                 CierroInforme()
+                 f.ImprimirReciboDePagoToolStripMenuItem.PerformClick()
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 f.Close()
+
+                 Abrir("InformeDeHistoricoDeCuentasCorrientesToolStripMenuItem_Click")
+                 Dim s = LanteVia.My.MyProject.Forms.PROVEEDORES_SALDO_PERIODO
+                 s.cprov.Text = nombre
+                 s.fecha1.Value = Today.AddDays(-10)
+                 s.menuNuevo.PerformClick()
+                 Assert.Equal({nombre & "|-200", "TOTAL|-200"}, s.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(4).Value).ToArray())
+                 s.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                 Assert.Contains("DEUDA", Informe())
+                 CierroInforme()
+                 s.Close()
              End Sub)
     End Sub
 End Class
