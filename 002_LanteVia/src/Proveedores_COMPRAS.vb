@@ -376,8 +376,8 @@ Public Class Proveedores_COMPRAS
         vedicion = True
         ' 2, 3 and 5 are vprecio, vvar and vcant. Values set in code fire this event too, so
         ' adding a row also marks the form as edited.
-        If grilla.CurrentCell.ColumnIndex = 2 Or grilla.CurrentCell.ColumnIndex = 3 Or grilla.CurrentCell.ColumnIndex = 5 Then
-            CalculoTotal(grilla.CurrentRow.Index)
+        If e.ColumnIndex = 2 Or e.ColumnIndex = 3 Or e.ColumnIndex = 5 Then
+            CalculoTotal(e.RowIndex)
         End If
     End Sub
 
@@ -955,6 +955,9 @@ Public Class Proveedores_COMPRAS
 
             grilla.Columns.Add("", "")
             grilla.Columns.Add("ATT", "ATT")
+            ' Sized and locked before the rows come in: under Mono a row added to an editable
+            ' column starts editing its first cell empty, and leaving it writes the code away.
+            TamanioColumnas()
 
             While dr.Read()
                 grilla.Rows.Add(Convert.ToString(dr.Item("prod_id")),
@@ -968,7 +971,6 @@ Public Class Proveedores_COMPRAS
                 unProv = dr.Item("prov_razsoc")
             End While
             dr.Close()
-            TamanioColumnas()
             cprov.Text = unProv
             lcant.Text = "Cantidad en Seleccion: " & grilla.Rows.Count.ToString
             ltotal.Text = "Total $" & SumoColumna(vtotal).ToString()

@@ -395,10 +395,10 @@ Public Class Proveedores_PED
         vedicion = True
         ' Only edits to the Pedido column recalculate the row total and the footer. Any change
         ' still marks the order as edited.
-        Select Case grilla.CurrentCell.ColumnIndex
+        Select Case e.ColumnIndex
 
             Case 4
-                CalculoTotal(grilla.CurrentRow.Index)
+                CalculoTotal(e.RowIndex)
         End Select
     End Sub
 

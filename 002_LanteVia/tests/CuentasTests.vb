@@ -79,6 +79,16 @@ Public Class CuentasTests
                                     End Sub)
     End Sub
 
+    ''' <summary>A product of the supplier with its cost, stock and quantity to order, on the supplier's price list.</summary>
+    Private Shared Function Producto(ByVal prov As Integer, ByVal costo As Double, ByVal stock As Double, ByVal pedir As Double) As String
+        Dim cod = "CTA" & Now.ToString("HHmmssfff")
+        Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, vps_id, prod_habilitado, costo_prov, prod_precos, prod_pre1, prod_stock_act, prod_stock_ped) VALUES (?, ?, ?, 1, 1, 1, 1, 'SI', ?, ?, ?, ?, ?)",
+              cod, "PRUEBA " & cod, prov, costo, costo, costo * 2, stock, pedir)
+        Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, ent_id, vps_id) VALUES (?, ?, ?, 'SI', 1, 1)", prov, cod, costo)
+        Threading.Thread.Sleep(2)
+        Return cod
+    End Function
+
     <Fact>
     Public Sub El_cliente_se_modifica_y_se_borra_solo_sin_ventas()
         EnUI(Sub()
@@ -443,6 +453,86 @@ Public Class CuentasTests
                  Assert.Contains("DEUDA", Informe())
                  CierroInforme()
                  s.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_pedido_al_proveedor_calcula_lo_que_falta_se_guarda_y_se_imprime()
+        Dim nombre = Unico("Proveedor Pedido")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p1 = Producto(prov, 5, 2, 10)
+                 Dim p2 = Producto(prov, 20, 0, 4)
+                 Abrir("GestionDePedidosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_PED
+                 f.cprov.Text = nombre & " X"
+                 ResponderMensaje()
+                 f.bquery.PerformClick()
+                 Assert.Equal("Verifique el Proveedor seleccionado", Mensajes(0))
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 f.bquery.PerformClick()
+                 Assert.Equal({p1 & "|8|40", p2 & "|4|80"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & "|" & r.Cells(4).Value & "|" & r.Cells(6).Value).ToArray())
+                 f.grilla.CurrentCell = f.grilla.Item(4, 0)
+                 f.grilla.Item(4, 0).Value = "6"
+                 Assert.Equal("Total $110", f.ltotal.Text)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim ped = CInt(Valor("SELECT max(ped_id) FROM pedidos WHERE prov_id = ?", prov))
+                 Assert.Equal("2|110|" & p1 & " 6 30," & p2 & " 4 80", Valor("SELECT concat(ped_cant_items, '|', ped_monto, '|', group_concat(prod_id, ' ', prod_stock_ped, ' ', prod_total_costo ORDER BY prod_id)) FROM pedidos p INNER JOIN pedidos_det d ON d.ped_id = p.ped_id WHERE p.ped_id = ? GROUP BY p.ped_id", ped))
+                 f.menuImprimir.PerformClick()
+                 Assert.StartsWith("rep_prov_ped.rpt", Informe())
+                 Assert.Contains("PRUEBA " & p2, Informe())
+                 CierroInforme()
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_compra_carga_un_pedido_y_otro_producto_suma_el_stock_y_deja_la_deuda()
+        Dim nombre = Unico("Proveedor Compra")
+        Dim factura = "0002-" & Now.ToString("HHmmssff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p1 = Producto(prov, 5, 2, 10)
+                 Dim p2 = Producto(prov, 20, 0, 4)
+                 Dim p3 = Producto(prov, 7, 1, 0)
+                 Dim ped = Ejecuto("INSERT INTO pedidos (prov_id, ped_fecha, ped_cant_items, ped_monto) VALUES (?, NOW(), 2, 120)", prov)
+                 For Each d In {p1 & "|5|8", p2 & "|4|20"}
+                     Dim c = d.Split("|"c)
+                     Valor("INSERT INTO pedidos_det (ped_id, prod_id, prod_descrip, prod_costo, prod_stock_act, prod_stock_ped, prov_primario, prod_total_costo) VALUES (?, ?, ?, ?, 0, ?, 'SI', ?)", ped, c(0), "PRUEBA " & c(0), c(2), c(1), CDbl(c(1)) * CDbl(c(2)))
+                 Next
+                 Abrir("ComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS
+                 f.tbus.Text = ped.ToString
+                 f.menuBuscar.PerformClick()
+                 Assert.Equal(nombre, f.cprov.Text)
+                 Responder(Of Productos_BUS_OBJ)(Sub(b)
+                                                     b.tbus.Text = p3
+                                                     Disparo(b.grilla, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                 End Sub)
+                 f.AgregarUnProductoToolStripMenuItem.PerformClick()
+                 Assert.Equal(3, f.grilla.RowCount)
+                 f.grilla.CurrentCell = f.grilla.Item(5, 2)
+                 f.grilla.Item(5, 2).Value = "2"
+                 Assert.Equal("Total $134", f.ltotal.Text)
+                 f.ttot.Text = "134"
+                 f.tpag.Text = "27"
+                 f.tfac.Text = "123"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.StartsWith("El numero de Factura / Remito / NC no cumple con el formato.", Mensajes(0))
+                 f.tfac.Text = factura
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("La operación fue realizada correctamente, el stock fue actualizado", Mensajes.Last())
+                 Assert.Equal(p1 & " 7," & p2 & " 4," & p3 & " 3", Valor("SELECT group_concat(prod_id, ' ', prod_stock_act ORDER BY prod_id) FROM productos WHERE prod_id IN (?, ?, ?)", p1, p2, p3))
+                 Assert.Equal("ENTREGADO", Valor("SELECT ped_estado FROM pedidos WHERE ped_id = ?", ped))
+                 Assert.Equal("DEUDA 134,PAGO ANTICIPO 27", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
+                 Assert.Equal(107.0, CDbl(Valor("SELECT compra_monto_fact - f_pagos_proveedor(prov_id, compra_id) FROM compras WHERE compra_fact = ?", factura)))
+                 f.Close()
              End Sub)
     End Sub
 End Class
