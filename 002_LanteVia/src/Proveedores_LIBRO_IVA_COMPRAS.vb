@@ -229,7 +229,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
                 ComenBD = "Eliminacion Compra Nro: " & nrocompra.ToString
                 comm.CommandText = "INSERT INTO productos_hist (prod_id,forma_act,stock_ant, stock_nue,usuario,host, vps_id) " & _
                                     "SELECT prod_id, '" & ComenBD & "', (select prod_stock_act from productos where prod_id=compras_det.prod_id)," & _
-                                    " (select prod_stock_act from productos where prod_id=compras_det.prod_id)- prod_cant, '" & vclass_login.NombreUsuario & "','" & vclass_login.HostUsuario & "', vps_id from compras_det where compra_id='" & nrocompra & "' "
+                                    " (select prod_stock_act from productos where prod_id=compras_det.prod_id)- prod_cant, '" & vclass_login.NombreUsuario & "','" & vclass_login.HostUsuario & "', '" & vclass_login.VPS_ID & "' from compras_det where compra_id='" & nrocompra & "' "
                 comm.ExecuteNonQuery()
 
                 'Se actualizo el stock de todos los productos
@@ -432,8 +432,8 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
 
     Private Sub menuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImprimirListadoIVA.Click
         Dim vConsulta As String
-        vConsulta = "SELECT *  FROM compras  INNER JOIN proveedores  ON " & _
-            "compras.prov_id = proveedores.prov_id " & Condiciones() & " order by compra_fecha"
+        vConsulta = "SELECT *  FROM compras c INNER JOIN proveedores  ON " & _
+            "c.prov_id = proveedores.prov_id " & Condiciones() & " order by compra_fecha"
 
         CrystalReport.AbroReporte_LISTADO_IVA_COMPRAS(vConsulta, "LISTADO DETALLADO DE IVA COMPRAS")
         CrystalReport.Show()
@@ -443,8 +443,8 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
         Dim vConsulta As String
         Dim vfechas As String
 
-        vConsulta = "SELECT *  FROM compras  INNER JOIN proveedores  ON " &
-            "compras.prov_id = proveedores.prov_id INNER JOIN conf_com cc ON cc.com_id=1  " & Condiciones() & " order by compra_fecha"
+        vConsulta = "SELECT *  FROM compras c INNER JOIN proveedores  ON " &
+            "c.prov_id = proveedores.prov_id INNER JOIN conf_com cc ON cc.com_id=1  " & Condiciones() & " order by compra_fecha"
 
         vfechas = ""
         Dim vfecha, vultimodia As Date

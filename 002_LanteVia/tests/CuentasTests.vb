@@ -89,6 +89,16 @@ Public Class CuentasTests
         Return cod
     End Function
 
+    ''' <summary>A purchase of a product (its stock raised) with VAT 21 %, as the purchase entry saves it.</summary>
+    Private Shared Function CompraConIva(ByVal prov As Integer, ByVal tipo As String, ByVal neto As Double, ByVal producto As String, ByVal cant As Double) As Integer
+        Dim id = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto, compra_monto_fact, fact_tipo, neto21, iva21, ent_id) VALUES (?, NOW(), ?, ?, ?, ?, ?, ?, 1)",
+                         prov, "0003-" & Now.ToString("HHmmssff"), neto, neto * 1.21, tipo, neto, neto * 0.21)
+        Valor("INSERT INTO compras_det (compra_id, prod_id, prod_descrip, prod_precio, prod_cant, prod_total) VALUES (?, ?, ?, ?, ?, ?)", id, producto, "PRUEBA " & producto, neto / cant, cant, neto)
+        Valor("UPDATE productos SET prod_stock_act = prod_stock_act + ? WHERE prod_id = ?", cant, producto)
+        Threading.Thread.Sleep(20)
+        Return id
+    End Function
+
     <Fact>
     Public Sub El_cliente_se_modifica_y_se_borra_solo_sin_ventas()
         EnUI(Sub()
@@ -532,6 +542,66 @@ Public Class CuentasTests
                  Assert.Equal("ENTREGADO", Valor("SELECT ped_estado FROM pedidos WHERE ped_id = ?", ped))
                  Assert.Equal("DEUDA 134,PAGO ANTICIPO 27", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
                  Assert.Equal(107.0, CDbl(Valor("SELECT compra_monto_fact - f_pagos_proveedor(prov_id, compra_id) FROM compras WHERE compra_fact = ?", factura)))
+                 f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_listado_de_compras_filtra_por_proveedor_y_factura_exporta_y_muestra_la_compra()
+        Dim nombre = Unico("Proveedor Listado")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p = Producto(prov, 10, 0, 0)
+                 CompraConIva(prov, "A", 100, p, 10)
+                 Dim c2 = CompraConIva(prov, "B", 300, p, 30)
+                 Abrir("ListadoDeComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS_LIST
+                 f.cprov.Text = nombre
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal({"A|121", "B|363"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Tipo").Value & "|" & r.Cells("Importe").Value).ToArray())
+                 f.tfac.Text = CStr(Valor("SELECT compra_fact FROM compras WHERE compra_id = ?", c2))
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal(1, f.grilla.RowCount)
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 Assert.StartsWith(c2 & ";" & nombre & ";B;", UltimoCsv("compras")(1))
+                 f.VerResumenToolStripMenuItem.PerformClick()
+                 Assert.StartsWith("rep_prov_compra", Informe())
+                 Assert.Contains("PRUEBA " & p, Informe())
+                 CierroInforme()
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_libro_iva_compras_suma_el_periodo_imprime_y_borra_una_compra_devolviendo_el_stock()
+        Dim nombre = Unico("Proveedor IVA")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p = Producto(prov, 10, 0, 0)
+                 Dim c1 = CompraConIva(prov, "A", 100, p, 10)
+                 CompraConIva(prov, "A", 300, p, 30)
+                 Abrir("LibroIVAComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_LIBRO_IVA_COMPRAS
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 f.ctipo.Text = "A y B y C"
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal({"100|21|121", "300|63|363", "400|84|484"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Neto21").Value & "|" & r.Cells("IVA21").Value & "|" & r.Cells("Total").Value).ToArray())
+                 f.ToolStripButton2.PerformClick()
+                 Assert.StartsWith("rep_libro_iva_compras", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+
+                 ElijoFila(f.grilla, 0, c1)
+                 ResponderMensaje(DialogResult.Yes)
+                 Clave()
+                 ResponderMensaje()
+                 f.MenuContextualEliminaPedido.PerformClick()
+                 Assert.Equal("La operación fue realizada correctamente", Mensajes.Last())
+                 Assert.Equal(2, f.grilla.RowCount)
+                 Assert.Equal(30.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = ?", p)))
+                 Assert.Equal("Eliminacion Compra Nro: " & c1 & "|-10", Valor("SELECT concat(forma_act, '|', stock_nue - stock_ant) FROM productos_hist WHERE prod_id = ?", p))
                  f.Close()
              End Sub)
     End Sub
