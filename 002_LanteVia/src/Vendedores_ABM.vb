@@ -209,8 +209,7 @@ Public Class Vendedores_ABM
     Private Sub TextBox1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tval.KeyPress
         'cuando se presiona el . se transforama en ,
         If e.KeyChar = Chr(46) Then
-            e.Handled = True
-            SendKeys.Send(",")
+            e.KeyChar = ","c
         End If
     End Sub
 

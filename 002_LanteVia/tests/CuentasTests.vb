@@ -605,4 +605,61 @@ Public Class CuentasTests
                  f.Close()
              End Sub)
     End Sub
+    <Fact>
+    Public Sub El_vendedor_se_da_de_alta_se_modifica_y_liquida_sus_comisiones()
+        Dim nombre = Unico("Vendedor")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("GestionDeVendedoresToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Vendedores_ABM
+                 f.tdes.Text = nombre
+                 f.tval.Text = ""
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("Verifique la comision ingresada", Mensajes(0))
+                 Dim tecla As New KeyPressEventArgs("."c)
+                 Disparo(f.tval, "OnKeyPress", tecla)
+                 Assert.Equal(","c, tecla.KeyChar)
+                 f.tval.Text = "7,5"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim id = CInt(Valor("SELECT id FROM vendedores WHERE nomyape = ?", nombre))
+                 f.tbus.Text = nombre
+                 f.menuBuscar.PerformClick()
+                 f.grilla.CurrentCell = f.grilla.Item(0, 0)
+                 Disparo(f.grilla, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                 f.tval.Text = "10"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal(10.0, CDbl(Valor("SELECT comision FROM vendedores WHERE id = ?", id)))
+
+                 Dim ventas As New List(Of Integer)
+                 For Each total In {1000, 500}
+                     Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_estado, fact_tipo, fact_vendedor, comision_vendedor) VALUES (1, NOW(), ?, 'Confirmado', 'Remito', ?, 'SI')", total, nombre)
+                     Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape) VALUES (?, 0, 'Consumidor')", fact)
+                     ventas.Add(fact)
+                 Next
+                 f.menuBuscar.PerformClick()
+                 f.grilla.CurrentCell = f.grilla.Item(0, 0)
+                 Dim comision = ""
+                 Responder(Of Ventas_LIQUIDACION)(Sub(l) l.BeginInvoke(Sub()
+                                                                          comision = l.lcom.Text
+                                                                          l.menuGuardar.PerformClick()
+                                                                          l.Close()
+                                                                      End Sub))
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.LiquidacionDeComisionesToolStripMenuItem.PerformClick()
+                 Assert.Equal("Total Comision $ 150", comision)
+                 Assert.Equal("150|2", Valor("SELECT concat(l.monto, '|', count(*)) FROM liquidaciones l INNER JOIN liquidaciones_det d ON d.liq_id = l.liq_id WHERE vendedor = ? GROUP BY l.liq_id", nombre))
+                 Assert.Equal("XX,XX", Valor("SELECT group_concat(comision_vendedor) FROM factura WHERE fact_id IN (?, ?)", ventas(0), ventas(1)))
+
+                 Valor("INSERT INTO clientes (clie_nombres, loc_id, ent_id, clie_vendedor) VALUES ('Cliente del vendedor', 1, 1, ?)", id)
+                 Disparo(f.grilla, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal("El Vendendor que desea eliminar esta asociado a un cliente.", Mensajes.Last())
+                 f.Close()
+             End Sub)
+    End Sub
 End Class
