@@ -233,7 +233,7 @@ Partial Class RRHH_REPORTE
         Me.cconcepto.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cconcepto.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cconcepto.FormattingEnabled = True
-        Me.cconcepto.Items.AddRange(New Object() {"TODOS", "HABERES", "ADELANTO", "HORAS EXTRAS"})
+        Me.cconcepto.Items.AddRange(New Object() {"TODOS", "HABERES", "ADELANTO", "HORAS EXTRA"})
         Me.cconcepto.Location = New System.Drawing.Point(583, 27)
         Me.cconcepto.Name = "cconcepto"
         Me.cconcepto.Size = New System.Drawing.Size(193, 23)

@@ -662,4 +662,95 @@ Public Class CuentasTests
                  f.Close()
              End Sub)
     End Sub
+    <Fact>
+    Public Sub El_legajo_se_da_de_alta_muestra_sus_pagos_imprime_el_recibo_y_borra_un_pago()
+        Dim nombre = Unico("Empleado Legajo")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("AltaDeEmpleadosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.RRHH_Legajos
+                 f.traz.Text = nombre
+                 f.tleg.Text = "77"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("El Campo DNI no puede ser vacio", Mensajes(0))
+                 f.tdni.Text = "30111222"
+                 f.tcuit.Text = "20-30111222-3"
+                 f.menuGuardar.PerformClick()
+                 Dim leg = CInt(f.tcod.Text)
+                 Assert.Equal(nombre & "|30111222|77|EMPLEADO", Valor("SELECT concat_ws('|', leg_nomyap, leg_dni, leg_numero, leg_puesto) FROM legajos WHERE leg_id = ?", leg))
+                 For Each d In {"HABERES|1000", "ADELANTO|250"}
+                     Dim lp = Ejecuto("INSERT INTO legajos_pagos (operacion, monto, leg_id, fecha, periodo, concepto) VALUES ('PAGO', ?, ?, NOW(), NOW(), ?)", d.Split("|"c)(1), leg, d.Split("|"c)(0))
+                     Valor("INSERT INTO legajos_pagos_fp (lpid, forma_pago, importe) VALUES (?, 'EFECTIVO', ?)", lp, d.Split("|"c)(1))
+                 Next
+                 f.Tab.SelectedIndex = 1
+                 Assert.Equal(2, f.grilla_pagos.RowCount)
+                 ElijoFila(f.grilla_pagos, "concepto", "ADELANTO")
+                 f.ImprimirPagoToolStripMenuItem.PerformClick()
+                 Assert.StartsWith("imp_RECIBO_EMPLEADO", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 Clave()
+                 ResponderMensaje()
+                 f.menuEliminarGrillaCtaCte.PerformClick()
+                 Assert.Equal("HABERES 1000", Valor("SELECT group_concat(concepto, ' ', monto) FROM legajos_pagos WHERE leg_id = ?", leg))
+                 Assert.Equal(1, f.grilla_pagos.RowCount)
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_pago_al_empleado_se_guarda_con_sus_formas_y_el_informe_lo_suma()
+        Dim nombre = Unico("Empleado Pago")
+        Dim legajo = Now.ToString("HHmmssf")
+        Dim leg As Integer
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 leg = Ejecuto("INSERT INTO legajos (leg_numero, leg_nomyap, leg_dni, leg_puesto, leg_hab) VALUES (?, ?, '1', 'EMPLEADO', 'SI')", legajo, nombre)
+                 Responder(Of RRHH_PAGOS)(Sub(p) p.BeginInvoke(Sub()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.bProveedor.PerformClick()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.timpEfe.Text = "200"
+                     p.tconcepto.Text = ""
+                     p.menuGuardar.PerformClick()
+                     p.tconcepto.Text = "HORAS EXTRA"
+                     p.cimp.Checked = True
+                     p.menuGuardar.PerformClick()
+                     p.Close()
+                 End Sub))
+                 ResponderMensaje()
+                 Responder(Of RRHH_BUS)(Sub(b)
+                                            b.tbus.Text = nombre
+                                            Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                        End Sub)
+                 Responder(Of PROVEEDOR_PAGOS_V2_det)(Sub(d)
+                                                          d.cfpago.Text = "TRANSFERENCIA BANCARIA"
+                                                          d.timptrans.Text = "300"
+                                                          d.menuAplicar.PerformClick()
+                                                      End Sub)
+                 ResponderMensaje()
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 Abrir("CargaDePagosToolStripMenuItem_Click")
+                 Assert.Equal({"Seleccione un Empleado", "ERROR, concepto NO puede ser vacio"}, Mensajes.Take(2).ToArray())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 Assert.Equal("500|EFECTIVO 200,TRANSFERENCIA BANCARIA 300", Valor("SELECT concat(p.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM legajos_pagos p INNER JOIN legajos_pagos_fp f ON f.lpid = p.lpid WHERE leg_id = ? GROUP BY p.lpid", leg))
+
+                 Valor("INSERT INTO legajos_pagos (operacion, monto, leg_id, fecha, periodo, concepto) VALUES ('PAGO', 1000, ?, NOW(), NOW(), 'HABERES')", leg)
+                 Abrir("InformePagosToolStripMenuItem_Click")
+                 Dim r = LanteVia.My.MyProject.Forms.RRHH_REPORTE
+                 r.tleg.Text = legajo
+                 r.menuNuevo.PerformClick()
+                 Assert.Equal("TOTAL|1500", r.grilla.Item(3, r.grilla.RowCount - 1).Value & "|" & r.grilla.Item(4, r.grilla.RowCount - 1).Value)
+                 r.cconcepto.Text = "HORAS EXTRA"
+                 r.menuNuevo.PerformClick()
+                 Assert.Equal({"HORAS EXTRA|500", "TOTAL|500"}, r.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(x) x.Cells(3).Value & "|" & x.Cells(4).Value).ToArray())
+                 ResponderMensaje()
+                 r.menuExportar.PerformClick()
+                 Assert.Contains(nombre & ";", File.ReadAllText(Path.Combine(Application.StartupPath, "RRHH_Informe.csv")))
+                 r.Close()
+             End Sub)
+    End Sub
 End Class
