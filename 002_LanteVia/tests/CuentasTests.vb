@@ -753,4 +753,20 @@ Public Class CuentasTests
                  r.Close()
              End Sub)
     End Sub
+    ''' <summary>Reading the Excel sheet needs the ACE OLE DB provider, which does not run here: only the checks before it.</summary>
+    <Fact>
+    Public Sub La_importacion_de_clientes_pide_un_archivo_antes_de_comprobar_e_importar()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Responder(Of Clientes_IMPORT)(Sub(i) i.BeginInvoke(Sub()
+                                                                       i.MenuControl.PerformClick()
+                                                                       i.MenuImportar.PerformClick()
+                                                                       i.Close()
+                                                                   End Sub))
+                 ResponderMensaje()
+                 ResponderMensaje()
+                 Abrir("menuImportarClientes_Click")
+                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes.ToArray())
+             End Sub)
+    End Sub
 End Class
