@@ -474,7 +474,7 @@ Public Class ALQUILER_V2
     ''' </summary>
     Private Sub nuevo()
 
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
         tcliente.Text = ""
         unCliente = New Clientes_CLASS(0)
         ttotal.Text = "0"

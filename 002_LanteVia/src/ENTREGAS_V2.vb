@@ -345,7 +345,7 @@ Public Class ENTREGAS_V2
     ''' </summary>
     Private Sub menuNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuNuevo.Click
         Me.menuGuardar.Enabled = True
-        Me.grilla.DataSource = ""
+        Me.grilla.DataSource = Nothing
         Me.tdestino.Text = ""
         unCliente = New Clientes_CLASS(CStr(0))
         Me.lcant.Text = "Cantidad en Seleccion: 0"

@@ -192,7 +192,8 @@ Public Class Productos_ALQ_BUS_OBJ
     Private Sub grilla_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
         vseleccion = True
         RetornoProducto()
-        Me.Close()
+        ' The grid is still inside its own event: the window closes once that event has returned.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub grilla_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grilla.KeyDown

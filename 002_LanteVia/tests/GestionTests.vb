@@ -369,6 +369,8 @@ Public Class GestionTests
                                                    Clic(f, "menuExportarPDF")
                                                    textos.AddRange(Mensajes)
                                                    textos.Add(f.tdestino.Text)
+                                                   Clic(f, "menuNuevo")
+                                                   textos.Add(f.grilla.RowCount & " " & f.menuGuardar.Enabled & " " & f.tdestino.Text)
                                                Finally
                                                    Clic(f, "menuSalir")
                                                End Try
@@ -377,7 +379,7 @@ Public Class GestionTests
         Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio",
                       "Error, el producto NO esta Habilitado para la venta.",
                       "ERROR, debe incorporar un destinatario",
-                      "La operación fue realizada correctamente", nombre}, textos.ToArray())
+                      "La operación fue realizada correctamente", nombre, "0 True "}, textos.ToArray())
         Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
         Assert.Equal("ENTREGA Pendiente 1900 4", Valor("SELECT concat_ws(' ', fact_tipo, fact_estado, fact_total, fact_items) FROM factura WHERE fact_id = ?", fact))
         Assert.Equal("GESENT-A 1|GESENT-B 3", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
@@ -557,5 +559,118 @@ Public Class GestionTests
         Assert.Contains(Marca & " A", impreso)
         Assert.Equal(Marca & " A", abierto)
         Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
+    End Sub
+
+    ''' <summary>Runs the action with the rentals menu shown (alquiler_productos 1, as the configuration form sets it), then restores it.</summary>
+    Private Shared Sub ConAlquileres(ByVal accion As Action)
+        Dim antes = Central.cAlquilerProductos
+        Central.cAlquilerProductos = 1
+        Permisos.HABILITO_Y_DESHABILITO_X_CLIENTE()
+        Try
+            Assert.True(Central.MenuAlquileres.Available)
+            accion()
+        Finally
+            Central.cAlquilerProductos = antes
+            Permisos.HABILITO_Y_DESHABILITO_X_CLIENTE()
+        End Try
+    End Sub
+
+    Private Shared Sub Enter(ByVal c As Control)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    <Fact>
+    Public Sub El_alquiler_guarda_el_contrato_con_garantia_y_sena_marca_los_productos_e_imprime_y_pide_items_y_cliente()
+        Dim textos As New List(Of String), pdf = Path.Combine(Path.GetTempPath(), "alquiler_" & Now.ToString("HHmmssfff") & ".pdf")
+        Dim clie = 0, impreso = "", subtotal = "", total = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESALQ-A", "Vestido GESALQ", 1, 5000, 0, 1)
+                 Producto("GESALQ-B", "Traje GESALQ", 1, 7000, 0, 1)
+                 clie = Cliente(Marca)
+                 Dim nombre = CStr(Valor("SELECT clie_nombres FROM clientes WHERE clie_id = ?", clie))
+                 ConAlquileres(Sub()
+                                   Central.subMenu_Alquileres.PerformClick()
+                                   Dim f = LanteVia.My.MyProject.Forms.ALQUILER_V2
+                                   Try
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       f.tcod.Text = "GESALQ-A"
+                                       Enter(f.tcod)
+                                       f.tobs.Text = "Con cinturon"
+                                       f.bAgregar.PerformClick()
+                                       EnDialogo(Of Productos_ALQ_BUS_OBJ)(Sub(b)
+                                                                               b.tbus.Text = "traje gesalq"
+                                                                               b.grilla.CurrentCell = b.grilla(0, 0)
+                                                                               b.SeleccionarProductoToolStripMenuItem.PerformClick()
+                                                                           End Sub)
+                                       f.bBusquedaProductos.PerformClick()
+                                       f.bAgregar.PerformClick()
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       EligoEnBusqueda(Of Clientes_BUS_ALQ)(nombre)
+                                       f.bBuscarCliente.PerformClick()
+                                       f.fechaRetiro.Value = Today.AddDays(2)
+                                       f.fechaDevolucion.Value = Today.AddDays(4)
+                                       f.tgarantia.Text = "3000"
+                                       f.tsenia.Text = "2000"
+                                       subtotal = f.tsubtotal.Text
+                                       total = f.ttotal.Text
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       Clic(f, "bImprimir")
+                                       impreso = ReportDocument.LastPrinted
+                                       GuardoComo(pdf)
+                                       Clic(f, "menuExportarPDF")
+                                       textos.AddRange(Mensajes)
+                                   Finally
+                                       Clic(f, "menuSalir")
+                                   End Try
+                               End Sub)
+             End Sub)
+        Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio", "Error, ingrese un cliente", "La operación fue realizada correctamente"}, textos.ToArray())
+        Assert.Equal({"12000", "15000"}, {subtotal, total})
+        Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
+        Assert.Equal("ALQUILER 12000 3000 2000 " & Today.AddDays(2).ToString("yyyy-MM-dd") & " " & Today.AddDays(4).ToString("yyyy-MM-dd"),
+                     Valor("SELECT concat_ws(' ', fact_tipo, fact_total, alq_garantia, alq_senia, date(fecha_retiro), date(fecha_devolucion)) FROM factura WHERE fact_id = ?", fact))
+        Assert.Equal("GESALQ-A 5000 Con cinturon|GESALQ-B 7000 ", Valor("SELECT group_concat(concat_ws(' ', prod_id, prod_preciou, serv_obs) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("SEÑADO SEÑADO", Valor("SELECT group_concat(prod_estado SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESALQ-A', 'GESALQ-B')"))
+        Assert.StartsWith("imp_ALQUILER_DUP_v2.rpt", impreso)
+        Assert.Equal("imp_ALQUILER_v2.rpt", File.ReadAllLines(pdf)(0))
+        Valor("UPDATE factura SET fact_obs = ? WHERE fact_id = ?", Marca, fact)
+        BorroVentas()
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESALQ-%'")
+    End Sub
+
+    <Fact>
+    Public Sub Los_productos_de_alquiler_se_buscan_por_palabras_y_codigo_y_se_exportan()
+        Dim todos, vestido, porCodigo, csv As String()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESALQ-A", "Vestido rojo GESALQ", 1, 5000, 0, 1)
+                 Producto("GESALQ-B", "Traje GESALQ", 0, 7000, 0, 1)
+                 Producto("GESALQ-C", "Vestido GESALQ en venta", 3, 9000, 0, 0)
+                 ConAlquileres(Sub()
+                                   Central.subMenu_Alquileres_Productos.PerformClick()
+                                   Dim f = LanteVia.My.MyProject.Forms.Productos_ALQ_BUS_OBJ
+                                   f.tbus.Text = "GESALQ"
+                                   todos = Filas(f.grilla, 0, 15)
+                                   f.tbus.Text = "vestido gesalq"
+                                   vestido = Filas(f.grilla, 0)
+                                   f.tbus.Text = ""
+                                   f.tcodigo.Text = "GESALQ-B"
+                                   porCodigo = Filas(f.grilla, 0)
+                                   csv = Exporto(f, "productos")
+                                   f.grilla.CurrentCell = f.grilla(0, 0)
+                                   GetType(DataGridView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grilla, New Object() {EventArgs.Empty})
+                                   Application.DoEvents()
+                                   Assert.False(f.Visible)
+                               End Sub)
+             End Sub)
+        Assert.Equal({"GESALQ-B DISPONIBLE", "GESALQ-A DISPONIBLE"}, todos)
+        Assert.Equal({"GESALQ-A"}, vestido)
+        Assert.Equal({"GESALQ-B"}, porCodigo)
+        Assert.Equal(2, csv.Length)
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESALQ-%'")
     End Sub
 End Class
