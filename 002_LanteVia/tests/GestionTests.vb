@@ -439,18 +439,28 @@ Public Class GestionTests
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
 
-    ''' <summary>Runs the action with the service menus shown (sys_serv 1, as the configuration form sets it), then restores them.</summary>
-    Private Shared Sub ConServicios(ByVal accion As Action)
-        Dim antes = Central.sys_serv
-        Central.sys_serv = 1
-        Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+    ''' <summary>
+    ''' Runs the action with the menus as the login draws them after a configuration change (the values the
+    ''' configuration form keeps in the main window), then restores the values and the menus.
+    ''' </summary>
+    Private Shared Sub ConConfiguracion(ByVal cambio As Action, ByVal accion As Action)
+        Dim serv = Central.sys_serv, alquiler = Central.cAlquilerProductos
+        cambio()
+        Permisos.Permisos_Perfiles()
         Try
-            Assert.True(Central.GestionDeServicioToolStripMenuItem.Available And Central.ListadoDeServiciosToolStripMenuItem.Available)
             accion()
         Finally
-            Central.sys_serv = antes
-            Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+            Central.sys_serv = serv
+            Central.cAlquilerProductos = alquiler
+            Permisos.Permisos_Perfiles()
         End Try
+    End Sub
+
+    Private Shared Sub ConServicios(ByVal accion As Action)
+        ConConfiguracion(Sub() Central.sys_serv = 1, Sub()
+                                                         Assert.True(Central.GestionDeServicioToolStripMenuItem.Available And Central.ListadoDeServiciosToolStripMenuItem.Available)
+                                                         accion()
+                                                     End Sub)
     End Sub
 
     <Fact>
@@ -561,18 +571,11 @@ Public Class GestionTests
         Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
     End Sub
 
-    ''' <summary>Runs the action with the rentals menu shown (alquiler_productos 1, as the configuration form sets it), then restores it.</summary>
     Private Shared Sub ConAlquileres(ByVal accion As Action)
-        Dim antes = Central.cAlquilerProductos
-        Central.cAlquilerProductos = 1
-        Permisos.HABILITO_Y_DESHABILITO_X_CLIENTE()
-        Try
-            Assert.True(Central.MenuAlquileres.Available)
-            accion()
-        Finally
-            Central.cAlquilerProductos = antes
-            Permisos.HABILITO_Y_DESHABILITO_X_CLIENTE()
-        End Try
+        ConConfiguracion(Sub() Central.cAlquilerProductos = 1, Sub()
+                                                                   Assert.True(Central.MenuAlquileres.Available)
+                                                                   accion()
+                                                               End Sub)
     End Sub
 
     Private Shared Sub Enter(ByVal c As Control)
@@ -672,5 +675,95 @@ Public Class GestionTests
         Assert.Equal({"GESALQ-B"}, porCodigo)
         Assert.Equal(2, csv.Length)
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESALQ-%'")
+    End Sub
+
+    ''' <summary>The prescription saved with a sale (far lens and frame, near lens), as the sale form writes it.</summary>
+    Private Shared Sub Receta(ByVal fact As Integer, ByVal fecha As String, ByVal medico As String)
+        Valor("INSERT INTO factura_optica (fact_id, le_od_esf, le_oi_esf, le_cristal, le_armazon, le_cristal_pre, le_armazon_pre, ce_cristal, ce_armazon, ce_cristal_pre, ce_armazon_pre, doc_receta, osocial, obs, fec_receta, senia) " &
+              "VALUES (?, '-1,25', '-1,50', 'Organico', 'Metal', 1000, 2000, 'Bifocal', '', 500, 0, ?, 'OSDE', '', ?, 300)", fact, medico, fecha)
+    End Sub
+
+    <Fact>
+    Public Sub La_ficha_optica_de_una_venta_se_abre_desde_la_gestion_se_corrige_y_se_guarda_con_su_historial()
+        Dim cargado = "", totales As New List(Of String), textos As New List(Of String), fact = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 fact = Remito(Cliente(Marca), "2004-03-10 10:00", 3500)
+                 Receta(fact, "2004-03-09", "Dr. Uno")
+                 Dim g = LanteVia.My.MyProject.Forms.Ventas_GESTION
+                 g.Show()
+                 g.SeleccionoVentaRemotamente(fact)
+                 Try
+                     AbroModal(Of MODULO_OPTICA)(g.menuFichaOpticaEDIT, Sub(f)
+                                                                           cargado = String.Join(" ", f.tle_od_esf.Text, f.tle_cristal.Text, f.tdoc_receta.Text, f.tfec_receta.Value.ToString("yyyy-MM-dd"), f.tclie_nom.Text, f.ttotal.Text)
+                                                                           f.tle_armazon_pre.Text = "abc"
+                                                                           totales.Add(f.tle_armazon_pre.Text & " " & f.ttotal.Text)
+                                                                           f.tle_armazon_pre.Text = "2500,5"
+                                                                           f.tce_od_esf.Text = "+2,00"
+                                                                           f.tseña.Text = "1000"
+                                                                           totales.Add(f.ttotal.Text)
+                                                                           ResponderMensaje()
+                                                                           Clic(f, "menuSalir")
+                                                                           textos.AddRange(Mensajes)
+                                                                           Tecla(f, ChrW(27))
+                                                                       End Sub)
+                 Finally
+                     g.Close()
+                 End Try
+             End Sub)
+        Assert.Equal("-1,25 Organico Dr. Uno 2004-03-09 " & Valor("SELECT clie_nomyape FROM factura_cliente WHERE fact_id = ?", fact) & " 3500", cargado)
+        Assert.Equal({"0 1500", "4000,5"}, totales)
+        Assert.Equal({"Los cambios fueron guardados correctamente"}, textos)
+        Assert.Equal("-1,25 +2,00 1000 2500.5 500 1000 Dr. Uno", Valor("SELECT concat_ws(' ', le_od_esf, ce_od_esf, le_cristal_pre, le_armazon_pre, ce_cristal_pre, senia, doc_receta) FROM factura_optica WHERE fact_id = ?", fact))
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM factura_hist WHERE fact_id = ? AND hst_accion = 'Edicion de Modulo Optica'", fact)))
+        BorroVentas()
+    End Sub
+
+    <Fact>
+    Public Sub El_informe_de_recetas_lista_las_del_periodo_por_cliente_exporta_imprime_y_abre_la_venta()
+        Dim todas, delCliente, csv As String(), impreso = "", gestion = "", ventas As New List(Of Integer)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim clie = Cliente(Marca)
+                 ventas.Add(Remito(clie, "2004-04-10 10:00", 3500))
+                 ventas.Add(Remito(clie, "2004-04-20 10:00", 3500))
+                 ventas.Add(Remito(Cliente("Otro"), "2004-04-15 10:00", 3500))
+                 ventas.Add(Remito(clie, "2004-06-01 10:00", 3500))
+                 For i = 0 To 3
+                     Receta(ventas(i), "2004-04-01", "Dr. " & i)
+                 Next
+                 ConConfiguracion(Sub() Central.sys_serv = 2, Sub()
+                                                                  Assert.True(Central.menuRecetas.Available)
+                                                                  Central.menuRecetas.PerformClick()
+                                                                  Dim f = LanteVia.My.MyProject.Forms.OPTICA_LIST
+                                                                  Try
+                                                                      f.fecha1.Value = New Date(2004, 4, 1)
+                                                                      f.fecha2.Value = New Date(2004, 4, 30)
+                                                                      Clic(f, "menuNuevo")
+                                                                      todas = Filas(f.grilla, 0, 4)
+                                                                      ElijoCliente(f.cclie, clie)
+                                                                      Clic(f, "menuNuevo")
+                                                                      delCliente = Filas(f.grilla, 0, 4, 6, 7)
+                                                                      csv = Exporto(f, "recetas")
+                                                                      f.grilla.CurrentCell = f.grilla(0, 1)
+                                                                      f.Ver_DETALLE.PerformClick()
+                                                                      impreso = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
+                                                                      LanteVia.My.MyProject.Forms.CrystalReport.Close()
+                                                                      f.AbrirEnGestionToolStripMenuItem.PerformClick()
+                                                                      gestion = LanteVia.My.MyProject.Forms.Ventas_GESTION.tnro.Text
+                                                                      LanteVia.My.MyProject.Forms.Ventas_GESTION.Close()
+                                                                  Finally
+                                                                      Clic(f, "menuSalir")
+                                                                  End Try
+                                                              End Sub)
+             End Sub)
+        Assert.Equal({ventas(0) & " Dr. 0", ventas(1) & " Dr. 1", ventas(2) & " Dr. 2"}, todas.Where(Function(x) ventas.Any(Function(v) x.StartsWith(v & " "))).OrderBy(Function(x) x))
+        Assert.Equal({ventas(0) & " Dr. 0 3500 300", ventas(1) & " Dr. 1 3500 300"}, delCliente)
+        Assert.Equal(3, csv.Length)
+        Assert.StartsWith("Remito;FechaRemito;FechaReceta;ObraSocial;Medico;Detalle;total;senia;Cliente", csv(0))
+        Assert.StartsWith("OPTICA_rep.rpt", impreso)
+        Assert.Contains("Dr. 1", impreso)
+        Assert.Equal(CStr(ventas(1)), gestion)
+        BorroVentas()
     End Sub
 End Class
