@@ -11,10 +11,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class GestionTests
     Private Const Marca As String = "PRUEBA GESTION"
 
-    Private Shared Function Control(ByVal f As Form, ByVal nombre As String) As Control
-        Return f.Controls.Find(nombre, True)(0)
-    End Function
-
     Private Shared Sub Clic(ByVal f As Form, ByVal boton As String)
         For Each t In f.Controls.Find("ToolStrip", True).Concat(f.Controls.Find("ToolStrip1", True)).OfType(Of ToolStrip)()
             If t.Items.ContainsKey(boton) Then t.Items(boton).PerformClick() : Exit Sub
@@ -143,6 +139,7 @@ Public Class GestionTests
                      Valor("SELECT group_concat(concat_ws(' ', cheque_imp, estado, tipo, date(fecha_emi), ifnull(date(fecha_cob), '-'), if(cheque_dest = '', null, cheque_dest), if(firmante_cuit = '', null, firmante_cuit), if(emitido_a = '', null, emitido_a)) ORDER BY cheque_nro SEPARATOR '|') " &
                            "FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE cheque_nro LIKE ? AND b.descrip = ?", nro & "_", Marca))
         Valor("DELETE c FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE b.descrip = ?", Marca)
+        Valor("DELETE FROM bancos WHERE descrip = ?", Marca)
     End Sub
 
     <Fact>
@@ -159,7 +156,7 @@ Public Class GestionTests
                  Central.SubMenuCheques_Bus.PerformClick()
                  Dim f = LanteVia.My.MyProject.Forms.Cheques_Bus
                  Try
-                     Dim g = CType(Control(f, "grilla"), DataGridView)
+                     Dim g = f.grilla
                      Dim nros = Function() g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value & "")).Where(Function(x) x.StartsWith(Marca) OrElse x = "").ToArray()
                      filas = nros()
                      total = g(4, g.RowCount - 1).Value
@@ -185,6 +182,7 @@ Public Class GestionTests
         Assert.StartsWith("cheque_id;ChequeNro;Banco;", csv(0))
         Assert.Equal(Marca & "A1 A Cobrar 100", abierto)
         Valor("DELETE c FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE b.descrip = ?", Marca)
+        Valor("DELETE FROM bancos WHERE descrip = ?", Marca)
     End Sub
 
     Private Shared Function Cliente(ByVal nombre As String) As Integer
@@ -210,11 +208,12 @@ Public Class GestionTests
             Valor("DELETE x FROM " & t & " x JOIN factura f ON f.fact_id = x.fact_id WHERE f.fact_obs = ?", Marca)
         Next
         Valor("DELETE FROM factura WHERE fact_obs = ?", Marca)
+        Valor("DELETE FROM clientes WHERE clie_nombres LIKE ?", Marca & " %")
     End Sub
 
     <Fact>
     Public Sub El_estado_de_cuenta_lista_las_ventas_del_cliente_en_el_periodo_exporta_e_imprime_y_pide_el_cliente()
-        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = ""
+        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = "", reimpreso = ""
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim clie = Cliente(Marca)
@@ -222,7 +221,7 @@ Public Class GestionTests
                  ventas.Add(Remito(clie, "2002-05-11 10:00", 120.5))
                  Remito(clie, "2002-05-11 12:00", 99, "Eliminado")
                  Remito(clie, "2002-06-01 10:00", 77)
-                 Remito(Cliente("Otro"), "2002-05-10 11:00", 55)
+                 Remito(Cliente(Marca & " Otro"), "2002-05-10 11:00", 55)
                  Central.SubMenuEstadoCuentaClientes.PerformClick()
                  Dim f = LanteVia.My.MyProject.Forms.Clientes_INFORME_CUENTA
                  Try
@@ -239,6 +238,9 @@ Public Class GestionTests
                      Clic(f, "ToolStripButton1")
                      resumen = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
                      LanteVia.My.MyProject.Forms.CrystalReport.Close()
+                     f.grilla.CurrentCell = f.grilla(0, 1)
+                     f.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                     reimpreso = ReportDocument.LastPrinted
                  Finally
                      Clic(f, "menuSalir")
                  End Try
@@ -250,6 +252,8 @@ Public Class GestionTests
         Assert.Contains("DETALLE DE CUENTA DE " & Marca, impreso)
         Assert.Contains(CStr(ventas(1)), impreso)
         Assert.Contains(Marca, resumen)
+        Assert.StartsWith("imp_REMITO_v2.rpt", reimpreso)
+        Assert.Contains(vbTab & ventas(1) & vbTab, reimpreso)
         BorroVentas()
     End Sub
 
@@ -727,7 +731,7 @@ Public Class GestionTests
                  Dim clie = Cliente(Marca)
                  ventas.Add(Remito(clie, "2004-04-10 10:00", 3500))
                  ventas.Add(Remito(clie, "2004-04-20 10:00", 3500))
-                 ventas.Add(Remito(Cliente("Otro"), "2004-04-15 10:00", 3500))
+                 ventas.Add(Remito(Cliente(Marca & " Otro"), "2004-04-15 10:00", 3500))
                  ventas.Add(Remito(clie, "2004-06-01 10:00", 3500))
                  For i = 0 To 3
                      Receta(ventas(i), "2004-04-01", "Dr. " & i)
