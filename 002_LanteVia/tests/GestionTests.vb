@@ -308,8 +308,8 @@ Public Class GestionTests
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
 
-    ''' <summary>A key typed on the form, which sees it first (KeyPreview).</summary>
-    Private Shared Sub Tecla(ByVal f As Form, ByVal c As Char)
+    ''' <summary>A key typed on the control (on a form with KeyPreview, the form sees it first).</summary>
+    Private Shared Sub Tecla(ByVal f As Control, ByVal c As Char)
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {New KeyPressEventArgs(c)})
     End Sub
 
@@ -582,10 +582,6 @@ Public Class GestionTests
                                                                End Sub)
     End Sub
 
-    Private Shared Sub Enter(ByVal c As Control)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
     <Fact>
     Public Sub El_alquiler_guarda_el_contrato_con_garantia_y_sena_marca_los_productos_e_imprime_y_pide_items_y_cliente()
         Dim textos As New List(Of String), pdf = Path.Combine(Path.GetTempPath(), "alquiler_" & Now.ToString("HHmmssfff") & ".pdf")
@@ -603,7 +599,7 @@ Public Class GestionTests
                                        ResponderMensaje()
                                        Clic(f, "menuGuardar")
                                        f.tcod.Text = "GESALQ-A"
-                                       Enter(f.tcod)
+                                       Tecla(f.tcod, ChrW(13))
                                        f.tobs.Text = "Con cinturon"
                                        f.bAgregar.PerformClick()
                                        EnDialogo(Of Productos_ALQ_BUS_OBJ)(Sub(b)
