@@ -30,7 +30,7 @@ Partial Public Class Clientes_ABM
         tfecnac.Checked = False
         Me.Text = "ALTA DE CLIENTES"
 
-        grilla_ctacte.DataSource = "" : grilla_hist_com.DataSource = "" : grilla_contacto.DataSource = "" : grilla_compras.DataSource = ""
+        grilla_ctacte.DataSource = Nothing : grilla_hist_com.DataSource = Nothing : grilla_contacto.DataSource = Nothing : grilla_compras.DataSource = Nothing
 
         If ctran.Visible Then ctran.Text = ""
 

@@ -74,7 +74,7 @@ Public Class Clientes_IMPORT
         ' column to remove.
         On Error Resume Next
 
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
         grilla.Columns.RemoveAt(0)
 
         vcant_reg_ok = 0

@@ -31,7 +31,7 @@ Public Class PROVEEDOR_PAGOS_V2
     Public Sub NUEVO()
         lsaldofavor.Text = ""
         grilla_fpago.Rows.Clear()
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
         grilla_remitos.Rows.Clear()
         timpEfe.Text = "0"
         timpTot.Text = "0"

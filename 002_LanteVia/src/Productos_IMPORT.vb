@@ -80,7 +80,7 @@ Public Class Productos_IMPORT
     End Sub
     Private Sub Nuevo()
         On Error Resume Next
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
         ' Clearing DataSource drops the sheet columns but not the unbound error column. Removing
         ' index 0 drops that column so a reload does not stack a second one. On Error Resume Next
         ' covers the case where no column exists yet.

@@ -452,7 +452,7 @@ L0:
     Private Sub menuNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuNuevo.Click
         Call EliminarDAtosTemporales()
         ' Clears the grid's binding directly after the temporary table has been emptied.
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
     End Sub
 
     Private Sub MenuGuarda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuGuarda.Click

@@ -193,7 +193,7 @@ Partial Public Class Productos_MOD
         cprov.Text = ""
         cmar.Text = ""
         LlenoComboCAPLI()
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
         lcant.Text = "Cantidad en Seleccion: 0"
         ' Clearing the flag means the next query runs without asking.
         vedicion = False

@@ -88,7 +88,7 @@ Partial Public Class Proveedores_ABM
 
         tbus_prod_aso.Text = ""
         tbus_prod_aso.Enabled = False
-        grilla_productos_asociados.DataSource = ""
+        grilla_productos_asociados.DataSource = Nothing
 
         vedicion = False
         vedicion_data = False

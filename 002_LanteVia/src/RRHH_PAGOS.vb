@@ -30,7 +30,7 @@ Public Class RRHH_PAGOS
 
     Public Sub NUEVO()
         Me.grilla_fpago.Rows.Clear()
-        Me.grilla.DataSource = ""
+        Me.grilla.DataSource = Nothing
         timpEfe.Text = "0"
         timpTot.Text = "0"
         tclie.Text = ""
