@@ -172,7 +172,7 @@ Partial Class ATRIBUTOS_DE_PRODUCTOS
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
-        Me.tbus.AutoSize = False
+        Me.tbus.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         Me.tbus.Size = New System.Drawing.Size(100, 25)
         '
         'ToolStripLabel1

@@ -161,7 +161,7 @@ Partial Class ENTIDADES_ABM
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
-        Me.tbus.AutoSize = False
+        Me.tbus.TextBox.MinimumSize = New System.Drawing.Size(120, 0)
         Me.tbus.Size = New System.Drawing.Size(120, 25)
         '
         'ToolStripLabel1

@@ -149,7 +149,7 @@ Partial Class Productos_MOD
         '
         Me.tbusqueda.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbusqueda.Name = "tbusqueda"
-        Me.tbusqueda.AutoSize = False
+        Me.tbusqueda.TextBox.MinimumSize = New System.Drawing.Size(80, 0)
         Me.tbusqueda.Size = New System.Drawing.Size(80, 25)
         '
         'ToolStripLabel1

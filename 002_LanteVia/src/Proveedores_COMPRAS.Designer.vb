@@ -171,7 +171,6 @@ Partial Class Proveedores_COMPRAS
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
-        Me.tbus.AutoSize = False
         Me.tbus.Size = New System.Drawing.Size(55, 25)
         ' Mono sizes a toolbar text box by its text alone; the minimum keeps it as wide as designed.
         Me.tbus.TextBox.MinimumSize = New System.Drawing.Size(55, 0)

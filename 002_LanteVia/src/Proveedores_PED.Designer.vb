@@ -162,7 +162,6 @@ Partial Class Proveedores_PED
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
-        Me.tbus.AutoSize = False
         Me.tbus.Size = New System.Drawing.Size(60, 25)
         ' Mono sizes a toolbar text box by its text alone; the minimum keeps it as wide as designed.
         Me.tbus.TextBox.MinimumSize = New System.Drawing.Size(60, 0)

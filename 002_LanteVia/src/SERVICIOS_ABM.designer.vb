@@ -197,7 +197,7 @@ Partial Class SERVICIOS_ABM
         Me.tnro.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tnro.Font = New System.Drawing.Font("Arial", 9.0!)
         Me.tnro.Name = "tnro"
-        Me.tnro.AutoSize = False
+        Me.tnro.TextBox.MinimumSize = New System.Drawing.Size(95, 0)
         Me.tnro.Size = New System.Drawing.Size(95, 25)
         '
         'ToolStripLabel1

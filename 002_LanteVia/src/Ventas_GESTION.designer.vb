@@ -570,7 +570,7 @@ Partial Class Ventas_GESTION
         Me.tnro.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         resources.ApplyResources(Me.tnro, "tnro")
         Me.tnro.Name = "tnro"
-        Me.tnro.AutoSize = False
+        Me.tnro.TextBox.MinimumSize = New System.Drawing.Size(80, 0)
         '
         'tipobus
         '

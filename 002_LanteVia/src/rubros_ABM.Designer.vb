@@ -196,7 +196,7 @@ Partial Class rubros_ABM
         '
         Me.tbus.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.tbus.Name = "tbus"
-        Me.tbus.AutoSize = False
+        Me.tbus.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         resources.ApplyResources(Me.tbus, "tbus")
         '
         'ToolStripLabel1
