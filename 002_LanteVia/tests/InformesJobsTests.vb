@@ -61,9 +61,13 @@ Public Class InformesJobsTests
         Dim antes = Now.AddSeconds(-1)
         Clic(f, "menuExportar")
         ' The temporary folder is shared with other runs: the file is the one that starts with this grid's columns.
+        ' It is removed once read, so no later export mistakes it for its own.
         Dim cabecera = String.Join(";", CType(Control(f, "grilla"), DataGridView).Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name))
-        Return New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).
-            Select(Function(x) File.ReadAllLines(x.FullName)).Last(Function(l) l.Length > 0 AndAlso l(0) = cabecera)
+        Dim csv = New DirectoryInfo(Path.GetTempPath()).GetFiles("*.csv").Where(Function(x) x.LastWriteTime >= antes).
+            Last(Function(x) File.ReadLines(x.FullName).FirstOrDefault() = cabecera)
+        Dim lineas = File.ReadAllLines(csv.FullName)
+        csv.Delete()
+        Return lineas
     End Function
 
     ''' <summary>Runs the print action; returns the lines of what the report viewer shows, and closes it.</summary>
@@ -101,6 +105,7 @@ Public Class InformesJobsTests
                  Loop
              End Sub)
         If falla IsNot Nothing Then Throw New Exception(falla.Message, falla)
+        Assert.True(listo, GetType(T).Name & " did not open")
     End Sub
 
     ''' <summary>A sale of ent 1 with its lines {code, description, quantity, price, cost, supplier, category}.</summary>
@@ -121,9 +126,16 @@ Public Class InformesJobsTests
         Return fact
     End Function
 
+    ''' <summary>Removes the rows made and lets another run of these tests (the database is shared) go on.</summary>
+    Private Shared Sub Fin()
+        Borro()
+        Valor("SELECT RELEASE_LOCK('InformesJobsTests')")
+    End Sub
+
     Private Shared Sub Borro()
         Valor("DELETE fd FROM factura_detalle fd JOIN factura f ON f.fact_id = fd.fact_id WHERE f.fact_obs = ?", Marca)
         Valor("DELETE fc FROM factura_cliente fc JOIN factura f ON f.fact_id = fc.fact_id WHERE f.fact_obs = ?", Marca)
+        Valor("DELETE h FROM factura_hist h JOIN factura f ON f.fact_id = h.fact_id WHERE f.fact_obs = ?", Marca)
         Valor("DELETE FROM factura WHERE fact_obs = ?", Marca)
         Valor("DELETE FROM clientes WHERE clie_nombres LIKE 'InfJobs Cliente%'")
         Valor("DELETE FROM gastos WHERE gasto_descrip = ?", Marca)
@@ -140,6 +152,7 @@ Public Class InformesJobsTests
         Dim ids As Integer() = Nothing
         EnUI(Sub()
                  IngresoAdministrador()
+                 Valor("SELECT GET_LOCK('InformesJobsTests', 600)")
                  Borro()
                  clientes = {0, 0, 0}
                  For i = 1 To 2
@@ -186,6 +199,11 @@ Public Class InformesJobsTests
                     Dim rep = Impreso(Sub() Clic(f, "menuImprimir"))
                     Assert.Equal("rep_detallado_ventas.rpt", rep(0))
                     Assert.Equal(4, rep.Count(Function(l) l.Contains(Marca)))
+                    Assert.Equal("rep_detallado_ventas_ganancia.rpt", Impreso(Sub() Clic(f, "bImprimirGanancia"))(0))
+                    ' The product of the first row left out, from the grid's context menu.
+                    f.grilla.CurrentCell = f.grilla(1, 0)
+                    f.ExluriProductoToolStripMenuItem.PerformClick()
+                    Assert.Equal({"IJ-P2", "IJ-P2", "0"}, Columna(Grilla(f), "Codigo"))
                     ' One seller only.
                     CType(Control(f, "cvend"), ComboBox).Text = "Ana Vendedora"
                     Clic(f, "menuNuevo")
@@ -197,7 +215,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Producto"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -227,7 +245,7 @@ Public Class InformesJobsTests
                     Assert.Empty(New DirectoryInfo(Path.GetTempPath()).GetFiles("Transport_*.csv").Where(Function(x) x.LastWriteTime >= antes))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -251,9 +269,16 @@ Public Class InformesJobsTests
                     f.cneg.Checked = True
                     Clic(f, "menuNuevo")
                     Assert.Equal({"IJ-S3"}, Columna(Grilla(f), "Codigo"))
+                    ' A text no product has: nothing listed, nothing exported.
+                    f.tbus.Text = "InfJobs Ninguno"
+                    Clic(f, "menuNuevo")
+                    Assert.Equal(0, Grilla(f).Rows.Count)
+                    Dim antes = Now
+                    Clic(f, "menuExportar")
+                    Assert.Empty(New DirectoryInfo(Path.GetTempPath()).GetFiles("productos_stock_*.csv").Where(Function(x) x.LastWriteTime >= antes))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -274,9 +299,12 @@ Public Class InformesJobsTests
                     Assert.Equal({"60", "300"}, rep.Skip(3).Select(Function(l) l.Split(vbTab)(2)))
                     rep = Impreso(Sub() Clic(f, "ToolStripButton2"))
                     Assert.Equal({"100", "500"}, rep.Skip(3).Select(Function(l) l.Split(vbTab)(2)))
+                    f.tbus.Text = "InfJobs Ninguno"
+                    Clic(f, "menuRequerir")
+                    Assert.Equal({"0"}, Columna(Grilla(f), "SValPrecio"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -297,9 +325,12 @@ Public Class InformesJobsTests
                     f.cprov.Text = "Proveedor General"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"Proveedor General", "TOTAL"}, Columna(Grilla(f), "Proveedor"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Proveedor"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -320,9 +351,12 @@ Public Class InformesJobsTests
                     f.crub.Text = "Sin Especificar"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"Sin Especificar", "TOTAL"}, Columna(Grilla(f), "Rubros"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Rubros"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -345,9 +379,12 @@ Public Class InformesJobsTests
                     Clic(f, "menuNuevo")
                     Assert.Equal({"IJ-P1", ""}, Columna(Grilla(f), "Codigo"))
                     Assert.Equal("InfJobs Cliente 2", Columna(Grilla(f), "Cliente")(0))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal({"TOTAL"}, Columna(Grilla(f), "Producto"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -366,6 +403,11 @@ Public Class InformesJobsTests
                     Dim rep = Impreso(Sub() Clic(f, "menuImprimir"))
                     Assert.Equal("rep_fiscal.rpt", rep(0))
                     Assert.Equal(4, rep.Count(Function(l) l.Contains(Marca)))
+                    ' The detail of the sale on the second row (A, two products), from the context menu.
+                    f.grilla.CurrentCell = f.grilla(1, 1)
+                    rep = Impreso(Sub() f.VerResumenToolStripMenuItem.PerformClick())
+                    Assert.Equal("rep_ventas_detalle.rpt", rep(0))
+                    Assert.Equal({"IJ-P1", "IJ-P2"}, rep.Where(Function(l) l.Contains(Marca)).Select(Function(l) l.Split(vbTab)(9)))
                     ' One customer.
                     Elijo(f.cclie, "InfJobs Cliente 2")
                     Clic(f, "menuNuevo")
@@ -376,9 +418,12 @@ Public Class InformesJobsTests
                     f.cFecTip.Text = "Fecha Factura"
                     Clic(f, "menuNuevo")
                     Assert.Equal({"0002-00000011"}, Columna(Grilla(f), "FactNumero"))
+                    Fechas(f, Hasta, Desde)
+                    Clic(f, "menuNuevo")
+                    Assert.Equal(0, Grilla(f).Rows.Count)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -397,6 +442,12 @@ Public Class InformesJobsTests
                     Clic(f, "bControlConsistencias")
                     Assert.Equal(Drawing.Color.White, f.grilla.Rows(0).DefaultCellStyle.BackColor)
                     Assert.Equal(Drawing.Color.White, f.grilla.Rows(1).DefaultCellStyle.BackColor)
+                    ' A total that is not the sum of its parts is marked.
+                    Valor("UPDATE factura SET fiscal_total = 340 WHERE fact_id = ?", v(0))
+                    Clic(f, "menuNuevo")
+                    Clic(f, "bControlConsistencias")
+                    Assert.Equal(Drawing.Color.Salmon, f.grilla.Rows(0).DefaultCellStyle.BackColor)
+                    Assert.Equal(Drawing.Color.White, f.grilla.Rows(1).DefaultCellStyle.BackColor)
                     Dim rep = Impreso(Sub() Clic(f, "bImprimirLibroIva"))
                     Assert.Equal("rep_libro_iva_ventas.rpt", rep(0))
                     Assert.Contains("Fecha: 11/03/2002 al 12/03/2002", String.Join(vbLf, rep))
@@ -410,6 +461,8 @@ Public Class InformesJobsTests
                     ResponderMensaje(DialogResult.Yes)
                     ResponderMensaje()
                     f.ModificarValoresToolStripMenuItem.PerformClick()
+                    ' Left undisposed, Mono's finalizer disposes it at exit after its owner and fails.
+                    LanteVia.My.MyProject.Forms.VENTAS_Libro_IVA_MOD.Dispose()
                     Elijo(f.cclie, "InfJobs Cliente 2")
                     Clic(f, "menuNuevo")
                     Assert.Equal({CStr(v(1)), "0"}, Columna(Grilla(f), "numero"))
@@ -424,7 +477,7 @@ Public Class InformesJobsTests
                     Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -442,7 +495,7 @@ Public Class InformesJobsTests
                     Assert.False(f.Visible)
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 
@@ -465,7 +518,7 @@ Public Class InformesJobsTests
                     Assert.Equal({"TOTAL"}, Columna(Grilla(f), "descrip"))
                 End Sub)
         Finally
-            EnUI(AddressOf Borro)
+            EnUI(AddressOf Fin)
         End Try
     End Sub
 End Class
