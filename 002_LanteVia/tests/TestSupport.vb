@@ -27,6 +27,8 @@ Public Module TestSupport
                 hilo.SetApartmentState(ApartmentState.STA)
                 hilo.IsBackground = True
                 hilo.Start()
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf CierroVentanas
+                AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf CierroVentanas
             End If
         End SyncLock
         Dim falla As Exception = Nothing
@@ -47,6 +49,24 @@ Public Module TestSupport
         listo.Wait()
         If falla IsNot Nothing Then Throw New Exception(falla.GetType().Name & ": " & falla.Message, falla)
         If SinResponder.Count > 0 Then Throw New Exception("Sin respuesta: " & String.Join(" / ", SinResponder))
+    End Sub
+
+    ''' <summary>
+    ''' At the end of the run the windows still open are disposed on the UI thread: Mono's finalizer
+    ''' otherwise disposes them after their owner and fails, and the run ends before its results are written.
+    ''' </summary>
+    Private Sub CierroVentanas(ByVal sender As Object, ByVal e As EventArgs)
+        Dim listo As New ManualResetEventSlim
+        cola.Add(Sub()
+                     Try
+                         For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                             f.Dispose()
+                         Next
+                     Catch
+                     End Try
+                     listo.Set()
+                 End Sub)
+        listo.Wait(10000)
     End Sub
 
     Private Sub Bucle()
