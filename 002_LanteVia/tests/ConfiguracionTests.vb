@@ -34,9 +34,11 @@ Public Class ConfiguracionTests
     ''' </summary>
     Private Shared Sub Trabajo(Of T As Form)(ByVal handler As String, ByVal pasos As Action(Of T), Optional ByVal otras As Action = Nothing)
         Dim falla As Exception = Nothing
+        Dim abierta As T = Nothing
         EnUI(Sub()
                  IngresoAdministrador()
                  Responder(Of T)(Sub(f) f.BeginInvoke(Sub()
+                                                          abierta = f
                                                           Try
                                                               pasos(f)
                                                           Catch ex As Exception
@@ -53,6 +55,8 @@ Public Class ConfiguracionTests
                  Do While Application.OpenForms.OfType(Of T)().Any(Function(f) f.Visible)
                      Application.DoEvents()
                  Loop
+                 ' A window shown modally is only hidden on closing; disposed, as the program does after most.
+                 If abierta IsNot Nothing Then abierta.Dispose()
              End Sub)
         If falla IsNot Nothing Then Throw falla
     End Sub
@@ -259,5 +263,377 @@ Public Class ConfiguracionTests
         Assert.Equal({"ATENCION, faltan datos de la Clave", "ATENCION, la conexion ingresada no ha sido probada"}, Mensajes.Take(2).ToArray())
         Assert.StartsWith("La conexion fue probada exitosamente.", Mensajes(2))
         Assert.Equal({"localhost|sccplat_demo|sccplat|NO", "localhost|sccplat_demo|sccplat|NO", Nothing}, pasos.ToArray())
+    End Sub
+
+    ''' <summary>The configuration rows of the entity as text, but the dates other jobs stamp.</summary>
+    Private Shared Function Configuracion() As String
+        Dim texto As New Text.StringBuilder
+        For Each tabla In {"conf_com", "conf_codebar", "conf_sistema", "conf_seguridad", "conf_ventas", "config_tickets", "conf_afip", "conf_remoto"}
+            Using cmd As New OdbcCommand("SELECT * FROM " & tabla & " WHERE ent_id = 1", class_ConexionODBC.CONN), dr = cmd.ExecuteReader()
+                Do While dr.Read()
+                    For i = 0 To dr.FieldCount - 1
+                        If Not dr.GetName(i).StartsWith("fec_") And dr.GetName(i) <> "last_backup" Then texto.Append(tabla & "." & dr.GetName(i) & "=" & Convert.ToString(dr(i)) & vbLf)
+                    Next
+                Loop
+            End Using
+        Next
+        Return texto.ToString()
+    End Function
+
+    <Fact> Public Sub Configuracion_del_sistema_muestra_cada_seccion_y_guarda_lo_cambiado()
+        Dim antes = ""
+        Dim secciones As New List(Of String)
+        Dim guardado = "", rechazado = "", restaurado = ""
+        Dim local = 0
+        Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f)
+            antes = Configuracion()
+            local = CInt(Valor("SELECT count(*) FROM conf_local WHERE host = ?", vclass_login.HostUsuario))
+            ' Each button of the left bar shows its section alone, with all its fields inside it.
+            Dim barra = CType(Control(f, "OutlookBar1"), OutlookStyleControls.OutlookBar)
+            Dim clic = GetType(OutlookStyleControls.OutlookBar).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For i = 0 To barra.Buttons.Count - 1
+                clic.Invoke(barra, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 10, i * barra.ButtonHeight + 5, 0)})
+                For Each p In CType(Control(f, "SplitContainer1"), SplitContainer).Panel2.Controls.Cast(Of Control)().Where(Function(c) c.Visible)
+                    secciones.Add(p.Name & IIf(p.Controls.Cast(Of Control)().All(Function(c) c.Right <= p.Width And c.Bottom <= p.Height), "", " corta"))
+                Next
+            Next
+            Dim originales = {f.tcom_tel.Text, f.tenc_rem.Text, f.csys_dias.Text, f.tlista5.Text, f.tmail_cc.Text}
+            Dim etiquetas = {f.seg_etiqueta_ven.Checked, f.seg_etiqueta_enc.Checked}
+            Try
+                f.tcom_tel.Text = "4444-5555"
+                f.tenc_rem.Text = "REMITO X"
+                f.csys_dias.Text = "45"
+                f.seg_etiqueta_ven.Checked = False
+                f.seg_etiqueta_enc.Checked = True
+                f.tlista5.Text = "Mayorista"
+                f.tmail_cc.Text = "copia@comercio.example"
+                f.ven_dias_cad.Text = "x"
+                f.menuGuardar.PerformClick()
+                rechazado = CStr(Valor("SELECT com_telefono FROM conf_com WHERE ent_id = 1"))
+                f.ven_dias_cad.Text = "0"
+                f.menuGuardar.PerformClick()
+                guardado = CStr(Valor("SELECT concat(com_telefono, '|', c.enc_remito, '|', sys_cant_dias, '|', seg_etiqueta_ven, seg_etiqueta_enc, '|', ven_lista5, '|', tmail_cc, '|', ctic.enc_remito) " &
+                                      "FROM conf_com c JOIN conf_sistema s USING (ent_id) JOIN conf_seguridad USING (ent_id) JOIN conf_ventas USING (ent_id) JOIN conf_remoto USING (ent_id) " &
+                                      "JOIN config_tickets ctic USING (ent_id) WHERE c.ent_id = 1")) & "|" & Central.com_telefono & "|" & Central.sys_cant_dias
+            Finally
+                f.tcom_tel.Text = originales(0)
+                f.tenc_rem.Text = originales(1)
+                f.csys_dias.Text = originales(2)
+                f.tlista5.Text = originales(3)
+                f.tmail_cc.Text = originales(4)
+                f.seg_etiqueta_ven.Checked = etiquetas(0)
+                f.seg_etiqueta_enc.Checked = etiquetas(1)
+                f.ven_dias_cad.Text = "0"
+                f.menuGuardar.PerformClick()
+                If local = 0 Then Valor("DELETE FROM conf_local WHERE host = ?", vclass_login.HostUsuario)
+            End Try
+            restaurado = Configuracion()
+        End Sub)
+        Assert.Equal({"confCom", "ConfTickets", "ConfSistema", "ConfSeg", "ConfBarcode", "confVentas", "confFacEle", "confBD", "conf_MAILS"}, secciones.ToArray())
+        Assert.Equal("La cantidad de dias para caducidad debe ser un valor numerico", Mensajes(0))
+        Assert.Equal("0000-0000", rechazado)
+        Assert.Equal("4444-5555|REMITO X|45|01|Mayorista|copia@comercio.example|REMITO X|4444-5555|45", guardado)
+        Assert.Equal(antes, restaurado)
+    End Sub
+
+    <Fact> Public Sub Puntos_de_venta_desde_la_configuracion()
+        Dim combos As New List(Of String)
+        Dim pasos As New List(Of Integer)
+        Dim cuenta = Function() CInt(Valor("SELECT count(*) FROM puntos_venta WHERE ent_id = 1 AND detalle LIKE 'PRUEBA PV%'"))
+        Try
+            Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click",
+                Sub(f)
+                    f.menuConfigPtoVenta.PerformClick()
+                    combos.Add(String.Join(",", f.tptovta.Items.Cast(Of String)()) & "/" & String.Join(",", f.tptovta_fis.Items.Cast(Of String)()))
+                End Sub,
+                Sub() Responder(Of PUNTOS_VENTA_ABM)(Sub(p) p.BeginInvoke(Sub()
+                    p.tdes.Text = "PRUEBA PV FE"
+                    p.tcod.Text = "123"
+                    p.ctipo.Text = "FACTURA ELECTRONICA"
+                    p.menuGuardar.PerformClick()
+                    pasos.Add(cuenta())
+                    p.tcod.Text = "00091"
+                    p.menuGuardar.PerformClick()
+                    p.tdes.Text = "PRUEBA PV FISCAL"
+                    p.tcod.Text = "00092"
+                    p.ctipo.Text = "CONTROLADOR FISCAL"
+                    p.menuGuardar.PerformClick()
+                    pasos.Add(cuenta())
+                    ElijoFila(p, "00092")
+                    p.tdes.Text = "PRUEBA PV FISCAL 2"
+                    p.menuGuardar.PerformClick()
+                    pasos.Add(CInt(Valor("SELECT count(*) FROM puntos_venta WHERE detalle = 'PRUEBA PV FISCAL 2' AND pto_venta = '00092' AND tipo = 'CONTROLADOR FISCAL'")))
+                    p.Close()
+                End Sub)))
+        Finally
+            Valor("DELETE FROM puntos_venta WHERE detalle LIKE 'PRUEBA PV%'")
+        End Try
+        Assert.Equal("El punto de venta debe contener 5 digitos. Ej: 00003", Mensajes(0))
+        Assert.Equal({0, 2, 1}, pasos.ToArray())
+        Assert.Equal("00091/00092", combos(0))
+    End Sub
+
+    <Fact> Public Sub Ticket_no_fiscal_ubica_cada_campo()
+        Dim margen = Function() CStr(Valor("SELECT concat(margen_izq, '|', margen_sup, '|', tamanio_tipog) FROM conf_facturas WHERE factura = 'Ticket' AND campo = 'Dia'"))
+        Dim antes = margen().Split("|"c)
+        Dim vistos As New List(Of String)
+        Dim dialogo As Form = Nothing
+        Try
+            Trabajo(Of Configuracion_TICKETNF)("ConfiguracionDeTicketNoFiscalesToolStripMenuItem_Click",
+                Sub(f)
+                    f.bdia.PerformClick()
+                    dialogo.Dispose()
+                End Sub,
+                Sub() Responder(Of Configuracion_PARAM)(Sub(p) p.BeginInvoke(Sub()
+                    dialogo = p
+                    vistos.Add(p.lcampo.Text & "|" & p.tizq.Text & "|" & p.tsup.Text)
+                    p.tizq.Text = "x"
+                    p.menuGuardar.PerformClick()
+                    p.tizq.Text = "4,5"
+                    p.tsup.Text = "6"
+                    p.menuGuardar.PerformClick()
+                    vistos.Add(margen())
+                End Sub)))
+        Finally
+            Valor("UPDATE conf_facturas SET margen_izq = ?, margen_sup = ? WHERE factura = 'Ticket' AND campo = 'Dia'", antes(0), antes(1))
+        End Try
+        Assert.Equal("Los margenes y el tamaño deben ser numeros", Mensajes(0))
+        Assert.Equal("Campo DIA|" & CDbl(Val(antes(0))) & "|" & CDbl(Val(antes(1))), vistos(0))
+        Assert.Equal("4.5|6|" & antes(2), vistos(1))
+    End Sub
+
+    <Fact> Public Sub Plataforma_web()
+        Dim campos = Function() CStr(Valor("SELECT concat(mensaje_ppal, '|', horario_att1, '|', mail_contacto, '|', whasapflot, '|', whasappnum) FROM conf_web WHERE id = 1"))
+        Dim antes = campos()
+        Dim vistos As New List(Of String)
+        Trabajo(Of Configuracion_WEB)("ConfiguracionesPlataformaWEBToolStripMenuItem_Click", Sub(f)
+            Dim originales = {f.tmensppal.Text, f.ths1.Text, f.tmail.Text, f.cwhasapp.Text, f.twhasappnro.Text}
+            f.tmensppal.Text = "OFERTAS DE LA SEMANA"
+            f.ths1.Text = "Lunes a Viernes 9 a 18"
+            f.tmail.Text = "contacto@comercio.example"
+            f.cwhasapp.Text = "SI"
+            f.twhasappnro.Text = "1155556666"
+            f.menuGuardar.PerformClick()
+            vistos.Add(campos())
+            f.tmensppal.Text = ""
+            f.mrefresh.PerformClick()
+            vistos.Add(f.tmensppal.Text)
+            f.tmensppal.Text = originales(0)
+            f.ths1.Text = originales(1)
+            f.tmail.Text = originales(2)
+            f.cwhasapp.Text = originales(3)
+            f.twhasappnro.Text = originales(4)
+            f.menuGuardar.PerformClick()
+            f.menuSalir.PerformClick()
+            vistos.Add(f.Visible.ToString())
+        End Sub)
+        Assert.Equal({"OFERTAS DE LA SEMANA|Lunes a Viernes 9 a 18|contacto@comercio.example|SI|1155556666", "OFERTAS DE LA SEMANA", "False"}, vistos.ToArray())
+        Assert.Equal(antes, campos())
+    End Sub
+
+    <Fact> Public Sub Depositos_de_la_entidad()
+        Valor("INSERT INTO vps (vps_descrip) VALUES ('PRUEBA VPS')")
+        Dim vps = CInt(Valor("SELECT LAST_INSERT_ID()"))
+        Dim defecto = Function() CStr(Valor("SELECT defecto FROM entidades_vps WHERE ent_id = 1 AND vps_id = ?", vps))
+        Dim pasos As New List(Of String)
+        Try
+            Trabajo(Of ENTIDAD_VPS)("menuConfiguracionVPS_Click", Sub(f)
+                pasos.Add(f.lentidad.Text)
+                f.cvps.SelectedIndex = f.cvps.FindStringExact("PRUEBA VPS")
+                f.bAgregoVPS.PerformClick()
+                ElijoFila(f, "PRUEBA VPS")
+                f.QuitarComoDEFECTOToolStripMenuItem.PerformClick()
+                pasos.Add(defecto())
+                f.bAgregoVPS.PerformClick()
+                pasos.Add(f.grilla.RowCount.ToString())
+                ElijoFila(f, "PRUEBA VPS")
+                f.MenuContextualEliminarGrilla.PerformClick()
+                pasos.Add(If(defecto(), "borrado"))
+            End Sub)
+        Finally
+            Valor("DELETE FROM entidades_vps WHERE vps_id = ?", vps)
+            Valor("DELETE FROM vps WHERE vps_id = ?", vps)
+        End Try
+        Assert.Equal({"Comercio Demo", "NO", "2", "borrado"}, pasos.ToArray())
+        Assert.Contains(Mensajes, Function(m) m.StartsWith("Se produjo el siguiente error"))
+    End Sub
+
+    <Fact> Public Sub Usuarios_de_la_entidad()
+        Valor("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_perfil, salt) VALUES ('prueba_acceso', 'Prueba Acceso', 3, '')")
+        Dim usu = CInt(Valor("SELECT LAST_INSERT_ID()"))
+        Dim defecto = Function() CStr(Valor("SELECT defecto FROM entidades_usuarios WHERE ent_id = 1 AND usu_id = ?", usu))
+        Dim pasos As New List(Of String)
+        Try
+            Trabajo(Of ENTIDADES_ABM)("menuEntidades_Click",
+                Sub(f)
+                    ElijoFila(f, "Comercio Demo")
+                    CType(Control(f, "bUsuarios"), Button).PerformClick()
+                End Sub,
+                Sub() Responder(Of ENTIDAD_USUARIOS)(Sub(u) u.BeginInvoke(Sub()
+                    Try
+                    pasos.Add(u.lentidad.Text)
+                    u.cuser.SelectedIndex = u.cuser.FindStringExact("prueba_acceso")
+                    u.bAgregoVPS.PerformClick()
+                    pasos.Add(defecto())
+                    ElijoFila(u, usu.ToString(), 0)
+                    u.menuConfigDefault.PerformClick()
+                    pasos.Add(defecto())
+                    ElijoFila(u, usu.ToString(), 0)
+                    u.MenuContextualEliminarGrilla.PerformClick()
+                    pasos.Add(If(defecto(), "borrado"))
+                    Finally
+                    u.Close()
+                    End Try
+                End Sub)))
+        Finally
+            Valor("DELETE FROM entidades_usuarios WHERE usu_id = ?", usu)
+            Valor("DELETE FROM usuarios WHERE usu_id = ?", usu)
+        End Try
+        Assert.Equal({"Comercio Demo", "NO", "SI", "borrado"}, pasos.ToArray())
+    End Sub
+
+    <Fact> Public Sub La_estructura_de_entidades_lista_sus_depositos()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("VerEstructuraToolStripMenuItem_Click")
+                 Dim visor = LanteVia.My.MyProject.Forms.CrystalReport
+                 Dim texto = visor.CrystalReportViewer1.Text
+                 visor.Close()
+                 Assert.StartsWith("Entidades.rpt", texto)
+                 Assert.Contains("Comercio Demo", texto)
+                 Assert.Contains("Deposito 1", texto)
+             End Sub)
+    End Sub
+
+    <Fact> Public Sub El_backup_vuelca_la_base_en_un_archivo()
+        ' The program names C:\Backups; the mysqldump stand-in writes there as /Backups.
+        Dim carpeta = "/Backups"
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Valor("UPDATE conf_sistema SET last_backup = NULL WHERE sys_id = 1")
+                 ResponderMensaje()
+                 Abrir("GenerarBackupDeLaBaseDeDatosToolStripMenuItem_Click")
+                 Do While Central.BackgroundWorker1.IsBusy
+                     Application.DoEvents()
+                 Loop
+                 Application.DoEvents()
+                 Dim archivo = IO.Directory.GetFiles(carpeta, "BACKUP_" & Now.ToString("dd_MM_yyyy") & "@*.sql").OrderBy(Function(a) IO.File.GetLastWriteTime(a)).Last()
+                 Assert.Contains("CREATE TABLE `conf_sistema`", IO.File.ReadAllText(archivo))
+                 Assert.IsType(Of Date)(Valor("SELECT last_backup FROM conf_sistema WHERE sys_id = 1"))
+                 Assert.Equal("Finalizacion de Backup Automatico", Central.NotifyCentral.BalloonTipTitle)
+             End Sub)
+    End Sub
+
+    <Fact> Public Sub Las_alertas_del_ingreso_cuentan_el_stock_critico()
+        Dim codigo = "ALERTA" & Now.ToString("HHmmss")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim dias = Central.seg_aler_ctacte
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prod_stock_act, prod_stock_cri) VALUES (?, 'PRUEBA ALERTA', 1, 5)", codigo)
+                 Try
+                     Dim alertas = GetType(inicioCentral).GetMethod("ALERTAS_DEL_SISTEMA", BindingFlags.NonPublic Or BindingFlags.Instance)
+                     Central.seg_aler_ctacte = 0
+                     Central.menuAlertaCTA.Text = "SIN CALCULAR"
+                     alertas.Invoke(Central, Nothing)
+                     Assert.Equal("ALERTAS (" & CStr(Valor("SELECT count(*) FROM view_productos WHERE prod_stock_cri > 0 AND prod_stock_cri > prod_stock_act")) & ")", Central.menuAlerta.Text)
+                     Assert.Equal("SIN CALCULAR", Central.menuAlertaCTA.Text)
+                     Central.seg_aler_ctacte = 30
+                     alertas.Invoke(Central, Nothing)
+                     Assert.NotEqual("SIN CALCULAR", Central.menuAlertaCTA.Text)
+                 Finally
+                     Central.seg_aler_ctacte = dias
+                     Valor("DELETE FROM productos WHERE prod_id = ?", codigo)
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact> Public Sub El_timer_de_subida_arranca_solo_en_el_equipo_que_actualiza()
+        Dim puerto = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        puerto.Start()
+        Dim url = "http://127.0.0.1:" & CType(puerto.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        puerto.Stop()
+        Dim servidor As New Net.HttpListener
+        servidor.Prefixes.Add(url)
+        servidor.Start()
+        Dim pedidos As New Concurrent.ConcurrentQueue(Of String)
+        Dim atiendo As New Threading.Thread(Sub()
+                                                Try
+                                                    Do
+                                                        Dim c = servidor.GetContext()
+                                                        pedidos.Enqueue(c.Request.RawUrl)
+                                                        Dim r = Text.Encoding.UTF8.GetBytes("OK")
+                                                        c.Response.OutputStream.Write(r, 0, r.Length)
+                                                        c.Response.Close()
+                                                    Loop
+                                                Catch
+                                                End Try
+                                            End Sub) With {.IsBackground = True}
+        atiendo.Start()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim c = Central
+                 Dim antes = {c.BD_host_url, c.BD_hash, c.BD_host_pas, c.BD_host_usu, c.BD_confHostAct}
+                 Dim minutos = c.BD_tiempoMin
+                 Dim arranco = GetType(inicioCentral).GetMethod("ARRANCO_TIMER_ACTUALIZACION_DE_PRODUCTOS", BindingFlags.NonPublic Or BindingFlags.Instance)
+                 Try
+                     c.BD_host_url = url : c.BD_hash = "scc_remoto" : c.BD_host_pas = "clave" : c.BD_host_usu = "usuario" : c.BD_tiempoMin = 5
+                     c.BD_confHostAct = "OTRO EQUIPO"
+                     arranco.Invoke(c, Nothing)
+                     Assert.False(c.vTimer.Enabled)
+                     c.BD_confHostAct = vclass_login.HostUsuario
+                     arranco.Invoke(c, Nothing)
+                     Assert.True(c.vTimer.Enabled)
+                     Assert.Equal(5 * 60000, c.vTimer.Interval)
+                 Finally
+                     c.vTimer.Stop()
+                     c.BD_host_url = antes(0) : c.BD_hash = antes(1) : c.BD_host_pas = antes(2) : c.BD_host_usu = antes(3) : c.BD_confHostAct = antes(4)
+                     c.BD_tiempoMin = minutos
+                     servidor.Stop()
+                 End Try
+             End Sub)
+        Assert.Equal("/?user=usuario&pass=clave&method=verificoEstadoDelServicio", pedidos.First())
+    End Sub
+
+    <Fact> Public Sub El_aviso_de_vencimiento_del_certificado()
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "cert_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(carpeta)
+        Dim crt = IO.Path.Combine(carpeta, "corto.crt")
+        Process.Start(New ProcessStartInfo("openssl", "req -x509 -newkey rsa:2048 -nodes -days 10 -subj /CN=vence -keyout " & carpeta & "/corto.key -out " & crt) With {.UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim antes = Central.vWSDL_CERT_PFX
+                 Try
+                     Central.NotifyCentral.BalloonTipTitle = ""
+                     Dim fe As New FacturaElectronica
+                     fe.SolicitoAutorizacionTA()
+                     Assert.Equal("", Central.NotifyCentral.BalloonTipTitle)
+                     Central.vWSDL_CERT_PFX = crt
+                     For i = 1 To 5
+                         ResponderMensaje()
+                     Next
+                     fe.SolicitoAutorizacionTA()
+                     Assert.Equal("Vencimiento de Certificado Digital", Central.NotifyCentral.BalloonTipTitle)
+                     Assert.Contains(Now.AddDays(10).ToString("dd/MM/yyyy"), Central.NotifyCentral.BalloonTipText)
+                 Finally
+                     Central.vWSDL_CERT_PFX = antes
+                     Central.NotifyCentral.Visible = False
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Salir closes and disposes the main window; that of this run holds the session the other tests
+    ''' share, so a second main window (the same class) is the one closed.
+    ''' </summary>
+    <Fact> Public Sub Salir_deja_la_salida_en_el_registro()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim antes = CInt(Valor("SELECT count(*) FROM logs WHERE log_tipo = 'Salida del Sistema' AND log_detalle = 'Salida del sistema del usuario: admin'"))
+                 Dim otra As New inicioCentral
+                 Dim h = otra.Handle
+                 GetType(inicioCentral).GetMethod("SalirToolStripMenuItem_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(otra, New Object() {Nothing, EventArgs.Empty})
+                 Assert.True(otra.IsDisposed)
+                 Assert.Equal(antes + 1, CInt(Valor("SELECT count(*) FROM logs WHERE log_tipo = 'Salida del Sistema' AND log_detalle = 'Salida del sistema del usuario: admin'")))
+             End Sub)
     End Sub
 End Class
