@@ -62,9 +62,9 @@ Public Class ConfiguracionTests
     End Sub
 
     ''' <summary>
-    ''' A catalog form: an empty description is refused, two rows are added and found by the search, one
-    ''' renamed and both deleted.
-    ''' Returns the count of rows named as each step left them (and the rows the search lists).
+    ''' A catalog form: an empty description is refused, two rows are added, found by the search and
+    ''' exported, one renamed and both deleted.
+    ''' Returns the count of rows named as each step left them (and the rows the search lists and the export holds).
     ''' </summary>
     Private Function Catalogo(Of T As Form)(ByVal handler As String, ByVal tabla As String, ByVal campo As String) As Integer()
         Dim nombre = "PRUEBA " & Now.ToString("HHmmssfff")
@@ -84,6 +84,10 @@ Public Class ConfiguracionTests
                                    CType(Control(f, "ToolStrip"), ToolStrip).Items("tbus").Text = nombre
                                    Clic(f, "menuBuscar")
                                    pasos.Add(CType(Control(f, "grilla"), DataGridView).RowCount)
+                                   Dim desde = Now.AddSeconds(-1)
+                                   Clic(f, "menuExportar")
+                                   pasos.Add({IO.Path.GetTempPath(), Application.StartupPath}.SelectMany(Function(d) IO.Directory.GetFiles(d, "*.csv")).Where(Function(a) IO.File.GetLastWriteTime(a) >= desde) _
+                                             .SelectMany(AddressOf IO.File.ReadAllLines).Count(Function(l) l.Contains(";" & nombre)))
                                    ElijoFila(f, nombre)
                                    Control(f, "tdes").Text = nombre & " B"
                                    Clic(f, "menuGuardar")
@@ -99,27 +103,27 @@ Public Class ConfiguracionTests
     End Function
 
     <Fact> Public Sub Rubros()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of rubros_ABM)("ABMItemToolStripMenuItem_Click", "rubros", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of rubros_ABM)("ABMItemToolStripMenuItem_Click", "rubros", "descrip"))
     End Sub
 
     <Fact> Public Sub Marcas()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of Marcas_ABM)("MarcasToolStripMenuItem_Click", "marcas", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of Marcas_ABM)("MarcasToolStripMenuItem_Click", "marcas", "descrip"))
     End Sub
 
     <Fact> Public Sub Detalle_de_gastos()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of Gastos_Detalle_ABM)("DetalleDeGastosToolStripMenuItem_Click", "gastos_det", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of Gastos_Detalle_ABM)("DetalleDeGastosToolStripMenuItem_Click", "gastos_det", "descrip"))
     End Sub
 
     <Fact> Public Sub Tipos_de_mercaderia()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of TIPO_MERCADERIA_ABM)("TipoDeProductosToolStripMenuItem_Click", "productos_tipo", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of TIPO_MERCADERIA_ABM)("TipoDeProductosToolStripMenuItem_Click", "productos_tipo", "descrip"))
     End Sub
 
     <Fact> Public Sub Categorias_de_clientes()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of CLIENTES_CAT_ABM)("CategoriasDeClientesToolStripMenuItem_Click", "clientes_cat", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of CLIENTES_CAT_ABM)("CategoriasDeClientesToolStripMenuItem_Click", "clientes_cat", "descrip"))
     End Sub
 
     <Fact> Public Sub Unidades()
-        Assert.Equal({0, 2, 2, 1, 0}, Catalogo(Of UNIDADES_ABM)("menuUnidades_Click", "unidades", "descrip"))
+        Assert.Equal({0, 2, 2, 2, 1, 0}, Catalogo(Of UNIDADES_ABM)("menuUnidades_Click", "unidades", "descrip"))
     End Sub
 
     <Fact> Public Sub Depositos()
