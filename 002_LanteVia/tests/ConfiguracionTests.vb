@@ -414,6 +414,7 @@ Public Class ConfiguracionTests
         Dim campos = Function() CStr(Valor("SELECT concat(mensaje_ppal, '|', horario_att1, '|', mail_contacto, '|', whasapflot, '|', whasappnum) FROM conf_web WHERE id = 1"))
         Dim antes = campos()
         Dim vistos As New List(Of String)
+        Dim publicado = ""
         Trabajo(Of Configuracion_WEB)("ConfiguracionesPlataformaWEBToolStripMenuItem_Click", Sub(f)
             Dim originales = {f.tmensppal.Text, f.ths1.Text, f.tmail.Text, f.cwhasapp.Text, f.twhasappnro.Text}
             f.tmensppal.Text = "OFERTAS DE LA SEMANA"
@@ -423,6 +424,7 @@ Public Class ConfiguracionTests
             f.twhasappnro.Text = "1155556666"
             f.menuGuardar.PerformClick()
             vistos.Add(campos())
+            publicado = EnPlataforma(AddressOf f.bContactoTelefonico.PerformClick).First()
             f.tmensppal.Text = ""
             f.mrefresh.PerformClick()
             vistos.Add(f.tmensppal.Text)
@@ -437,6 +439,10 @@ Public Class ConfiguracionTests
         End Sub)
         Assert.Equal({"OFERTAS DE LA SEMANA|Lunes a Viernes 9 a 18|contacto@comercio.example|SI|1155556666", "OFERTAS DE LA SEMANA", "False"}, vistos.ToArray())
         Assert.Equal(antes, campos())
+        Assert.Contains("method=actualizacionPortada", publicado)
+        Assert.Contains("OFERTAS", publicado)
+        Assert.Contains("1155556666", publicado)
+        Assert.Contains("OK", Mensajes)
     End Sub
 
     <Fact> Public Sub Depositos_de_la_entidad()
@@ -555,7 +561,11 @@ Public Class ConfiguracionTests
              End Sub)
     End Sub
 
-    <Fact> Public Sub El_timer_de_subida_arranca_solo_en_el_equipo_que_actualiza()
+    ''' <summary>
+    ''' Runs the action (on the UI thread) with the web platform settings of the main window pointing at a
+    ''' local listener that answers OK; returns the URLs it was asked for.
+    ''' </summary>
+    Private Shared Function EnPlataforma(ByVal accion As Action) As List(Of String)
         Dim puerto = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         puerto.Start()
         Dim url = "http://127.0.0.1:" & CType(puerto.LocalEndpoint, Net.IPEndPoint).Port & "/"
@@ -577,29 +587,42 @@ Public Class ConfiguracionTests
                                                 End Try
                                             End Sub) With {.IsBackground = True}
         atiendo.Start()
+        Dim antes = {Central.BD_host_url, Central.BD_hash, Central.BD_host_pas, Central.BD_host_usu}
+        Try
+            Central.BD_host_url = url : Central.BD_hash = "scc_remoto" : Central.BD_host_pas = "clave" : Central.BD_host_usu = "usuario"
+            accion()
+        Finally
+            Central.BD_host_url = antes(0) : Central.BD_hash = antes(1) : Central.BD_host_pas = antes(2) : Central.BD_host_usu = antes(3)
+            servidor.Stop()
+        End Try
+        Return pedidos.ToList()
+    End Function
+
+    <Fact> Public Sub El_timer_de_subida_arranca_solo_en_el_equipo_que_actualiza()
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim c = Central
-                 Dim antes = {c.BD_host_url, c.BD_hash, c.BD_host_pas, c.BD_host_usu, c.BD_confHostAct}
+                 Dim equipo = c.BD_confHostAct
                  Dim minutos = c.BD_tiempoMin
                  Dim arranco = GetType(inicioCentral).GetMethod("ARRANCO_TIMER_ACTUALIZACION_DE_PRODUCTOS", BindingFlags.NonPublic Or BindingFlags.Instance)
-                 Try
-                     c.BD_host_url = url : c.BD_hash = "scc_remoto" : c.BD_host_pas = "clave" : c.BD_host_usu = "usuario" : c.BD_tiempoMin = 5
-                     c.BD_confHostAct = "OTRO EQUIPO"
-                     arranco.Invoke(c, Nothing)
-                     Assert.False(c.vTimer.Enabled)
-                     c.BD_confHostAct = vclass_login.HostUsuario
-                     arranco.Invoke(c, Nothing)
-                     Assert.True(c.vTimer.Enabled)
-                     Assert.Equal(5 * 60000, c.vTimer.Interval)
-                 Finally
-                     c.vTimer.Stop()
-                     c.BD_host_url = antes(0) : c.BD_hash = antes(1) : c.BD_host_pas = antes(2) : c.BD_host_usu = antes(3) : c.BD_confHostAct = antes(4)
-                     c.BD_tiempoMin = minutos
-                     servidor.Stop()
-                 End Try
+                 Dim pedidos = EnPlataforma(Sub()
+                                                Try
+                                                    c.BD_tiempoMin = 5
+                                                    c.BD_confHostAct = "OTRO EQUIPO"
+                                                    arranco.Invoke(c, Nothing)
+                                                    Assert.False(c.vTimer.Enabled)
+                                                    c.BD_confHostAct = vclass_login.HostUsuario
+                                                    arranco.Invoke(c, Nothing)
+                                                    Assert.True(c.vTimer.Enabled)
+                                                    Assert.Equal(5 * 60000, c.vTimer.Interval)
+                                                Finally
+                                                    c.vTimer.Stop()
+                                                    c.BD_confHostAct = equipo
+                                                    c.BD_tiempoMin = minutos
+                                                End Try
+                                            End Sub)
+                 Assert.Equal("/?user=usuario&pass=clave&method=verificoEstadoDelServicio", pedidos.First())
              End Sub)
-        Assert.Equal("/?user=usuario&pass=clave&method=verificoEstadoDelServicio", pedidos.First())
     End Sub
 
     <Fact> Public Sub El_aviso_de_vencimiento_del_certificado()
