@@ -452,7 +452,7 @@ L0:
     Private Sub menuNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuNuevo.Click
         Call EliminarDAtosTemporales()
         ' Clears the grid's binding directly after the temporary table has been emptied.
-        grilla.DataSource = ""
+        grilla.DataSource = Nothing
     End Sub
 
     Private Sub MenuGuarda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuGuarda.Click
@@ -501,8 +501,9 @@ L0:
                 cmd.CommandText = sql
                 cmd.Parameters.Clear()
                 ' Column 2 holds the value set by Aplicar, or the value loaded from the database
-                ' if Aplicar was not used.
-                cmd.Parameters.AddWithValue("valor", Convertir(grilla.Item(2, i).Value))
+                ' if Aplicar was not used. Convertir makes decimal commas points, so a product name
+                ' goes as it is (its commas are text).
+                cmd.Parameters.AddWithValue("valor", IIf(Campo = "prod_descrip", grilla.Item(2, i).Value, Convertir(grilla.Item(2, i).Value)))
                 cmd.Parameters.AddWithValue("prod_id", grilla.Item(0, i).Value)
                 cmd.Parameters.AddWithValue("vps_id", vclass_login.VPS_ID)
                 cmd.ExecuteNonQuery()
