@@ -40,7 +40,6 @@ Partial Public Class Configuracion_ABM
         csys_transp.Checked = inicioCentral.sys_transp
         csys_remimg.Checked = inicioCentral.sys_remimg
         csys_negocio.Text = inicioCentral.sys_negocio
-        csys_form_fact.Text = inicioCentral.sys_FormaFactura
         tptovta.Text = inicioCentral.vWSDL_PTO_VTA
         sys_precios.Checked = inicioCentral.sys_usa_cotiz
         sys_prod.Checked = inicioCentral.sys_prod
@@ -140,6 +139,8 @@ Partial Public Class Configuracion_ABM
         twsdl_arch.Text = inicioCentral.vWSDL_CERT_PFX
         twsdl_pass.Text = inicioCentral.vWSDL_CERT_PAS
         cwsdl_tipo_comp.Text = inicioCentral.vWSDL_CONCEPTO
+        ' After the AFIP combos, whose selection sets FACTURA ELECTRONICA here.
+        csys_form_fact.Text = inicioCentral.sys_FormaFactura
 
         'Parametros BD
         tdb_url.Text = inicioCentral.BD_host_url

@@ -344,6 +344,26 @@ Public Class ConfiguracionTests
         Assert.Equal(antes, restaurado)
     End Sub
 
+    <Fact> Public Sub La_configuracion_muestra_la_forma_de_facturacion_guardada()
+        Dim forma = ""
+        Dim antes = {"", ""}
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 antes = {Central.sys_FormaFactura, Central.vWSDL_WSAA}
+                 Central.sys_FormaFactura = "IMPRESORA FISCAL"
+                 Central.vWSDL_WSAA = "https://wsaahomo.afip.gov.ar/ws/services/LoginCms?wsdl"
+             End Sub)
+        Try
+            Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f) forma = f.csys_form_fact.Text)
+        Finally
+            EnUI(Sub()
+                     Central.sys_FormaFactura = antes(0)
+                     Central.vWSDL_WSAA = antes(1)
+                 End Sub)
+        End Try
+        Assert.Equal("IMPRESORA FISCAL", forma)
+    End Sub
+
     <Fact> Public Sub Puntos_de_venta_desde_la_configuracion()
         Dim combos As New List(Of String)
         Dim pasos As New List(Of Integer)
