@@ -293,6 +293,13 @@ Public Class ConfiguracionTests
         Dim secciones As New List(Of String)
         Dim guardado = "", rechazado = "", restaurado = ""
         Dim local = 0
+        ' The form shows and saves what the main window holds, as loaded at login; other tests change
+        ' some of it in memory only.
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 RecuperoConf_AFIP() : RecuperoConf_Comercial() : RecuperoConf_CodigoBarras() : RecuperoConf_Sistema() : RecuperoConf_LOCAL()
+                 RecuperoConf_Seguridad() : RecuperoConf_Ventas() : RecuperoConf_Etiquetas() : RecuperoConf_REMOTA()
+             End Sub)
         Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f)
             antes = Configuracion()
             local = CInt(Valor("SELECT count(*) FROM conf_local WHERE host = ?", vclass_login.HostUsuario))
