@@ -61,6 +61,44 @@ Public Class CuentasTests
         Return File.ReadAllLines(New DirectoryInfo(Path.GetTempPath()).GetFiles(prefijo & "_*.csv").OrderBy(Function(x) x.LastWriteTime).Last().FullName)
     End Function
 
+    Private Shared Function Proveedor(ByVal nombre As String) As Integer
+        Return Ejecuto("INSERT INTO proveedores (prov_razsoc, prov_contacto, prov_habilitado, permisos, ent_id) VALUES (?, 'Contacto', 'SI', 'Publico', 1)", nombre)
+    End Function
+
+    ''' <summary>A purchase of the supplier put on its account, dated some days back.</summary>
+    Private Shared Function Compra(ByVal prov As Integer, ByVal monto As Double, Optional ByVal dias As Integer = 0) As Integer
+        Dim id = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto_fact, fact_tipo, ent_id) VALUES (?, NOW() - INTERVAL ? DAY, ?, ?, 'A', 1)", prov, dias, "0001-" & Now.ToString("ffffff") & dias, monto)
+        Valor("INSERT INTO cuenta_corriente_prov (operacion, monto, prov_id, compra_id, fecha, ent_id) VALUES ('DEUDA', ?, ?, ?, NOW() - INTERVAL ? DAY, 1)", monto, prov, id, dias)
+        Return id
+    End Function
+
+    Private Shared Sub Clave()
+        Responder(Of Password_CONF)(Sub(p)
+                                        p.tclave.Text = "admin"
+                                        p.menuAplicar.PerformClick()
+                                    End Sub)
+    End Sub
+
+    ''' <summary>A product of the supplier with its cost, stock and quantity to order, on the supplier's price list.</summary>
+    Private Shared Function Producto(ByVal prov As Integer, ByVal costo As Double, ByVal stock As Double, ByVal pedir As Double) As String
+        Dim cod = "CTA" & Now.ToString("HHmmssfff")
+        Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, vps_id, prod_habilitado, costo_prov, prod_precos, prod_pre1, prod_stock_act, prod_stock_ped) VALUES (?, ?, ?, 1, 1, 1, 1, 'SI', ?, ?, ?, ?, ?)",
+              cod, "PRUEBA " & cod, prov, costo, costo, costo * 2, stock, pedir)
+        Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, ent_id, vps_id) VALUES (?, ?, ?, 'SI', 1, 1)", prov, cod, costo)
+        Threading.Thread.Sleep(2)
+        Return cod
+    End Function
+
+    ''' <summary>A purchase of a product (its stock raised) with VAT 21 %, as the purchase entry saves it.</summary>
+    Private Shared Function CompraConIva(ByVal prov As Integer, ByVal tipo As String, ByVal neto As Double, ByVal producto As String, ByVal cant As Double) As Integer
+        Dim id = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto, compra_monto_fact, fact_tipo, neto21, iva21, ent_id) VALUES (?, NOW(), ?, ?, ?, ?, ?, ?, 1)",
+                         prov, "0003-" & Now.ToString("HHmmssff"), neto, neto * 1.21, tipo, neto, neto * 0.21)
+        Valor("INSERT INTO compras_det (compra_id, prod_id, prod_descrip, prod_precio, prod_cant, prod_total) VALUES (?, ?, ?, ?, ?, ?)", id, producto, "PRUEBA " & producto, neto / cant, cant, neto)
+        Valor("UPDATE productos SET prod_stock_act = prod_stock_act + ? WHERE prod_id = ?", cant, producto)
+        Threading.Thread.Sleep(20)
+        Return id
+    End Function
+
     <Fact>
     Public Sub El_cliente_se_modifica_y_se_borra_solo_sin_ventas()
         EnUI(Sub()
@@ -84,6 +122,8 @@ Public Class CuentasTests
                  Assert.Equal(nombre & " B|San Martin 10|1500.5", Valor("SELECT concat_ws('|', clie_nombres, clie_direccion, importe_max_cta) FROM clientes WHERE clie_id = ?", sinVenta))
 
                  f.RecuperoDatosCLIENTE(conVenta)
+                 f.Tab.SelectedIndex = 1
+                 Assert.Equal(1, f.grilla_ctacte.RowCount)
                  ResponderMensaje()
                  f.menuEliminar.PerformClick()
                  Assert.Equal("El cliente no puede ser eliminado ya que esta asociado a ventas", Mensajes.Last())
@@ -92,6 +132,7 @@ Public Class CuentasTests
                  f.menuEliminar.PerformClick()
                  Assert.Equal(conVenta, CInt(Valor("SELECT group_concat(clie_id) FROM clientes WHERE clie_id IN (?, ?)", sinVenta, conVenta)))
                  Assert.Equal("", f.tcod.Text)
+                 Assert.Equal(0, f.grilla_ctacte.RowCount)
                  f.Close()
              End Sub)
     End Sub
@@ -258,6 +299,474 @@ Public Class CuentasTests
                  Assert.StartsWith("Nro;RazonSocial;Direccion", filas(0).TrimStart(ChrW(&HFEFF)))
                  Assert.Matches("^" & c1 & ";" & nombre & " A;.*;20123456786;.*;-120$", filas(1))
                  f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_proveedor_se_da_de_alta_se_modifica_se_le_paga_una_factura_se_inicializa_y_se_borra()
+        Dim nombre = Unico("Proveedor ABM")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("NuevoProveedorToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_ABM
+                 f.traz.Text = nombre
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("El Campo contacto no puede ser vacio", Mensajes(0))
+                 f.tcon.Text = "Juan"
+                 f.tcuit.Text = "30-71234567-1"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim prov = CInt(f.tcod.Text)
+                 f.tdir.Text = "Ruta 5"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal(nombre & "|Juan|30-71234567-1|Ruta 5", Valor("SELECT concat_ws('|', prov_razsoc, prov_contacto, prov_cuit, prov_direccion) FROM proveedores WHERE prov_id = ?", prov))
+
+                 Dim c = Compra(prov, 1000)
+                 f.Tab.SelectedTab = f.tab_his_comp
+                 ElijoFila(f.grilla_compras, 0, c)
+                 Clave()
+                 ResponderMensaje()
+                 f.PagoTotalDeFacturaToolStripMenuItem.PerformClick()
+                 Assert.Equal("Saldo $0", f.lsaldo.Text)
+                 Assert.Equal(0.0, CDbl(f.grilla_compras.Item(6, 0).Value))
+
+                 Responder(Of Proveedores_PAGO_MAN_FECHA)(Sub(m) m.BeginInvoke(Sub()
+                                                                               m.tcant.Text = "abc"
+                                                                               m.menuAplicar.PerformClick()
+                                                                               m.tcant.Text = "-300"
+                                                                               m.cDeleteAnt.Checked = True
+                                                                               m.menuAplicar.PerformClick()
+                                                                           End Sub))
+                 ResponderMensaje()
+                 Clave()
+                 f.InicializarCuentaCorrienteToolStripMenuItem.PerformClick()
+                 Assert.Contains("El importe ingresado es incorrecto.", Mensajes)
+                 Assert.Equal("INICIALIZACION 0,DEUDA 300", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
+                 Assert.Equal("Saldo $-300", f.lsaldo.Text)
+
+                 f.RecuperoDatosProveedor(1)
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal("El proveedor no puede ser eliminado ya que esta asociado a productos", Mensajes.Last())
+                 f.RecuperoDatosProveedor(prov)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal(0, CInt(Valor("SELECT count(*) FROM proveedores WHERE prov_id = ?", prov)))
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_busqueda_de_proveedores_filtra_y_abre_el_elegido()
+        Dim nombre = Unico("Proveedor Busqueda")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Proveedor(nombre & " A")
+                 Dim b = Proveedor(nombre & " B")
+                 Abrir("BusquedaDeProveedoresToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_BUS
+                 f.tbus.Text = nombre
+                 Assert.Equal(2, f.grilla.RowCount)
+                 ElijoFila(f.grilla, 0, b)
+                 Disparo(f.grilla, "OnDoubleClick", EventArgs.Empty)
+                 Application.DoEvents()
+                 Assert.False(f.Visible)
+                 Dim abm = Application.OpenForms.OfType(Of Proveedores_ABM)().Single(Function(x) x.tcod.Text = CStr(b))
+                 Assert.Equal(nombre & " B", abm.traz.Text)
+                 abm.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_orden_de_pago_al_proveedor_reparte_el_total_entre_las_compras_elegidas()
+        Dim nombre = Unico("Proveedor Pago")
+        Dim prov, c1, c2 As Integer
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 prov = Proveedor(nombre)
+                 c1 = Compra(prov, 800, 3)
+                 c2 = Compra(prov, 400, 1)
+                 Responder(Of PROVEEDOR_PAGOS_V2)(Sub(p) p.BeginInvoke(Sub()
+                     p.bAgregoRemito.PerformClick()
+                     p.bProveedor.PerformClick()
+                     p.menuGuardar.PerformClick()
+                     p.bAgregoRemito.PerformClick()
+                     p.bAgregoRemito.PerformClick()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.timpEfe.Text = "850"
+                     p.cimp.Checked = True
+                     p.menuGuardar.PerformClick()
+                     p.Close()
+                 End Sub))
+                 ResponderMensaje()
+                 Responder(Of Proveedores_BUS)(Sub(b)
+                                                   b.tbus.Text = nombre
+                                                   Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                               End Sub)
+                 ResponderMensaje()
+                 For Each c In {c1, c2}
+                     Dim compraId = c
+                     Responder(Of BUSCAR_REMITO_PROV)(Sub(b)
+                                                          ElijoFila(b.grilla, 0, compraId)
+                                                          Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                                      End Sub)
+                 Next
+                 Responder(Of PROVEEDOR_PAGOS_V2_det)(Sub(d)
+                                                          d.cfpago.Text = "RETENCIONES"
+                                                          d.ttiporet.Text = "IIBB"
+                                                          d.timpret.Text = "50"
+                                                          d.menuAplicar.PerformClick()
+                                                      End Sub)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 Abrir("PagoDeCuentaCorrienteToolStripMenuItem_Click")
+                 Assert.Equal({"Seleccione un Proveedor", "ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero"}, Mensajes.Take(2).ToArray())
+                 Assert.StartsWith("imp_RECIBO_OProv", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+             End Sub)
+        Assert.Equal("900|EFECTIVO 850,RETENCIONES 50", Valor("SELECT concat(c.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM cuenta_corriente_prov c INNER JOIN cuenta_corriente_prov_fp f ON f.ccid = c.id WHERE prov_id = ? AND operacion = 'PAGO' GROUP BY c.id", prov))
+        Assert.Equal({0.0, 300.0}, {CDbl(Valor("SELECT 800 - f_pagos_proveedor(?, ?)", prov, c1)), CDbl(Valor("SELECT 400 - f_pagos_proveedor(?, ?)", prov, c2))})
+    End Sub
+
+    <Fact>
+    Public Sub El_resumen_y_los_saldos_por_periodo_de_un_proveedor()
+        Dim nombre = Unico("Proveedor Resumen")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Compra(prov, 700, 60)
+                 Compra(prov, 200, 3)
+                 Abrir("ResumenDeCtaCteToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.PROVEEDORES_RESUMEN_CTACTE
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 Assert.Equal("SALDO $ -900", f.lsaldo.Text)
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal(1, f.grilla.RowCount)
+                 f.menuImprimir.PerformClick()
+                 Assert.Matches("\t200\t[^\r\n]*\t-900\t-700\t", Informe())
+                 CierroInforme()
+                 f.ImprimirReciboDePagoToolStripMenuItem.PerformClick()
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 f.Close()
+
+                 Abrir("InformeDeHistoricoDeCuentasCorrientesToolStripMenuItem_Click")
+                 Dim s = LanteVia.My.MyProject.Forms.PROVEEDORES_SALDO_PERIODO
+                 s.cprov.Text = nombre
+                 s.fecha1.Value = Today.AddDays(-10)
+                 s.menuNuevo.PerformClick()
+                 Assert.Equal({nombre & "|-200", "TOTAL|-200"}, s.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(4).Value).ToArray())
+                 s.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                 Assert.Contains("DEUDA", Informe())
+                 CierroInforme()
+                 s.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_pedido_al_proveedor_calcula_lo_que_falta_se_guarda_y_se_imprime()
+        Dim nombre = Unico("Proveedor Pedido")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p1 = Producto(prov, 5, 2, 10)
+                 Dim p2 = Producto(prov, 20, 0, 4)
+                 Abrir("GestionDePedidosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_PED
+                 f.cprov.Text = nombre & " X"
+                 ResponderMensaje()
+                 f.bquery.PerformClick()
+                 Assert.Equal("Verifique el Proveedor seleccionado", Mensajes(0))
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 f.bquery.PerformClick()
+                 Assert.Equal({p1 & "|8|40", p2 & "|4|80"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & "|" & r.Cells(4).Value & "|" & r.Cells(6).Value).ToArray())
+                 f.grilla.CurrentCell = f.grilla.Item(4, 0)
+                 f.grilla.Item(4, 0).Value = "6"
+                 Assert.Equal("Total $110", f.ltotal.Text)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim ped = CInt(Valor("SELECT max(ped_id) FROM pedidos WHERE prov_id = ?", prov))
+                 Assert.Equal("2|110|" & p1 & " 6 30," & p2 & " 4 80", Valor("SELECT concat(ped_cant_items, '|', ped_monto, '|', group_concat(prod_id, ' ', prod_stock_ped, ' ', prod_total_costo ORDER BY prod_id)) FROM pedidos p INNER JOIN pedidos_det d ON d.ped_id = p.ped_id WHERE p.ped_id = ? GROUP BY p.ped_id", ped))
+                 f.menuImprimir.PerformClick()
+                 Assert.StartsWith("rep_prov_ped.rpt", Informe())
+                 Assert.Contains("PRUEBA " & p2, Informe())
+                 CierroInforme()
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub La_compra_carga_un_pedido_y_otro_producto_suma_el_stock_y_deja_la_deuda()
+        Dim nombre = Unico("Proveedor Compra")
+        Dim factura = "0002-" & Now.ToString("HHmmssff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p1 = Producto(prov, 5, 2, 10)
+                 Dim p2 = Producto(prov, 20, 0, 4)
+                 Dim p3 = Producto(prov, 7, 1, 0)
+                 Dim ped = Ejecuto("INSERT INTO pedidos (prov_id, ped_fecha, ped_cant_items, ped_monto) VALUES (?, NOW(), 2, 120)", prov)
+                 For Each d In {p1 & "|5|8", p2 & "|4|20"}
+                     Dim c = d.Split("|"c)
+                     Valor("INSERT INTO pedidos_det (ped_id, prod_id, prod_descrip, prod_costo, prod_stock_act, prod_stock_ped, prov_primario, prod_total_costo) VALUES (?, ?, ?, ?, 0, ?, 'SI', ?)", ped, c(0), "PRUEBA " & c(0), c(2), c(1), CDbl(c(1)) * CDbl(c(2)))
+                 Next
+                 Abrir("ComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS
+                 f.tbus.Text = ped.ToString
+                 f.menuBuscar.PerformClick()
+                 Assert.Equal(nombre, f.cprov.Text)
+                 Responder(Of Productos_BUS_OBJ)(Sub(b)
+                                                     b.tbus.Text = p3
+                                                     Disparo(b.grilla, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                 End Sub)
+                 f.AgregarUnProductoToolStripMenuItem.PerformClick()
+                 Assert.Equal(3, f.grilla.RowCount)
+                 f.grilla.CurrentCell = f.grilla.Item(5, 2)
+                 f.grilla.Item(5, 2).Value = "2"
+                 Assert.Equal("Total $134", f.ltotal.Text)
+                 f.ttot.Text = "134"
+                 f.tpag.Text = "27"
+                 f.tfac.Text = "123"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.StartsWith("El numero de Factura / Remito / NC no cumple con el formato.", Mensajes(0))
+                 f.tfac.Text = factura
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("La operación fue realizada correctamente, el stock fue actualizado", Mensajes.Last())
+                 Assert.Equal(p1 & " 7," & p2 & " 4," & p3 & " 3", Valor("SELECT group_concat(prod_id, ' ', prod_stock_act ORDER BY prod_id) FROM productos WHERE prod_id IN (?, ?, ?)", p1, p2, p3))
+                 Assert.Equal("ENTREGADO", Valor("SELECT ped_estado FROM pedidos WHERE ped_id = ?", ped))
+                 Assert.Equal("DEUDA 134,PAGO ANTICIPO 27", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
+                 Assert.Equal(107.0, CDbl(Valor("SELECT compra_monto_fact - f_pagos_proveedor(prov_id, compra_id) FROM compras WHERE compra_fact = ?", factura)))
+                 f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_listado_de_compras_filtra_por_proveedor_y_factura_exporta_y_muestra_la_compra()
+        Dim nombre = Unico("Proveedor Listado")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p = Producto(prov, 10, 0, 0)
+                 CompraConIva(prov, "A", 100, p, 10)
+                 Dim c2 = CompraConIva(prov, "B", 300, p, 30)
+                 Abrir("ListadoDeComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS_LIST
+                 f.cprov.Text = nombre
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal({"A|121", "B|363"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Tipo").Value & "|" & r.Cells("Importe").Value).ToArray())
+                 f.tfac.Text = CStr(Valor("SELECT compra_fact FROM compras WHERE compra_id = ?", c2))
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal(1, f.grilla.RowCount)
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 Assert.StartsWith(c2 & ";" & nombre & ";B;", UltimoCsv("compras")(1))
+                 f.VerResumenToolStripMenuItem.PerformClick()
+                 Assert.StartsWith("rep_prov_compra", Informe())
+                 Assert.Contains("PRUEBA " & p, Informe())
+                 CierroInforme()
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_libro_iva_compras_suma_el_periodo_imprime_y_borra_una_compra_devolviendo_el_stock()
+        Dim nombre = Unico("Proveedor IVA")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p = Producto(prov, 10, 0, 0)
+                 Dim c1 = CompraConIva(prov, "A", 100, p, 10)
+                 CompraConIva(prov, "A", 300, p, 30)
+                 Abrir("LibroIVAComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_LIBRO_IVA_COMPRAS
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 f.ctipo.Text = "A y B y C"
+                 f.menuNuevo.PerformClick()
+                 Assert.Equal({"100|21|121", "300|63|363", "400|84|484"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Neto21").Value & "|" & r.Cells("IVA21").Value & "|" & r.Cells("Total").Value).ToArray())
+                 f.ToolStripButton2.PerformClick()
+                 Assert.StartsWith("rep_libro_iva_compras", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+
+                 ElijoFila(f.grilla, 0, c1)
+                 ResponderMensaje(DialogResult.Yes)
+                 Clave()
+                 ResponderMensaje()
+                 f.MenuContextualEliminaPedido.PerformClick()
+                 Assert.Equal("La operación fue realizada correctamente", Mensajes.Last())
+                 Assert.Equal(2, f.grilla.RowCount)
+                 Assert.Equal(30.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = ?", p)))
+                 Assert.Equal("Eliminacion Compra Nro: " & c1 & "|-10", Valor("SELECT concat(forma_act, '|', stock_nue - stock_ant) FROM productos_hist WHERE prod_id = ?", p))
+                 f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_vendedor_se_da_de_alta_se_modifica_y_liquida_sus_comisiones()
+        Dim nombre = Unico("Vendedor")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("GestionDeVendedoresToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Vendedores_ABM
+                 f.tdes.Text = nombre
+                 f.tval.Text = ""
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("Verifique la comision ingresada", Mensajes(0))
+                 Dim tecla As New KeyPressEventArgs("."c)
+                 Disparo(f.tval, "OnKeyPress", tecla)
+                 Assert.Equal(","c, tecla.KeyChar)
+                 f.tval.Text = "7,5"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Dim id = CInt(Valor("SELECT id FROM vendedores WHERE nomyape = ?", nombre))
+                 f.tbus.Text = nombre
+                 f.menuBuscar.PerformClick()
+                 f.grilla.CurrentCell = f.grilla.Item(0, 0)
+                 Disparo(f.grilla, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                 f.tval.Text = "10"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal(10.0, CDbl(Valor("SELECT comision FROM vendedores WHERE id = ?", id)))
+
+                 Dim ventas As New List(Of Integer)
+                 For Each total In {1000, 500}
+                     Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_estado, fact_tipo, fact_vendedor, comision_vendedor) VALUES (1, NOW(), ?, 'Confirmado', 'Remito', ?, 'SI')", total, nombre)
+                     Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape) VALUES (?, 0, 'Consumidor')", fact)
+                     ventas.Add(fact)
+                 Next
+                 f.menuBuscar.PerformClick()
+                 f.grilla.CurrentCell = f.grilla.Item(0, 0)
+                 Dim comision = ""
+                 Responder(Of Ventas_LIQUIDACION)(Sub(l) l.BeginInvoke(Sub()
+                                                                          comision = l.lcom.Text
+                                                                          l.menuGuardar.PerformClick()
+                                                                          l.Close()
+                                                                      End Sub))
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.LiquidacionDeComisionesToolStripMenuItem.PerformClick()
+                 Assert.Equal("Total Comision $ 150", comision)
+                 Assert.Equal("150|2", Valor("SELECT concat(l.monto, '|', count(*)) FROM liquidaciones l INNER JOIN liquidaciones_det d ON d.liq_id = l.liq_id WHERE vendedor = ? GROUP BY l.liq_id", nombre))
+                 Assert.Equal("XX,XX", Valor("SELECT group_concat(comision_vendedor) FROM factura WHERE fact_id IN (?, ?)", ventas(0), ventas(1)))
+
+                 Valor("INSERT INTO clientes (clie_nombres, loc_id, ent_id, clie_vendedor) VALUES ('Cliente del vendedor', 1, 1, ?)", id)
+                 Disparo(f.grilla, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+                 ResponderMensaje()
+                 f.menuEliminar.PerformClick()
+                 Assert.Equal("El Vendendor que desea eliminar esta asociado a un cliente.", Mensajes.Last())
+                 f.Close()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub El_legajo_se_da_de_alta_muestra_sus_pagos_imprime_el_recibo_y_borra_un_pago()
+        Dim nombre = Unico("Empleado Legajo")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("AltaDeEmpleadosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.RRHH_Legajos
+                 f.traz.Text = nombre
+                 f.tleg.Text = "77"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("El Campo DNI no puede ser vacio", Mensajes(0))
+                 f.tdni.Text = "30111222"
+                 f.tcuit.Text = "20-30111222-3"
+                 f.menuGuardar.PerformClick()
+                 Dim leg = CInt(f.tcod.Text)
+                 Assert.Equal(nombre & "|30111222|77|EMPLEADO", Valor("SELECT concat_ws('|', leg_nomyap, leg_dni, leg_numero, leg_puesto) FROM legajos WHERE leg_id = ?", leg))
+                 For Each d In {"HABERES|1000", "ADELANTO|250"}
+                     Dim lp = Ejecuto("INSERT INTO legajos_pagos (operacion, monto, leg_id, fecha, periodo, concepto) VALUES ('PAGO', ?, ?, NOW(), NOW(), ?)", d.Split("|"c)(1), leg, d.Split("|"c)(0))
+                     Valor("INSERT INTO legajos_pagos_fp (lpid, forma_pago, importe) VALUES (?, 'EFECTIVO', ?)", lp, d.Split("|"c)(1))
+                 Next
+                 f.Tab.SelectedIndex = 1
+                 Assert.Equal(2, f.grilla_pagos.RowCount)
+                 ElijoFila(f.grilla_pagos, "concepto", "ADELANTO")
+                 f.ImprimirPagoToolStripMenuItem.PerformClick()
+                 Assert.StartsWith("imp_RECIBO_EMPLEADO", Informe())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 Clave()
+                 ResponderMensaje()
+                 f.menuEliminarGrillaCtaCte.PerformClick()
+                 Assert.Equal("HABERES 1000", Valor("SELECT group_concat(concepto, ' ', monto) FROM legajos_pagos WHERE leg_id = ?", leg))
+                 Assert.Equal(1, f.grilla_pagos.RowCount)
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_pago_al_empleado_se_guarda_con_sus_formas_y_el_informe_lo_suma()
+        Dim nombre = Unico("Empleado Pago")
+        Dim legajo = Now.ToString("HHmmssf")
+        Dim leg As Integer
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 leg = Ejecuto("INSERT INTO legajos (leg_numero, leg_nomyap, leg_dni, leg_puesto, leg_hab) VALUES (?, ?, '1', 'EMPLEADO', 'SI')", legajo, nombre)
+                 Responder(Of RRHH_PAGOS)(Sub(p) p.BeginInvoke(Sub()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.bProveedor.PerformClick()
+                     p.bAgregoFormaPago.PerformClick()
+                     p.timpEfe.Text = "200"
+                     p.tconcepto.Text = ""
+                     p.menuGuardar.PerformClick()
+                     p.tconcepto.Text = "HORAS EXTRA"
+                     p.cimp.Checked = True
+                     p.menuGuardar.PerformClick()
+                     p.Close()
+                 End Sub))
+                 ResponderMensaje()
+                 Responder(Of RRHH_BUS)(Sub(b)
+                                            b.tbus.Text = nombre
+                                            Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                        End Sub)
+                 Responder(Of PROVEEDOR_PAGOS_V2_det)(Sub(d)
+                                                          d.cfpago.Text = "TRANSFERENCIA BANCARIA"
+                                                          d.timptrans.Text = "300"
+                                                          d.menuAplicar.PerformClick()
+                                                      End Sub)
+                 ResponderMensaje()
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 Abrir("CargaDePagosToolStripMenuItem_Click")
+                 Assert.Equal({"Seleccione un Empleado", "ERROR, concepto NO puede ser vacio"}, Mensajes.Take(2).ToArray())
+                 Assert.Contains(nombre, Informe())
+                 CierroInforme()
+                 Assert.Equal("500|EFECTIVO 200,TRANSFERENCIA BANCARIA 300", Valor("SELECT concat(p.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM legajos_pagos p INNER JOIN legajos_pagos_fp f ON f.lpid = p.lpid WHERE leg_id = ? GROUP BY p.lpid", leg))
+
+                 Valor("INSERT INTO legajos_pagos (operacion, monto, leg_id, fecha, periodo, concepto) VALUES ('PAGO', 1000, ?, NOW(), NOW(), 'HABERES')", leg)
+                 Abrir("InformePagosToolStripMenuItem_Click")
+                 Dim r = LanteVia.My.MyProject.Forms.RRHH_REPORTE
+                 r.tleg.Text = legajo
+                 r.menuNuevo.PerformClick()
+                 Assert.Equal("TOTAL|1500", r.grilla.Item(3, r.grilla.RowCount - 1).Value & "|" & r.grilla.Item(4, r.grilla.RowCount - 1).Value)
+                 r.cconcepto.Text = "HORAS EXTRA"
+                 r.menuNuevo.PerformClick()
+                 Assert.Equal({"HORAS EXTRA|500", "TOTAL|500"}, r.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(x) x.Cells(3).Value & "|" & x.Cells(4).Value).ToArray())
+                 ResponderMensaje()
+                 r.menuExportar.PerformClick()
+                 Assert.Contains(nombre & ";", File.ReadAllText(Path.Combine(Application.StartupPath, "RRHH_Informe.csv")))
+                 r.Close()
+             End Sub)
+    End Sub
+    ''' <summary>Reading the Excel sheet needs the ACE OLE DB provider, which does not run here: only the checks before it.</summary>
+    <Fact>
+    Public Sub La_importacion_de_clientes_pide_un_archivo_antes_de_comprobar_e_importar()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Responder(Of Clientes_IMPORT)(Sub(i) i.BeginInvoke(Sub()
+                                                                       i.MenuControl.PerformClick()
+                                                                       i.MenuImportar.PerformClick()
+                                                                       i.Close()
+                                                                   End Sub))
+                 ResponderMensaje()
+                 ResponderMensaje()
+                 Abrir("menuImportarClientes_Click")
+                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes.ToArray())
              End Sub)
     End Sub
 End Class

@@ -11,10 +11,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class GestionTests
     Private Const Marca As String = "PRUEBA GESTION"
 
-    Private Shared Function Control(ByVal f As Form, ByVal nombre As String) As Control
-        Return f.Controls.Find(nombre, True)(0)
-    End Function
-
     Private Shared Sub Clic(ByVal f As Form, ByVal boton As String)
         For Each t In f.Controls.Find("ToolStrip", True).Concat(f.Controls.Find("ToolStrip1", True)).OfType(Of ToolStrip)()
             If t.Items.ContainsKey(boton) Then t.Items(boton).PerformClick() : Exit Sub
@@ -143,6 +139,7 @@ Public Class GestionTests
                      Valor("SELECT group_concat(concat_ws(' ', cheque_imp, estado, tipo, date(fecha_emi), ifnull(date(fecha_cob), '-'), if(cheque_dest = '', null, cheque_dest), if(firmante_cuit = '', null, firmante_cuit), if(emitido_a = '', null, emitido_a)) ORDER BY cheque_nro SEPARATOR '|') " &
                            "FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE cheque_nro LIKE ? AND b.descrip = ?", nro & "_", Marca))
         Valor("DELETE c FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE b.descrip = ?", Marca)
+        Valor("DELETE FROM bancos WHERE descrip = ?", Marca)
     End Sub
 
     <Fact>
@@ -159,7 +156,7 @@ Public Class GestionTests
                  Central.SubMenuCheques_Bus.PerformClick()
                  Dim f = LanteVia.My.MyProject.Forms.Cheques_Bus
                  Try
-                     Dim g = CType(Control(f, "grilla"), DataGridView)
+                     Dim g = f.grilla
                      Dim nros = Function() g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value & "")).Where(Function(x) x.StartsWith(Marca) OrElse x = "").ToArray()
                      filas = nros()
                      total = g(4, g.RowCount - 1).Value
@@ -185,6 +182,7 @@ Public Class GestionTests
         Assert.StartsWith("cheque_id;ChequeNro;Banco;", csv(0))
         Assert.Equal(Marca & "A1 A Cobrar 100", abierto)
         Valor("DELETE c FROM cheques c JOIN bancos b ON b.id = c.banco_id WHERE b.descrip = ?", Marca)
+        Valor("DELETE FROM bancos WHERE descrip = ?", Marca)
     End Sub
 
     Private Shared Function Cliente(ByVal nombre As String) As Integer
@@ -210,11 +208,12 @@ Public Class GestionTests
             Valor("DELETE x FROM " & t & " x JOIN factura f ON f.fact_id = x.fact_id WHERE f.fact_obs = ?", Marca)
         Next
         Valor("DELETE FROM factura WHERE fact_obs = ?", Marca)
+        Valor("DELETE FROM clientes WHERE clie_nombres LIKE ?", Marca & " %")
     End Sub
 
     <Fact>
     Public Sub El_estado_de_cuenta_lista_las_ventas_del_cliente_en_el_periodo_exporta_e_imprime_y_pide_el_cliente()
-        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = ""
+        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = "", reimpreso = ""
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim clie = Cliente(Marca)
@@ -222,7 +221,7 @@ Public Class GestionTests
                  ventas.Add(Remito(clie, "2002-05-11 10:00", 120.5))
                  Remito(clie, "2002-05-11 12:00", 99, "Eliminado")
                  Remito(clie, "2002-06-01 10:00", 77)
-                 Remito(Cliente("Otro"), "2002-05-10 11:00", 55)
+                 Remito(Cliente(Marca & " Otro"), "2002-05-10 11:00", 55)
                  Central.SubMenuEstadoCuentaClientes.PerformClick()
                  Dim f = LanteVia.My.MyProject.Forms.Clientes_INFORME_CUENTA
                  Try
@@ -239,6 +238,9 @@ Public Class GestionTests
                      Clic(f, "ToolStripButton1")
                      resumen = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
                      LanteVia.My.MyProject.Forms.CrystalReport.Close()
+                     f.grilla.CurrentCell = f.grilla(0, 1)
+                     f.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                     reimpreso = ReportDocument.LastPrinted
                  Finally
                      Clic(f, "menuSalir")
                  End Try
@@ -250,6 +252,8 @@ Public Class GestionTests
         Assert.Contains("DETALLE DE CUENTA DE " & Marca, impreso)
         Assert.Contains(CStr(ventas(1)), impreso)
         Assert.Contains(Marca, resumen)
+        Assert.StartsWith("imp_REMITO_v2.rpt", reimpreso)
+        Assert.Contains(vbTab & ventas(1) & vbTab, reimpreso)
         BorroVentas()
     End Sub
 
@@ -304,8 +308,8 @@ Public Class GestionTests
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
 
-    ''' <summary>A key typed on the form, which sees it first (KeyPreview).</summary>
-    Private Shared Sub Tecla(ByVal f As Form, ByVal c As Char)
+    ''' <summary>A key typed on the control (on a form with KeyPreview, the form sees it first).</summary>
+    Private Shared Sub Tecla(ByVal f As Control, ByVal c As Char)
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {New KeyPressEventArgs(c)})
     End Sub
 
@@ -369,6 +373,8 @@ Public Class GestionTests
                                                    Clic(f, "menuExportarPDF")
                                                    textos.AddRange(Mensajes)
                                                    textos.Add(f.tdestino.Text)
+                                                   Clic(f, "menuNuevo")
+                                                   textos.Add(f.grilla.RowCount & " " & f.menuGuardar.Enabled & " " & f.tdestino.Text)
                                                Finally
                                                    Clic(f, "menuSalir")
                                                End Try
@@ -377,7 +383,7 @@ Public Class GestionTests
         Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio",
                       "Error, el producto NO esta Habilitado para la venta.",
                       "ERROR, debe incorporar un destinatario",
-                      "La operación fue realizada correctamente", nombre}, textos.ToArray())
+                      "La operación fue realizada correctamente", nombre, "0 True "}, textos.ToArray())
         Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
         Assert.Equal("ENTREGA Pendiente 1900 4", Valor("SELECT concat_ws(' ', fact_tipo, fact_estado, fact_total, fact_items) FROM factura WHERE fact_id = ?", fact))
         Assert.Equal("GESENT-A 1|GESENT-B 3", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
@@ -437,18 +443,28 @@ Public Class GestionTests
         Valor("DELETE FROM productos WHERE prod_id LIKE 'GESENT-%'")
     End Sub
 
-    ''' <summary>Runs the action with the service menus shown (sys_serv 1, as the configuration form sets it), then restores them.</summary>
-    Private Shared Sub ConServicios(ByVal accion As Action)
-        Dim antes = Central.sys_serv
-        Central.sys_serv = 1
-        Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+    ''' <summary>
+    ''' Runs the action with the menus as the login draws them after a configuration change (the values the
+    ''' configuration form keeps in the main window), then restores the values and the menus.
+    ''' </summary>
+    Private Shared Sub ConConfiguracion(ByVal cambio As Action, ByVal accion As Action)
+        Dim serv = Central.sys_serv, alquiler = Central.cAlquilerProductos
+        cambio()
+        Permisos.Permisos_Perfiles()
         Try
-            Assert.True(Central.GestionDeServicioToolStripMenuItem.Available And Central.ListadoDeServiciosToolStripMenuItem.Available)
             accion()
         Finally
-            Central.sys_serv = antes
-            Permisos.HABILITO_SEGUN_ENTIDAD_ACTIVA()
+            Central.sys_serv = serv
+            Central.cAlquilerProductos = alquiler
+            Permisos.Permisos_Perfiles()
         End Try
+    End Sub
+
+    Private Shared Sub ConServicios(ByVal accion As Action)
+        ConConfiguracion(Sub() Central.sys_serv = 1, Sub()
+                                                         Assert.True(Central.GestionDeServicioToolStripMenuItem.Available And Central.ListadoDeServiciosToolStripMenuItem.Available)
+                                                         accion()
+                                                     End Sub)
     End Sub
 
     <Fact>
@@ -557,5 +573,197 @@ Public Class GestionTests
         Assert.Contains(Marca & " A", impreso)
         Assert.Equal(Marca & " A", abierto)
         Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
+    End Sub
+
+    Private Shared Sub ConAlquileres(ByVal accion As Action)
+        ConConfiguracion(Sub() Central.cAlquilerProductos = 1, Sub()
+                                                                   Assert.True(Central.MenuAlquileres.Available)
+                                                                   accion()
+                                                               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_alquiler_guarda_el_contrato_con_garantia_y_sena_marca_los_productos_e_imprime_y_pide_items_y_cliente()
+        Dim textos As New List(Of String), pdf = Path.Combine(Path.GetTempPath(), "alquiler_" & Now.ToString("HHmmssfff") & ".pdf")
+        Dim clie = 0, impreso = "", subtotal = "", total = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESALQ-A", "Vestido GESALQ", 1, 5000, 0, 1)
+                 Producto("GESALQ-B", "Traje GESALQ", 1, 7000, 0, 1)
+                 clie = Cliente(Marca)
+                 Dim nombre = CStr(Valor("SELECT clie_nombres FROM clientes WHERE clie_id = ?", clie))
+                 ConAlquileres(Sub()
+                                   Central.subMenu_Alquileres.PerformClick()
+                                   Dim f = LanteVia.My.MyProject.Forms.ALQUILER_V2
+                                   Try
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       f.tcod.Text = "GESALQ-A"
+                                       Tecla(f.tcod, ChrW(13))
+                                       f.tobs.Text = "Con cinturon"
+                                       f.bAgregar.PerformClick()
+                                       EnDialogo(Of Productos_ALQ_BUS_OBJ)(Sub(b)
+                                                                               b.tbus.Text = "traje gesalq"
+                                                                               b.grilla.CurrentCell = b.grilla(0, 0)
+                                                                               b.SeleccionarProductoToolStripMenuItem.PerformClick()
+                                                                           End Sub)
+                                       f.bBusquedaProductos.PerformClick()
+                                       f.bAgregar.PerformClick()
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       EligoEnBusqueda(Of Clientes_BUS_ALQ)(nombre)
+                                       f.bBuscarCliente.PerformClick()
+                                       f.fechaRetiro.Value = Today.AddDays(2)
+                                       f.fechaDevolucion.Value = Today.AddDays(4)
+                                       f.tgarantia.Text = "3000"
+                                       f.tsenia.Text = "2000"
+                                       subtotal = f.tsubtotal.Text
+                                       total = f.ttotal.Text
+                                       ResponderMensaje()
+                                       Clic(f, "menuGuardar")
+                                       Clic(f, "bImprimir")
+                                       impreso = ReportDocument.LastPrinted
+                                       GuardoComo(pdf)
+                                       Clic(f, "menuExportarPDF")
+                                       textos.AddRange(Mensajes)
+                                   Finally
+                                       Clic(f, "menuSalir")
+                                   End Try
+                               End Sub)
+             End Sub)
+        Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio", "Error, ingrese un cliente", "La operación fue realizada correctamente"}, textos.ToArray())
+        Assert.Equal({"12000", "15000"}, {subtotal, total})
+        Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
+        Assert.Equal("ALQUILER 12000 3000 2000 " & Today.AddDays(2).ToString("yyyy-MM-dd") & " " & Today.AddDays(4).ToString("yyyy-MM-dd"),
+                     Valor("SELECT concat_ws(' ', fact_tipo, fact_total, alq_garantia, alq_senia, date(fecha_retiro), date(fecha_devolucion)) FROM factura WHERE fact_id = ?", fact))
+        Assert.Equal("GESALQ-A 5000 Con cinturon|GESALQ-B 7000 ", Valor("SELECT group_concat(concat_ws(' ', prod_id, prod_preciou, serv_obs) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("SEÑADO SEÑADO", Valor("SELECT group_concat(prod_estado SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESALQ-A', 'GESALQ-B')"))
+        Assert.StartsWith("imp_ALQUILER_DUP_v2.rpt", impreso)
+        Assert.Equal("imp_ALQUILER_v2.rpt", File.ReadAllLines(pdf)(0))
+        Valor("UPDATE factura SET fact_obs = ? WHERE fact_id = ?", Marca, fact)
+        BorroVentas()
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESALQ-%'")
+    End Sub
+
+    <Fact>
+    Public Sub Los_productos_de_alquiler_se_buscan_por_palabras_y_codigo_y_se_exportan()
+        Dim todos, vestido, porCodigo, csv As String()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESALQ-A", "Vestido rojo GESALQ", 1, 5000, 0, 1)
+                 Producto("GESALQ-B", "Traje GESALQ", 0, 7000, 0, 1)
+                 Producto("GESALQ-C", "Vestido GESALQ en venta", 3, 9000, 0, 0)
+                 ConAlquileres(Sub()
+                                   Central.subMenu_Alquileres_Productos.PerformClick()
+                                   Dim f = LanteVia.My.MyProject.Forms.Productos_ALQ_BUS_OBJ
+                                   f.tbus.Text = "GESALQ"
+                                   todos = Filas(f.grilla, 0, 15)
+                                   f.tbus.Text = "vestido gesalq"
+                                   vestido = Filas(f.grilla, 0)
+                                   f.tbus.Text = ""
+                                   f.tcodigo.Text = "GESALQ-B"
+                                   porCodigo = Filas(f.grilla, 0)
+                                   csv = Exporto(f, "productos")
+                                   f.grilla.CurrentCell = f.grilla(0, 0)
+                                   GetType(DataGridView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.grilla, New Object() {EventArgs.Empty})
+                                   Application.DoEvents()
+                                   Assert.False(f.Visible)
+                               End Sub)
+             End Sub)
+        Assert.Equal({"GESALQ-B DISPONIBLE", "GESALQ-A DISPONIBLE"}, todos)
+        Assert.Equal({"GESALQ-A"}, vestido)
+        Assert.Equal({"GESALQ-B"}, porCodigo)
+        Assert.Equal(2, csv.Length)
+        Valor("DELETE FROM productos WHERE prod_id LIKE 'GESALQ-%'")
+    End Sub
+
+    ''' <summary>The prescription saved with a sale (far lens and frame, near lens), as the sale form writes it.</summary>
+    Private Shared Sub Receta(ByVal fact As Integer, ByVal fecha As String, ByVal medico As String)
+        Valor("INSERT INTO factura_optica (fact_id, le_od_esf, le_oi_esf, le_cristal, le_armazon, le_cristal_pre, le_armazon_pre, ce_cristal, ce_armazon, ce_cristal_pre, ce_armazon_pre, doc_receta, osocial, obs, fec_receta, senia) " &
+              "VALUES (?, '-1,25', '-1,50', 'Organico', 'Metal', 1000, 2000, 'Bifocal', '', 500, 0, ?, 'OSDE', '', ?, 300)", fact, medico, fecha)
+    End Sub
+
+    <Fact>
+    Public Sub La_ficha_optica_de_una_venta_se_abre_desde_la_gestion_se_corrige_y_se_guarda_con_su_historial()
+        Dim cargado = "", totales As New List(Of String), textos As New List(Of String), fact = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 fact = Remito(Cliente(Marca), "2004-03-10 10:00", 3500)
+                 Receta(fact, "2004-03-09", "Dr. Uno")
+                 Dim g = LanteVia.My.MyProject.Forms.Ventas_GESTION
+                 g.Show()
+                 g.SeleccionoVentaRemotamente(fact)
+                 Try
+                     AbroModal(Of MODULO_OPTICA)(g.menuFichaOpticaEDIT, Sub(f)
+                                                                           cargado = String.Join(" ", f.tle_od_esf.Text, f.tle_cristal.Text, f.tdoc_receta.Text, f.tfec_receta.Value.ToString("yyyy-MM-dd"), f.tclie_nom.Text, f.ttotal.Text)
+                                                                           f.tle_armazon_pre.Text = "abc"
+                                                                           totales.Add(f.tle_armazon_pre.Text & " " & f.ttotal.Text)
+                                                                           f.tle_armazon_pre.Text = "2500,5"
+                                                                           f.tce_od_esf.Text = "+2,00"
+                                                                           f.tseña.Text = "1000"
+                                                                           totales.Add(f.ttotal.Text)
+                                                                           ResponderMensaje()
+                                                                           Clic(f, "menuSalir")
+                                                                           textos.AddRange(Mensajes)
+                                                                           Tecla(f, ChrW(27))
+                                                                       End Sub)
+                 Finally
+                     g.Close()
+                 End Try
+             End Sub)
+        Assert.Equal("-1,25 Organico Dr. Uno 2004-03-09 " & Valor("SELECT clie_nomyape FROM factura_cliente WHERE fact_id = ?", fact) & " 3500", cargado)
+        Assert.Equal({"0 1500", "4000,5"}, totales)
+        Assert.Equal({"Los cambios fueron guardados correctamente"}, textos)
+        Assert.Equal("-1,25 +2,00 1000 2500.5 500 1000 Dr. Uno", Valor("SELECT concat_ws(' ', le_od_esf, ce_od_esf, le_cristal_pre, le_armazon_pre, ce_cristal_pre, senia, doc_receta) FROM factura_optica WHERE fact_id = ?", fact))
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM factura_hist WHERE fact_id = ? AND hst_accion = 'Edicion de Modulo Optica'", fact)))
+        BorroVentas()
+    End Sub
+
+    <Fact>
+    Public Sub El_informe_de_recetas_lista_las_del_periodo_por_cliente_exporta_imprime_y_abre_la_venta()
+        Dim todas, delCliente, csv As String(), impreso = "", gestion = "", ventas As New List(Of Integer)
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim clie = Cliente(Marca)
+                 ventas.Add(Remito(clie, "2004-04-10 10:00", 3500))
+                 ventas.Add(Remito(clie, "2004-04-20 10:00", 3500))
+                 ventas.Add(Remito(Cliente(Marca & " Otro"), "2004-04-15 10:00", 3500))
+                 ventas.Add(Remito(clie, "2004-06-01 10:00", 3500))
+                 For i = 0 To 3
+                     Receta(ventas(i), "2004-04-01", "Dr. " & i)
+                 Next
+                 ConConfiguracion(Sub() Central.sys_serv = 2, Sub()
+                                                                  Assert.True(Central.menuRecetas.Available)
+                                                                  Central.menuRecetas.PerformClick()
+                                                                  Dim f = LanteVia.My.MyProject.Forms.OPTICA_LIST
+                                                                  Try
+                                                                      f.fecha1.Value = New Date(2004, 4, 1)
+                                                                      f.fecha2.Value = New Date(2004, 4, 30)
+                                                                      Clic(f, "menuNuevo")
+                                                                      todas = Filas(f.grilla, 0, 4)
+                                                                      ElijoCliente(f.cclie, clie)
+                                                                      Clic(f, "menuNuevo")
+                                                                      delCliente = Filas(f.grilla, 0, 4, 6, 7)
+                                                                      csv = Exporto(f, "recetas")
+                                                                      f.grilla.CurrentCell = f.grilla(0, 1)
+                                                                      f.Ver_DETALLE.PerformClick()
+                                                                      impreso = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
+                                                                      LanteVia.My.MyProject.Forms.CrystalReport.Close()
+                                                                      f.AbrirEnGestionToolStripMenuItem.PerformClick()
+                                                                      gestion = LanteVia.My.MyProject.Forms.Ventas_GESTION.tnro.Text
+                                                                      LanteVia.My.MyProject.Forms.Ventas_GESTION.Close()
+                                                                  Finally
+                                                                      Clic(f, "menuSalir")
+                                                                  End Try
+                                                              End Sub)
+             End Sub)
+        Assert.Equal({ventas(0) & " Dr. 0", ventas(1) & " Dr. 1", ventas(2) & " Dr. 2"}, todas.Where(Function(x) ventas.Any(Function(v) x.StartsWith(v & " "))).OrderBy(Function(x) x))
+        Assert.Equal({ventas(0) & " Dr. 0 3500 300", ventas(1) & " Dr. 1 3500 300"}, delCliente)
+        Assert.Equal(3, csv.Length)
+        Assert.StartsWith("Remito;FechaRemito;FechaReceta;ObraSocial;Medico;Detalle;total;senia;Cliente", csv(0))
+        Assert.StartsWith("OPTICA_rep.rpt", impreso)
+        Assert.Contains("Dr. 1", impreso)
+        Assert.Equal(CStr(ventas(1)), gestion)
+        BorroVentas()
     End Sub
 End Class
