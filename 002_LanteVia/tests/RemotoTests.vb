@@ -203,6 +203,7 @@ Public Class RemotoTests
                  ResponderMensaje()
                  ResponderMensaje()
                  Abrir("ConfiguracionDeConexionesToolStripMenuItem_Click")
+                 Formas.Conexiones_ABM.Dispose()
                  Try
                      Assert.StartsWith("La conexion fue probada exitosamente.", Mensajes(0))
                      Assert.Equal("La operación fue realizada correctamente", Mensajes(1))
