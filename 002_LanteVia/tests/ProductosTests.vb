@@ -537,18 +537,39 @@ Public Class ProductosTests
         Assert.Equal("Error, el producto NO esta Habilitado para la venta", texto)
     End Sub
 
-    <Fact> Public Sub La_importacion_pide_un_archivo_antes_de_comprobar_o_importar()
+    ''' <summary>
+    ''' The sheet is handed to the grid as the OLE DB read of the chosen file would (no provider here): a new product,
+    ''' one to update adding its stock and one with cost above price.
+    ''' </summary>
+    <Fact> Public Sub La_importacion_pide_un_archivo_comprueba_la_hoja_y_da_de_alta_y_actualiza()
+        Dim codigo = "IMP" & Now.ToString("HHmmssfff")
         EnUI(Sub()
                  IngresoAdministrador()
+                 Producto(codigo & "E", 80, 10)
                  Abrir("ImportacionSimpleToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_IMPORT)()
                  ResponderMensaje()
                  f.MenuControl.PerformClick()
+                 Dim hoja As New DataTable
+                 For Each c In {"Codigo", "Descripcion", "PCosto", "PVenta", "P2", "P3", "P4", "P5", "Stock", "Rubro", "Proveedor", "Marca", "CodAlt"}
+                     hoja.Columns.Add(c)
+                 Next
+                 hoja.Rows.Add(codigo & "N", "NUEVO", "100", "150", Nothing, Nothing, Nothing, Nothing, "3", "Sin Especificar", "Proveedor General")
+                 hoja.Rows.Add(codigo & "E", "EXISTE", "60", "90", Nothing, Nothing, Nothing, Nothing, "5", Nothing, "Proveedor General")
+                 hoja.Rows.Add(codigo & "M", "MAL", "200", "100", Nothing, Nothing, Nothing, Nothing, "5", Nothing, "Proveedor General")
+                 f.grilla.DataSource = hoja
+                 GetType(Productos_IMPORT).GetMethod("TamanioColumnas", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+                 GetType(Productos_IMPORT).GetField("varchivo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "hoja.xls")
+                 f.cstock.Text = "Sumar al Stock"
+                 f.MenuControl.PerformClick()
+                 Assert.Equal("Registros con Error: 1", f.lcanerr.Text)
                  ResponderMensaje()
                  f.MenuImportar.PerformClick()
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes)
+                 Assert.Equal({"Seleccione un archivo a importar", "La importacion fue efectuada correctamente; se importaron 2 items."}, Mensajes)
              End Sub)
+        Assert.Equal({150.0, 3.0, 90.0, 15.0}, {CDbl(Campo(codigo & "N", "prod_pre1")), CDbl(Campo(codigo & "N", "prod_stock_act")), CDbl(Campo(codigo & "E", "prod_pre1")), CDbl(Campo(codigo & "E", "prod_stock_act"))})
+        Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = ?", codigo & "M")))
     End Sub
     <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_y_abre_otro_producto()
         Dim codigo = "BF1" & Now.ToString("HHmmssfff")
