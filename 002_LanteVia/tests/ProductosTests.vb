@@ -66,7 +66,7 @@ Public Class ProductosTests
         Return texto
     End Function
 
-    <Fact> Public Sub El_alta_de_producto_calcula_precios_y_guarda_stock_historia_bulto_y_atributo()
+    <Fact> Public Sub El_alta_de_producto_calcula_precios_grafica_el_stock_y_guarda_historia_bulto_y_atributo()
         Dim codigo = "ABM" & Now.ToString("HHmmssfff")
         EnUI(Sub()
                  IngresoAdministrador()
@@ -86,6 +86,8 @@ Public Class ProductosTests
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.tstoact.Text = "7"
+                 f.tstoped.Text = "25"
+                 Assert.Equal({7.0, 18.0}, f.graf_stock.GraphPane.CurveList.OfType(Of ZedGraph.PieItem)().Select(Function(p) p.Value))
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.Tab.SelectedTab = f.TabPage7
