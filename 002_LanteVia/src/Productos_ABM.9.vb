@@ -33,6 +33,11 @@ Partial Public Class Productos_ABM
         EditoItem_Atributo()
     End Sub
 
+    ''' <summary>Agregar Atributo: the fields go back to a new attribute, so the next save adds one.</summary>
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
+        NuevoAtributo()
+    End Sub
+
     Private Sub grilla_atributos_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla_atributos.DoubleClick
         EditoItem_Atributo()
     End Sub

@@ -105,7 +105,7 @@ Public Class Productos_IMAGENES_MASIVO
 #Region "MENU BARRA HERRAMIENTAS"
 
 
-    Private Sub menuExportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuExportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuExportar.Click
 
         Exportar()
 

@@ -102,14 +102,21 @@ Public Class ProductosTests
                  f.tatt_stock.Text = "4"
                  ResponderMensaje()
                  f.Button2.PerformClick()
+                 f.ToolStripMenuItem8.PerformClick()
+                 f.ToolStripMenuItem7.PerformClick()
+                 f.catt1.Text = "TALLE"
+                 f.tatt_det1.Text = "L"
+                 f.tatt_stock.Text = "2"
+                 ResponderMensaje()
+                 f.Button2.PerformClick()
                  f.menuSalir.PerformClick()
                  Assert.Equal({"El Campo Descripcion no puede ser vacio", "La operación fue realizada correctamente",
-                               "La operación fue realizada correctamente", "Operacion realizada exitosamente"}, Mensajes)
+                               "La operación fue realizada correctamente", "Operacion realizada exitosamente", "Operacion realizada exitosamente"}, Mensajes)
              End Sub)
-        Assert.Equal({100.0, 130.0, 4.0}, {CDbl(Campo(codigo, "prod_precos")), CDbl(Campo(codigo, "prod_pre1")), CDbl(Campo(codigo, "prod_stock_act"))})
-        Assert.Equal("0>10|10>7|0>4", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
+        Assert.Equal({100.0, 130.0, 6.0}, {CDbl(Campo(codigo, "prod_precos")), CDbl(Campo(codigo, "prod_pre1")), CDbl(Campo(codigo, "prod_stock_act"))})
+        Assert.Equal("0>10|10>7|0>4|0>2", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
-        Assert.Equal("TALLE M", CStr(Valor("SELECT concat(att1, ' ', att1_desc) FROM productos_att WHERE prod_id = ?", codigo)))
+        Assert.Equal("TALLE M|TALLE L", CStr(Valor("SELECT group_concat(concat(att1, ' ', att1_desc) ORDER BY id SEPARATOR '|') FROM productos_att WHERE prod_id = ?", codigo)))
     End Sub
     <Fact> Public Sub La_busqueda_filtra_por_descripcion_y_stock_abre_el_producto_y_lo_manda_a_etiquetas()
         Dim codigo = "BUS" & Now.ToString("HHmmssfff")
@@ -319,8 +326,13 @@ Public Class ProductosTests
                  f.pImagenTipo.Image = New Drawing.Bitmap(8, 8)
                  ResponderMensaje()
                  f.MenuImportar.PerformClick()
+                 Dim csv = Path.Combine(Application.StartupPath, "productos_images.csv")
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 Assert.Equal(3, File.ReadAllLines(csv).Length)
+                 File.Delete(csv)
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes)
+                 Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes.Take(3))
              End Sub)
         Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_imagen WHERE prod_id LIKE ? AND length(imagen) > 0", codigo & "%")))
     End Sub
