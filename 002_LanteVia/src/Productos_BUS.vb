@@ -352,6 +352,13 @@ Public Class Productos_BUS
         Productos_GESTION_ETIQUETAS.EjecutoConsulta()
     End Sub
 
+    Private Sub mConsultarSucursal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mConsultarSucursal.Click
+        If Me.grilla.RowCount = 0 Then Exit Sub
+        PRODUCTOS_CONSULTA_SUCURSALES.RECUPERO_DATOS_PRODUCTO(Me.grilla.Item(0, Me.grilla.CurrentRow.Index).Value)
+        PRODUCTOS_CONSULTA_SUCURSALES.ShowDialog()
+        PRODUCTOS_CONSULTA_SUCURSALES.Dispose()
+    End Sub
+
     Private Sub EnviarAEtiquetasCantidadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnviarAEtiquetasCantidadToolStripMenuItem.Click
         If Me.grilla.RowCount = 0 Then Exit Sub
         Dim vcant As Integer

@@ -585,10 +585,11 @@ Public Class ProductosTests
         Assert.Equal({150.0, 3.0, 90.0, 15.0}, {CDbl(Campo(codigo & "N", "prod_pre1")), CDbl(Campo(codigo & "N", "prod_stock_act")), CDbl(Campo(codigo & "E", "prod_pre1")), CDbl(Campo(codigo & "E", "prod_stock_act"))})
         Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = ?", codigo & "M")))
     End Sub
-    <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_y_abre_otro_producto()
+    <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_consulta_depositos_y_abre_otro_producto()
         Dim codigo = "BF1" & Now.ToString("HHmmssfff")
         Dim filas = 0
         Dim ficha = ""
+        Dim deposito = ""
         EnUI(Sub()
                  IngresoAdministrador()
                  Producto(codigo, 150, 5)
@@ -600,6 +601,11 @@ Public Class ProductosTests
                  filas = b.grilla.RowCount
                  ResponderMensaje()
                  b.EnviarAEtiquetasToolStripMenuItem.PerformClick()
+                 Responder(Of PRODUCTOS_CONSULTA_SUCURSALES)(Sub(d)
+                                                                 deposito = CStr(d.grilla.Item(0, 0).Value) & " " & CStr(d.grilla.Item(1, 0).Value)
+                                                                 d.Close()
+                                                             End Sub)
+                 b.mConsultarSucursal.PerformClick()
                  b.AbrirProductoToolStripMenuItem.PerformClick()
                  Dim otro = Abierto(Of Productos_ABM)()
                  ficha = otro.tcod.Text & " " & otro.tdes.Text
@@ -609,6 +615,7 @@ Public Class ProductosTests
              End Sub)
         Assert.Equal(1, filas)
         Assert.Equal(codigo & " PRUEBA " & codigo, ficha)
+        Assert.Equal("Deposito 1 5", deposito)
         Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
     End Sub
 End Class
