@@ -152,13 +152,14 @@ Public Class ProductosTests
         EnUI(Sub()
                  IngresoAdministrador()
                  Producto(codigo, 10, 3)
+                 Producto(codigo & "X", 10, 3)
                  Valor("INSERT INTO productos_hist (prod_id, forma_act, stock_ant, stock_nue, vps_id) VALUES (?, 'Alta', 0, 3, 1)", codigo)
                  Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, vps_id) VALUES (1, ?, 100, 'SI', 1)", codigo)
                  Abrir("AltaDeProductoToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_ABM)()
                  f.RecuperoDatosProducto(codigo, 1)
                  Responder(Of PRODUCTOS_CAMBIO_CODIGO)(Sub(d) d.BeginInvoke(Sub()
-                                                                                 d.tcod.Text = "ART01"
+                                                                                 d.tcod.Text = codigo & "X"
                                                                                  d.menuAplicar.PerformClick()
                                                                                  d.tcod.Text = codigo & "N"
                                                                                  d.menuAplicar.PerformClick()
