@@ -66,7 +66,7 @@ Public Class ProductosTests
         Return texto
     End Function
 
-    <Fact> Public Sub El_alta_de_producto_calcula_precios_y_guarda_stock_historia_bulto_y_atributo()
+    <Fact> Public Sub El_alta_de_producto_calcula_precios_grafica_el_stock_y_guarda_historia_bulto_y_atributo()
         Dim codigo = "ABM" & Now.ToString("HHmmssfff")
         EnUI(Sub()
                  IngresoAdministrador()
@@ -86,6 +86,8 @@ Public Class ProductosTests
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.tstoact.Text = "7"
+                 f.tstoped.Text = "25"
+                 Assert.Equal({7.0, 18.0}, f.graf_stock.GraphPane.CurveList.OfType(Of ZedGraph.PieItem)().Select(Function(p) p.Value))
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.Tab.SelectedTab = f.TabPage7
@@ -100,14 +102,21 @@ Public Class ProductosTests
                  f.tatt_stock.Text = "4"
                  ResponderMensaje()
                  f.Button2.PerformClick()
+                 f.ToolStripMenuItem8.PerformClick()
+                 f.ToolStripMenuItem7.PerformClick()
+                 f.catt1.Text = "TALLE"
+                 f.tatt_det1.Text = "L"
+                 f.tatt_stock.Text = "2"
+                 ResponderMensaje()
+                 f.Button2.PerformClick()
                  f.menuSalir.PerformClick()
                  Assert.Equal({"El Campo Descripcion no puede ser vacio", "La operación fue realizada correctamente",
-                               "La operación fue realizada correctamente", "Operacion realizada exitosamente"}, Mensajes)
+                               "La operación fue realizada correctamente", "Operacion realizada exitosamente", "Operacion realizada exitosamente"}, Mensajes)
              End Sub)
-        Assert.Equal({100.0, 130.0, 4.0}, {CDbl(Campo(codigo, "prod_precos")), CDbl(Campo(codigo, "prod_pre1")), CDbl(Campo(codigo, "prod_stock_act"))})
-        Assert.Equal("0>10|10>7|0>4", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
+        Assert.Equal({100.0, 130.0, 6.0}, {CDbl(Campo(codigo, "prod_precos")), CDbl(Campo(codigo, "prod_pre1")), CDbl(Campo(codigo, "prod_stock_act"))})
+        Assert.Equal("0>10|10>7|0>4|0>2", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
-        Assert.Equal("TALLE M", CStr(Valor("SELECT concat(att1, ' ', att1_desc) FROM productos_att WHERE prod_id = ?", codigo)))
+        Assert.Equal("TALLE M|TALLE L", CStr(Valor("SELECT group_concat(concat(att1, ' ', att1_desc) ORDER BY id SEPARATOR '|') FROM productos_att WHERE prod_id = ?", codigo)))
     End Sub
     <Fact> Public Sub La_busqueda_filtra_por_descripcion_y_stock_abre_el_producto_y_lo_manda_a_etiquetas()
         Dim codigo = "BUS" & Now.ToString("HHmmssfff")
@@ -143,13 +152,14 @@ Public Class ProductosTests
         EnUI(Sub()
                  IngresoAdministrador()
                  Producto(codigo, 10, 3)
+                 Producto(codigo & "X", 10, 3)
                  Valor("INSERT INTO productos_hist (prod_id, forma_act, stock_ant, stock_nue, vps_id) VALUES (?, 'Alta', 0, 3, 1)", codigo)
                  Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, vps_id) VALUES (1, ?, 100, 'SI', 1)", codigo)
                  Abrir("AltaDeProductoToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_ABM)()
                  f.RecuperoDatosProducto(codigo, 1)
                  Responder(Of PRODUCTOS_CAMBIO_CODIGO)(Sub(d) d.BeginInvoke(Sub()
-                                                                                 d.tcod.Text = "ART01"
+                                                                                 d.tcod.Text = codigo & "X"
                                                                                  d.menuAplicar.PerformClick()
                                                                                  d.tcod.Text = codigo & "N"
                                                                                  d.menuAplicar.PerformClick()
@@ -317,8 +327,13 @@ Public Class ProductosTests
                  f.pImagenTipo.Image = New Drawing.Bitmap(8, 8)
                  ResponderMensaje()
                  f.MenuImportar.PerformClick()
+                 Dim csv = Path.Combine(Application.StartupPath, "productos_images.csv")
+                 ResponderMensaje()
+                 f.menuExportar.PerformClick()
+                 Assert.Equal(3, File.ReadAllLines(csv).Length)
+                 File.Delete(csv)
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes)
+                 Assert.Equal({"Esta seguro que vaciar la grilla ?", "Error, seleccione una imagen para poder importar ", "Se han actualizado las imagenes"}, Mensajes.Take(3))
              End Sub)
         Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_imagen WHERE prod_id LIKE ? AND length(imagen) > 0", codigo & "%")))
     End Sub
@@ -537,23 +552,45 @@ Public Class ProductosTests
         Assert.Equal("Error, el producto NO esta Habilitado para la venta", texto)
     End Sub
 
-    <Fact> Public Sub La_importacion_pide_un_archivo_antes_de_comprobar_o_importar()
+    ''' <summary>
+    ''' The sheet is handed to the grid as the OLE DB read of the chosen file would (no provider here): a new product,
+    ''' one to update adding its stock and one with cost above price.
+    ''' </summary>
+    <Fact> Public Sub La_importacion_pide_un_archivo_comprueba_la_hoja_y_da_de_alta_y_actualiza()
+        Dim codigo = "IMP" & Now.ToString("HHmmssfff")
         EnUI(Sub()
                  IngresoAdministrador()
+                 Producto(codigo & "E", 80, 10)
                  Abrir("ImportacionSimpleToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_IMPORT)()
                  ResponderMensaje()
                  f.MenuControl.PerformClick()
+                 Dim hoja As New DataTable
+                 For Each c In {"Codigo", "Descripcion", "PCosto", "PVenta", "P2", "P3", "P4", "P5", "Stock", "Rubro", "Proveedor", "Marca", "CodAlt"}
+                     hoja.Columns.Add(c)
+                 Next
+                 hoja.Rows.Add(codigo & "N", "NUEVO", "100", "150", Nothing, Nothing, Nothing, Nothing, "3", "Sin Especificar", "Proveedor General")
+                 hoja.Rows.Add(codigo & "E", "EXISTE", "60", "90", Nothing, Nothing, Nothing, Nothing, "5", Nothing, "Proveedor General")
+                 hoja.Rows.Add(codigo & "M", "MAL", "200", "100", Nothing, Nothing, Nothing, Nothing, "5", Nothing, "Proveedor General")
+                 f.grilla.DataSource = hoja
+                 GetType(Productos_IMPORT).GetMethod("TamanioColumnas", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+                 GetType(Productos_IMPORT).GetField("varchivo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "hoja.xls")
+                 f.cstock.Text = "Sumar al Stock"
+                 f.MenuControl.PerformClick()
+                 Assert.Equal("Registros con Error: 1", f.lcanerr.Text)
                  ResponderMensaje()
                  f.MenuImportar.PerformClick()
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes)
+                 Assert.Equal({"Seleccione un archivo a importar", "La importacion fue efectuada correctamente; se importaron 2 items."}, Mensajes)
              End Sub)
+        Assert.Equal({150.0, 3.0, 90.0, 15.0}, {CDbl(Campo(codigo & "N", "prod_pre1")), CDbl(Campo(codigo & "N", "prod_stock_act")), CDbl(Campo(codigo & "E", "prod_pre1")), CDbl(Campo(codigo & "E", "prod_stock_act"))})
+        Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = ?", codigo & "M")))
     End Sub
-    <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_y_abre_otro_producto()
+    <Fact> Public Sub F1_en_la_ficha_abre_la_busqueda_que_manda_a_etiquetas_consulta_depositos_y_abre_otro_producto()
         Dim codigo = "BF1" & Now.ToString("HHmmssfff")
         Dim filas = 0
         Dim ficha = ""
+        Dim deposito = ""
         EnUI(Sub()
                  IngresoAdministrador()
                  Producto(codigo, 150, 5)
@@ -565,6 +602,11 @@ Public Class ProductosTests
                  filas = b.grilla.RowCount
                  ResponderMensaje()
                  b.EnviarAEtiquetasToolStripMenuItem.PerformClick()
+                 Responder(Of PRODUCTOS_CONSULTA_SUCURSALES)(Sub(d)
+                                                                 deposito = CStr(d.grilla.Item(0, 0).Value) & " " & CStr(d.grilla.Item(1, 0).Value)
+                                                                 d.Close()
+                                                             End Sub)
+                 b.mConsultarSucursal.PerformClick()
                  b.AbrirProductoToolStripMenuItem.PerformClick()
                  Dim otro = Abierto(Of Productos_ABM)()
                  ficha = otro.tcod.Text & " " & otro.tdes.Text
@@ -574,6 +616,7 @@ Public Class ProductosTests
              End Sub)
         Assert.Equal(1, filas)
         Assert.Equal(codigo & " PRUEBA " & codigo, ficha)
+        Assert.Equal("Deposito 1 5", deposito)
         Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
     End Sub
 End Class
