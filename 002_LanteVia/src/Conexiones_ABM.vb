@@ -32,7 +32,7 @@ Public Class Conexiones_ABM
 
 
         ' Columns are read by position, so the table's column order must match the grid's order:
-        ' id, name, server, db, user, password (def, the seventh, has no column in the grid).
+        ' id, name, server, db, user, password.
         Comando = New OdbcCommand(SQLz, class_ConexionODBC.CONN)
         registro = Comando.ExecuteReader
 
