@@ -425,6 +425,35 @@ CREATE TABLE factura_cliente (
   PRIMARY KEY (fact_id)
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
+-- f_pagos_cliente as the upgrade pass makes it (it drops and makes it again), here so the view below
+-- can use it: what was paid on one sale of a customer (the whole sale when it was not on the account).
+DELIMITER ;;
+CREATE FUNCTION f_pagos_cliente(unClie_id varchar(200), unaFact_id double) RETURNS double
+   DETERMINISTIC
+   BEGIN
+    DECLARE result double;
+    DECLARE existe_deuda integer;
+    DECLARE sumo_pago double;
+    SELECT count(id) into existe_deuda from cuenta_corriente cc  where operacion like 'DEUDA%' and cc.fact_id = unaFact_id and cliente_id =unClie_id;
+    IF (existe_deuda > 0) THEN
+         select sum(importe_rem) into sumo_pago from  cuenta_corriente cc INNER JOIN cuenta_corriente_clie_rem cf ON cc.id=cf.ccid   where operacion like 'PAGO%' and cf.fact_id = unaFact_id and cliente_id =unClie_id;
+   SELECT IF (sumo_pago is NULL,0,sumo_pago) into result;
+   ELSE
+         SELECT fact_total into result from factura where fact_id = unaFact_id;
+   END IF;
+     return round(result,2);
+     END;;
+DELIMITER ;
+
+-- The sellers' "Sabana de Clientes" (Vendedores_ABM) reads this and the upgrade pass does not make it:
+-- each sale of a customer with what is still owed on it, as the customers' unpaid sales are listed.
+CREATE VIEW view_sabana_deuda AS
+SELECT f.fact_id, f.fact_fecha, f.fact_tipo, f.fact_vendedor, c.clie_id, c.clie_nombres, c.clie_direccion,
+  c.clie_telefono, f.fact_total, f_pagos_cliente(c.clie_id, f.fact_id) AS pagado,
+  f.fact_total - f_pagos_cliente(c.clie_id, f.fact_id) AS deuda
+FROM factura f INNER JOIN factura_cliente fc ON f.fact_id = fc.fact_id INNER JOIN clientes c ON c.clie_id = fc.clie_id
+WHERE f.fact_estado <> 'Eliminado' AND f.fact_tipo NOT IN ('PRESUPUESTO', 'NOTA DE CREDITO', 'FACTURADO');
+
 CREATE TABLE factura_detalle (
   det_id int(10) unsigned NOT NULL AUTO_INCREMENT,
   fact_id int(10) unsigned NOT NULL,

@@ -663,6 +663,32 @@ Public Class CuentasTests
              End Sub)
     End Sub
     <Fact>
+    Public Sub La_sabana_del_vendedor_lista_lo_que_deben_sus_clientes()
+        Dim nombre = Unico("Vendedor Sabana")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Valor("INSERT INTO vendedores (nomyape, comision) VALUES (?, 5)", nombre)
+                 Dim c1 = Cliente(nombre & " A"), c2 = Cliente(nombre & " B"), c3 = Cliente(nombre & " C")
+                 Dim r1 = Remito(c1, 1000), r2 = Remito(c2, 250)
+                 Valor("INSERT INTO cuenta_corriente_clie_rem (ccid, fact_id, importe_rem) VALUES (?, ?, 400)", Pago(c1, 400), r1)
+                 Dim contado = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_fpago, fact_estado, fact_tipo) VALUES (1, NOW(), 300, 'EFECTIVO', 'Confirmado', 'Remito')")
+                 Valor("INSERT INTO factura_cliente (fact_id, clie_id) VALUES (?, ?)", contado, c3)
+                 Valor("UPDATE factura SET fact_vendedor = ? WHERE fact_id IN (?, ?, ?)", nombre, r1, r2, contado)
+                 Abrir("GestionDeVendedoresToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Vendedores_ABM
+                 f.tbus.Text = nombre
+                 f.menuBuscar.PerformClick()
+                 f.grilla.CurrentCell = f.grilla.Item(0, 0)
+                 f.SabanaDeClientesToolStripMenuItem.PerformClick()
+                 Assert.StartsWith("rep_vend_sabana", Informe())
+                 Assert.Matches(r1 & "\t[^\r\n]*\t" & nombre & " A\t[^\r\n]*\t1000\t400\t600\r?\n", Informe())
+                 Assert.Matches(r2 & "\t[^\r\n]*\t" & nombre & " B\t[^\r\n]*\t250\t0\t250\r?\n", Informe())
+                 Assert.DoesNotContain(nombre & " C", Informe())
+                 CierroInforme()
+                 f.Close()
+             End Sub)
+    End Sub
+    <Fact>
     Public Sub El_legajo_se_da_de_alta_muestra_sus_pagos_imprime_el_recibo_y_borra_un_pago()
         Dim nombre = Unico("Empleado Legajo")
         EnUI(Sub()
