@@ -242,7 +242,7 @@ Public Class Productos_BUS_OBJ
             e.Handled = True
             ' Enter moves focus to the next control instead of picking a product; only Enter in
             ' the grid picks.
-            System.Windows.Forms.SendKeys.Send("{TAB}")
+            Me.SelectNextControl(tbus, True, True, True, True)
         End If
     End Sub
 

@@ -19,7 +19,7 @@ Public Class Ventas_DATOS_CLIENTE
 
         If e.KeyChar = Chr(Keys.Enter) Then
             e.Handled = True
-            System.Windows.Forms.SendKeys.Send("{TAB}")
+            Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
         End If
     End Sub
 

@@ -571,6 +571,7 @@ Partial Class Ventas_GESTION
         resources.ApplyResources(Me.tnro, "tnro")
         Me.tnro.Name = "tnro"
         Me.tnro.AutoSize = False
+        Me.tnro.TextBox.MinimumSize = New System.Drawing.Size(80, 0)
         '
         'tipobus
         '

@@ -18,7 +18,7 @@ Public Class Ventas_MAIL_SENDER
 
             Dim miAdjunto As New Attachment(vAdjuntoPath)
 
-            Dim vCopiaMail As String = "" : vCopiaMail = inicioCentral.vmail_cc
+            Dim vCopiaMail As String = "" : vCopiaMail = tmail_copia.Text
             Dim mainCliente As String
 
             Dim mySmtpClient As New SmtpClient
