@@ -296,6 +296,9 @@ Partial Public Class RESTO_ABM
 
             ' Marks the Enter key as handled so it is not passed on to the focused control.
             e.Handled = True
+            ' Under Mono the product combo's suggestion list takes the Enter key down, so the
+            ' combo's own handler never ran and still shows the product it picked.
+            If ActiveControl Is cdescrip AndAlso cdescrip.Text <> "" Then ComboBox1_KeyDown(cdescrip, New KeyEventArgs(Keys.Enter))
 
             'NEMONICO PRODUCTO BLANCO ==> SALIR
             If tcod.Text = "" Then Exit Sub
