@@ -385,6 +385,57 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub Una_nota_de_credito_se_vincula_en_la_gestion_a_un_remito_con_deuda_del_cliente()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim nombre = Cliente()
+                 Dim f = Ventas()
+                 Codigo(f, "VT-YERBA")
+                 Codigo(f, "VT-AZUCAR")
+                 EligoCliente(nombre)
+                 f.bcliente.PerformClick()
+                 Responder(Of VENTAS_FORMA_PAGO)(Sub(d)
+                                                     d.cfpago.Text = "CUENTA CORRIENTE"
+                                                     d.menuAplicar.PerformClick()
+                                                 End Sub)
+                 f.bformaspago.PerformClick()
+                 f.bcerrar.PerformClick()
+                 Dim remito = UltimaVenta()
+
+                 For i = 1 To 4 : f.menuTipoVenta.PerformClick() : Next
+                 Assert.Equal("NOTA DE CREDITO", f.lventa.Text)
+                 Codigo(f, "VT-AZUCAR")
+                 EligoCliente(nombre)
+                 f.bcliente.PerformClick()
+                 f.bcerrar.PerformClick()
+                 f.Dispose()
+                 Dim nota = UltimaVenta()
+
+                 Dim elegidos = 0
+                 ConFacturaElectronica(Sub()
+                                           Dim g = Gestion()
+                                           Busco(g, nota.ToString())
+                                           EnDialogo(Of Ventas_GESTION_FAC)(Sub(d)
+                                                                                d.cfac.Text = "NOTA CREDITO R"
+                                                                                Responder(Of BUSCAR_REMITO_O_FACTURA_VINCULANTE)(Sub(b)
+                                                                                                                                     elegidos = b.grilla.RowCount
+                                                                                                                                     b.grilla.CurrentCell = b.grilla.Item(0, b.grilla.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = remito).Index)
+                                                                                                                                     b.AgregarRemitoACompactacionToolStripMenuItem.PerformClick()
+                                                                                                                                 End Sub)
+                                                                                d.bVerRemitos.PerformClick()
+                                                                                d.cpto.Text = "0001"
+                                                                                d.menuAplicar.PerformClick()
+                                                                            End Sub)
+                                           g.bFACTURAR.PerformClick()
+                                           g.Close()
+                                       End Sub)
+                 Assert.Equal(1, elegidos)
+                 Assert.Equal(CStr(remito), CStr(Valor("SELECT remito_vinculante FROM factura_notas_credito WHERE fact_id = ?", nota)))
+                 Assert.Equal("NOTA CREDITO R", CStr(Valor("SELECT fact_tipo FROM factura_notas_credito WHERE fact_id = ?", nota)))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub El_restaurante_carga_dos_productos_en_una_mesa_y_la_cobra()
         Dim mesa = "MVT " & Now.ToString("HHmmssfff")
         EnUI(Sub()
