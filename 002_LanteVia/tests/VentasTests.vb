@@ -30,8 +30,9 @@ Public Class VentasTests
         Return nombre
     End Function
 
-    Private Shared Function UltimaVenta() As Integer
-        Return CInt(Valor("SELECT max(fact_id) FROM factura WHERE fact_responsable = 'admin'"))
+    ''' <summary>The number of the sale just closed, as the form shows it ("Ultimo Nro").</summary>
+    Private Shared Function UltimaVenta(ByVal f As VENTAS_ABM) As Integer
+        Return CInt(f.lnumero.Text.Split(":"c)(1))
     End Function
 
     Private Shared Function Columna(ByVal campo As String, ByVal fact As Integer) As Object
@@ -100,8 +101,9 @@ Public Class VentasTests
             f.bcliente.PerformClick()
         End If
         f.bcerrar.PerformClick()
+        Dim fact = UltimaVenta(f)
         f.Dispose()
-        Return UltimaVenta()
+        Return fact
     End Function
 
     ''' <summary>Runs the action with the shop set for electronic invoicing at point of sale 0007, then puts the settings back.</summary>
@@ -160,7 +162,7 @@ Public Class VentasTests
                  f.bcerrar.PerformClick()
                  Assert.Equal(0, f.grilla.RowCount)
 
-                 Dim fact = UltimaVenta()
+                 Dim fact = UltimaVenta(f)
                  Assert.Equal(nombre & "|PEDIDO (X)|CUENTA CORRIENTE|2500|4", Columna("concat_ws('|', clie_nomyape, fact_tipo, fact_fpago, fact_total, fact_items)", fact))
                  Assert.Equal(49.0, Stock("VT-YERBA"))
                  Assert.Equal(47.0, Stock("VT-AZUCAR"))
@@ -185,7 +187,7 @@ Public Class VentasTests
                  Finally
                      Central.ven_imp_ped = antes
                  End Try
-                 Dim fact = UltimaVenta()
+                 Dim fact = UltimaVenta(f)
                  Assert.Equal("PEDIDO (X)|EFECTIVO|1500", Columna("concat_ws('|', fact_tipo, fact_fpago, fact_total)", fact))
                  Assert.StartsWith("imp_REMITO_v2", ReportDocument.LastPrinted)
                  Assert.Contains("Yerba VT 1kg", ReportDocument.LastPrinted)
@@ -217,7 +219,7 @@ Public Class VentasTests
                  f.bproducto.PerformClick()
                  Codigo(f, "VT-AZUCAR")
                  f.bcerrar.PerformClick()
-                 Dim fact = UltimaVenta()
+                 Dim fact = UltimaVenta(f)
                  Assert.Equal("PRESUPUESTO|Finalizado|1500|2", Columna("concat_ws('|', fact_tipo, fact_estado, fact_total, fact_items)", fact))
                  Assert.Equal(50.0, Stock("VT-YERBA"))
                  Assert.Equal(50.0, Stock("VT-AZUCAR"))
@@ -255,7 +257,7 @@ Public Class VentasTests
                  End Try
                  Assert.Equal("Error en DNI ingresado", Mensajes(0))
                  Assert.StartsWith("FACTURA ELECTRONICA APROBADA POR AFIP", Mensajes(1))
-                 Dim fact = UltimaVenta()
+                 Dim fact = UltimaVenta(f)
                  Assert.Equal("FACTURA B|1500|30111222|DNI", Columna("concat_ws('|', fact_tipo, fact_total, clie_cuit, clie_tipo_doc)", fact))
                  Assert.Matches("^7\d{13} - HOMOLOGACION$", CStr(Columna("cae", fact)))
                  f.Dispose()
@@ -264,10 +266,9 @@ Public Class VentasTests
 
     <Fact>
     Public Sub La_gestion_busca_una_venta_la_anota_y_la_manda_por_mail_con_copia()
-        Dim correo = "/var/lib/lantevia/correo/new"
-        Dim antes = If(Directory.Exists(correo), Directory.GetFiles(correo).Length, 0)
+        Dim fact = 0
         EnUI(Sub()
-                 Dim fact = VentaCerrada()
+                 fact = VentaCerrada()
                  Dim g = Gestion()
                  ResponderMensaje()
                  Busco(g, "abc")
@@ -285,7 +286,7 @@ Public Class VentasTests
                  Assert.Equal("Entregar por la tarde|OP-77", Columna("concat_ws('|', fact_obs, operacion_tp)", fact))
 
                  EnDialogo(Of Ventas_MAIL_SENDER)(Sub(d)
-                                                      d.tmail_to.Text = "cliente@example.com"
+                                                      d.tmail_to.Text = "cliente" & fact & "@example.com"
                                                       d.tmail_copia.Text = "copia@example.com"
                                                       d.menuAplicar.PerformClick()
                                                   End Sub)
@@ -295,12 +296,9 @@ Public Class VentasTests
                  Assert.Contains("Envio de Mail a Cliente", CStr(Valor("SELECT group_concat(hst_accion) FROM factura_hist WHERE fact_id = ?", fact)))
                  g.Close()
              End Sub)
-        Dim nuevo = New DirectoryInfo(correo).GetFiles().OrderBy(Function(x) x.LastWriteTime).Last()
-        Assert.Equal(antes + 1, Directory.GetFiles(correo).Length)
-        Dim destinos = File.ReadAllLines(nuevo.FullName).First(Function(l) l.StartsWith("X-RcptTo:"))
-        Assert.Contains("cliente@example.com", destinos)
-        Assert.Contains("copia@example.com", destinos)
-        Assert.Contains("filename=Remito_", File.ReadAllText(nuevo.FullName))
+        ' The mail sink keeps each message as a file.
+        Dim mail = Directory.GetFiles("/var/lib/lantevia/correo/new").Select(Function(x) File.ReadAllLines(x)).Single(Function(l) l.Contains("X-RcptTo: cliente" & fact & "@example.com, copia@example.com"))
+        Assert.Contains("content-disposition: attachment; filename=Remito_" & fact & ".PDF", mail)
     End Sub
 
     <Fact>
@@ -385,6 +383,31 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub La_gestion_elimina_una_venta_con_la_clave_del_administrador_y_devuelve_el_stock()
+        EnUI(Sub()
+                 Dim fact = VentaCerrada()
+                 Assert.Equal(49.0, Stock("VT-YERBA"))
+                 Dim g = Gestion()
+                 Busco(g, fact.ToString())
+                 For Each clave In {"otra", "admin"}
+                     Dim c = clave
+                     Responder(Of Password_CONF)(Sub(p)
+                                                     p.tclave.Text = c
+                                                     p.menuAplicar.PerformClick()
+                                                 End Sub)
+                     ResponderMensaje()
+                     g.menuEliminar.PerformClick()
+                 Next
+                 Assert.Contains("clave ingresada es incorrecta", Mensajes(0))
+                 Assert.Equal("La operación fue realizada correctamente", Mensajes(1))
+                 Assert.Equal("Eliminado", Columna("fact_estado", fact))
+                 Assert.Equal(50.0, Stock("VT-YERBA"))
+                 Assert.Equal(50.0, Stock("VT-AZUCAR"))
+                 g.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Una_nota_de_credito_se_vincula_en_la_gestion_a_un_remito_con_deuda_del_cliente()
         EnUI(Sub()
                  IngresoAdministrador()
@@ -400,7 +423,7 @@ Public Class VentasTests
                                                  End Sub)
                  f.bformaspago.PerformClick()
                  f.bcerrar.PerformClick()
-                 Dim remito = UltimaVenta()
+                 Dim remito = UltimaVenta(f)
 
                  For i = 1 To 4 : f.menuTipoVenta.PerformClick() : Next
                  Assert.Equal("NOTA DE CREDITO", f.lventa.Text)
@@ -408,8 +431,8 @@ Public Class VentasTests
                  EligoCliente(nombre)
                  f.bcliente.PerformClick()
                  f.bcerrar.PerformClick()
+                 Dim nota = UltimaVenta(f)
                  f.Dispose()
-                 Dim nota = UltimaVenta()
 
                  Dim elegidos = 0
                  ConFacturaElectronica(Sub()
