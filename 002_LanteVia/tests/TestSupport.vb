@@ -137,10 +137,12 @@ Public Module TestSupport
 
     ''' <summary>
     ''' Starts the program as a user does: the main window opens its login, which the seeded
-    ''' administrator (admin / admin) fills in. Runs once; later calls find the user logged in.
+    ''' administrator (admin / admin) fills in. Runs again only when the main window it configured
+    ''' was closed (a new one holds no configuration).
     ''' </summary>
     Public Sub IngresoAdministrador()
-        If CBool(vclass_login.Usuario_Conectado) Then Exit Sub
+        If CBool(vclass_login.Usuario_Conectado) AndAlso Central Is ingresado Then Exit Sub
+        vclass_login.Usuario_Conectado = False
         Responder(Of inicioLogin)(Sub(f)
                                       f.tusu.Text = "admin"
                                       f.tclave.Text = "admin"
@@ -152,7 +154,10 @@ Public Module TestSupport
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
+        ingresado = Central
     End Sub
+
+    Private ingresado As inicioCentral
 
     ''' <summary>First value of a query on the program's connection.</summary>
     Public Function Valor(ByVal sql As String, ByVal ParamArray parametros() As Object) As Object
