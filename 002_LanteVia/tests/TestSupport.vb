@@ -9,7 +9,8 @@ Imports System.Threading
 ''' that a job opens, and the login of the seeded administrator.
 ''' </summary>
 Public Module TestSupport
-    Private ReadOnly cola As New BlockingCollection(Of Action)
+    Private cola As New BlockingCollection(Of Action)
+    Private ReadOnly candado As New Object
     Private hilo As Thread
     Private ReadOnly respuestas As New List(Of Func(Of Form, Boolean))
     Private reloj As System.Windows.Forms.Timer
@@ -21,7 +22,7 @@ Public Module TestSupport
 
     ''' <summary>Runs the action on the UI thread and waits for it; an exception fails the test.</summary>
     Public Sub EnUI(ByVal accion As Action)
-        SyncLock cola
+        SyncLock candado
             If hilo Is Nothing Then
                 hilo = New Thread(AddressOf Bucle)
                 hilo.SetApartmentState(ApartmentState.STA)
@@ -46,7 +47,14 @@ Public Module TestSupport
                          listo.Set()
                      End Try
                  End Sub)
-        listo.Wait()
+        If Not listo.Wait(TimeSpan.FromMinutes(5)) Then
+            ' A job that never returns leaves its thread behind; the next test starts on a new one.
+            SyncLock candado
+                hilo = Nothing
+                cola = New BlockingCollection(Of Action)
+            End SyncLock
+            Throw New TimeoutException("La prueba no termino en 5 minutos")
+        End If
         If falla IsNot Nothing Then Throw New Exception(falla.GetType().Name & ": " & falla.Message, falla)
         If SinResponder.Count > 0 Then Throw New Exception("Sin respuesta: " & String.Join(" / ", SinResponder))
     End Sub
@@ -143,11 +151,14 @@ Public Module TestSupport
     Public Sub IngresoAdministrador()
         If CBool(vclass_login.Usuario_Conectado) AndAlso Central Is ingresado Then Exit Sub
         vclass_login.Usuario_Conectado = False
+        ' First in line: the answers a test has already queued are for windows that open after the login.
         Responder(Of inicioLogin)(Sub(f)
                                       f.tusu.Text = "admin"
                                       f.tclave.Text = "admin"
                                       f.menuIngresar.PerformClick()
                                   End Sub)
+        respuestas.Insert(0, respuestas.Last())
+        respuestas.RemoveAt(respuestas.Count - 1)
         Central.Show()
         Dim limite = Now.AddSeconds(120)
         Do While Not CBool(vclass_login.Usuario_Conectado) And Now < limite
