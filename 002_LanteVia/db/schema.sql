@@ -47,7 +47,7 @@ CREATE TABLE conf_com (
   com_host_usu varchar(50) DEFAULT '',
   com_host_pas varchar(50) DEFAULT '',
   com_host_sinc varchar(2) DEFAULT 'NO',
-  com_emp_cod varchar(20) DEFAULT '',
+  com_emp_cod varchar(20) DEFAULT '0',
   afip_mod_hab varchar(60) DEFAULT NULL,
   com_ib varchar(20) DEFAULT NULL,
   com_iniact varchar(50) DEFAULT NULL,
@@ -115,7 +115,7 @@ CREATE TABLE config_tickets (
 ) ENGINE=InnoDB DEFAULT CHARSET=latin1;
 
 CREATE TABLE conf_codebar (
-  cod_visua_alta_venta varchar(10) NOT NULL DEFAULT 'False',
+  cod_visua_alta_venta varchar(10) NOT NULL DEFAULT '0',
   cod_tamanio_font_alta int(11) NOT NULL DEFAULT 8,
   cod_margen_sup double NOT NULL DEFAULT 0,
   cod_margen_izq double NOT NULL DEFAULT 0
@@ -688,7 +688,7 @@ VALUES (1, 'admin', 'Administrador', 'admin', 1, '', '', 'SI');
 INSERT INTO conf_sistema (sys_id, sys_cant_decimales, sys_cant_dias, sys_control_caja,
   sys_impresora_factura_a, sys_impresora_factura_b, sys_impresora_remito, sys_impresora_fiscal,
   sys_impresora_fiscal_port, sys_cantidad_factura_a, sys_cantidad_factura_b, sys_cantidad_remito)
-VALUES (1, 2, 30, 'NO', 'PDF', 'PDF', 'PDF',
+VALUES (1, 2, 30, 'NO', 'Impresora por defecto', 'Impresora por defecto', 'Impresora por defecto',
   'SIN IMPRESORA FISCAL', '1', 1, 1, 1);
 
 INSERT INTO conf_seguridad () VALUES ();

@@ -500,7 +500,7 @@ Public Class ConfiguracionTests
     End Sub
 
     <Fact> Public Sub Usuarios_de_la_entidad()
-        Valor("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_perfil, salt) VALUES ('prueba_acceso', 'Prueba Acceso', 3, '')")
+        Valor("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_perfil, usu_dir, usu_tel, salt) VALUES ('prueba_acceso', 'Prueba Acceso', 3, '', '', '')")
         Dim usu = CInt(Valor("SELECT LAST_INSERT_ID()"))
         Dim defecto = Function() CStr(Valor("SELECT defecto FROM entidades_usuarios WHERE ent_id = 1 AND usu_id = ?", usu))
         Dim pasos As New List(Of String)
@@ -554,7 +554,8 @@ Public Class ConfiguracionTests
                  Valor("UPDATE conf_sistema SET last_backup = NULL WHERE sys_id = 1")
                  ResponderMensaje()
                  Abrir("GenerarBackupDeLaBaseDeDatosToolStripMenuItem_Click")
-                 Do While Central.BackgroundWorker1.IsBusy
+                 Dim limite = Now.AddSeconds(120)
+                 Do While Central.BackgroundWorker1.IsBusy And Now < limite
                      Application.DoEvents()
                  Loop
                  Application.DoEvents()
@@ -570,7 +571,7 @@ Public Class ConfiguracionTests
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim dias = Central.seg_aler_ctacte
-                 Valor("INSERT INTO productos (prod_id, prod_descrip, prod_stock_act, prod_stock_cri) VALUES (?, 'PRUEBA ALERTA', 1, 5)", codigo)
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, vps_id, prod_stock_act, prod_stock_cri) VALUES (?, 'PRUEBA ALERTA', 1, 1, 1, 1, 1, 1, 5)", codigo)
                  Try
                      Dim alertas = GetType(inicioCentral).GetMethod("ALERTAS_DEL_SISTEMA", BindingFlags.NonPublic Or BindingFlags.Instance)
                      Central.seg_aler_ctacte = 0

@@ -12,7 +12,7 @@ Public Class DialogosTests
         EnUI(Sub()
                  IngresoAdministrador()
                  ' A non-administrator user with a password of its own.
-                 Valor("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_clave, usu_perfil, usu_activo) SELECT 'vendedor_dlg', 'Vendedor', password('clave3'), 3, 'SI' FROM dual WHERE NOT EXISTS (SELECT 1 FROM usuarios WHERE usu_nombre = 'vendedor_dlg')")
+                 Valor("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_clave, usu_perfil, usu_dir, usu_tel, usu_activo) SELECT 'vendedor_dlg', 'Vendedor', password('clave3'), 3, '', '', 'SI' FROM dual WHERE NOT EXISTS (SELECT 1 FROM usuarios WHERE usu_nombre = 'vendedor_dlg')")
              End Sub)
     End Sub
 

@@ -200,6 +200,8 @@ Public Class GestionTests
 
     ''' <summary>Picks the customer in a combo filled from the customers table, as a click on its line does.</summary>
     Private Shared Sub ElijoCliente(ByVal c As ComboBox, ByVal clie As Integer)
+        ' Mono leaves the text ("Todos") as it is when the index chosen is the one already selected.
+        c.SelectedIndex = -1
         c.SelectedIndex = CType(c.DataSource, DataTable).Rows.IndexOf(CType(c.DataSource, DataTable).Select("clie_id = " & clie)(0))
     End Sub
 

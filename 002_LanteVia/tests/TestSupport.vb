@@ -38,11 +38,13 @@ Public Module TestSupport
                      Mensajes.Clear()
                      SinResponder.Clear()
                      desde = Now
+                     sinCapturar = Nothing
                      Try
                          accion()
                      Catch ex As Exception
                          falla = ex
                      Finally
+                         If sinCapturar IsNot Nothing Then falla = sinCapturar
                          respuestas.Clear()
                          listo.Set()
                      End Try
@@ -77,7 +79,19 @@ Public Module TestSupport
         listo.Wait(10000)
     End Sub
 
+    ''' <summary>
+    ''' An exception a handler of the program lets escape on the UI thread fails the current test: with no
+    ''' handler, Mono closes every window (Application.Exit) and the next login ends the run (End).
+    ''' </summary>
+    Private sinCapturar As Exception
+
+    Private Sub NoCapturada(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
+        If sinCapturar Is Nothing Then sinCapturar = e.Exception
+    End Sub
+
     Private Sub Bucle()
+        RemoveHandler Application.ThreadException, AddressOf NoCapturada
+        AddHandler Application.ThreadException, AddressOf NoCapturada
         reloj = New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler reloj.Tick, AddressOf Revisar
         reloj.Start()

@@ -267,6 +267,8 @@ Public Class VentasTests
     <Fact>
     Public Sub La_gestion_busca_una_venta_la_anota_y_la_manda_por_mail_con_copia()
         Dim fact = 0
+        ' The mail sink is shared by every run: the address names this run.
+        Dim destino = "cliente" & Guid.NewGuid().ToString("N") & "@example.com"
         EnUI(Sub()
                  fact = VentaCerrada()
                  Dim g = Gestion()
@@ -286,7 +288,7 @@ Public Class VentasTests
                  Assert.Equal("Entregar por la tarde|OP-77", Columna("concat_ws('|', fact_obs, operacion_tp)", fact))
 
                  EnDialogo(Of Ventas_MAIL_SENDER)(Sub(d)
-                                                      d.tmail_to.Text = "cliente" & fact & "@example.com"
+                                                      d.tmail_to.Text = destino
                                                       d.tmail_copia.Text = "copia@example.com"
                                                       d.menuAplicar.PerformClick()
                                                   End Sub)
@@ -297,7 +299,9 @@ Public Class VentasTests
                  g.Close()
              End Sub)
         ' The mail sink keeps each message as a file.
-        Dim mail = Directory.GetFiles("/var/lib/lantevia/correo/new").Select(Function(x) File.ReadAllLines(x)).Single(Function(l) l.Contains("X-RcptTo: cliente" & fact & "@example.com, copia@example.com"))
+        Dim archivo = Directory.GetFiles("/var/lib/lantevia/correo/new").Single(Function(x) File.ReadAllLines(x).Contains("X-RcptTo: " & destino & ", copia@example.com"))
+        Dim mail = File.ReadAllLines(archivo)
+        File.Delete(archivo)
         Assert.Contains("content-disposition: attachment; filename=Remito_" & fact & ".PDF", mail)
     End Sub
 
