@@ -200,9 +200,10 @@ Public Class GestionTests
 
     ''' <summary>Picks the customer in a combo filled from the customers table, as a click on its line does.</summary>
     Private Shared Sub ElijoCliente(ByVal c As ComboBox, ByVal clie As Integer)
-        ' Mono leaves the text ("Todos") as it is when the index chosen is the one already selected.
-        c.SelectedIndex = -1
-        c.SelectedIndex = CType(c.DataSource, DataTable).Rows.IndexOf(CType(c.DataSource, DataTable).Select("clie_id = " & clie)(0))
+        Dim fila = CType(c.DataSource, DataTable).Rows.IndexOf(CType(c.DataSource, DataTable).Select("clie_id = " & clie)(0))
+        ' Mono leaves the text ("Todos") as it is when the index chosen is the one already selected: its name is written too.
+        c.Text = c.GetItemText(c.Items(fila))
+        c.SelectedIndex = fila
     End Sub
 
     Private Shared Sub BorroVentas()
