@@ -46,6 +46,9 @@ create_database() {
 # write_dsn NAME DATABASE: the DSN in /etc/odbc.ini and its values in Mono's registry
 # (HKEY_LOCAL_MACHINE\Software\ODBC\ODBC.INI\NAME; Mono keeps key names in lower case).
 write_dsn() {
+    # The driver manager serializes the calls on a connection, as Windows' does: Mono's finalizer
+    # thread frees the statements the program leaves open while it runs its next query.
+    sed -i '/^\[MariaDB Unicode\]/,/^\[/{/^Threading=/d}; /^\[MariaDB Unicode\]/a Threading=2' /etc/odbcinst.ini
     local ini=/etc/odbc.ini
     touch "$ini"
     awk -v s="[$1]" '/^\[/{skip=($0==s)} !skip' "$ini" > "$ini.tmp" && mv "$ini.tmp" "$ini"

@@ -345,9 +345,13 @@ Public Class CuentasTests
                  Assert.Equal("INICIALIZACION 0,DEUDA 300", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
                  Assert.Equal("Saldo $-300", f.lsaldo.Text)
 
+                 ' Supplier 1 with a product of its own is refused.
+                 Dim codigo = Unico("PA")
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, vps_id) VALUES (?, 'Del proveedor 1', 1, 1, 1, 1, 1)", codigo)
                  f.RecuperoDatosProveedor(1)
                  ResponderMensaje()
                  f.menuEliminar.PerformClick()
+                 Valor("DELETE FROM productos WHERE prod_id = ?", codigo)
                  Assert.Equal("El proveedor no puede ser eliminado ya que esta asociado a productos", Mensajes.Last())
                  f.RecuperoDatosProveedor(prov)
                  ResponderMensaje(DialogResult.Yes)
