@@ -328,18 +328,6 @@ Partial Public Class Clientes_ABM
 
     Private Sub bExportMovCta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bExportMovCta.Click, bExportUltimasCompras.Click
         Dim grilla As DataGridView = IIf(sender Is bExportMovCta, grilla_ctacte, grilla_compras)
-        If grilla.Rows.Count = 0 Then Exit Sub
-        Dim TextFile As String = Path.Combine(Path.GetTempPath(), grilla.Name & "_" & Format(Now, "HHmmss") & ".csv")
-        Dim sw As New StreamWriter(TextFile, False, System.Text.Encoding.UTF8)
-        sw.WriteLine(String.Join(";", grilla.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name)))
-        For Each fila As DataGridViewRow In grilla.Rows
-            sw.WriteLine(String.Join(";", fila.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value))))
-        Next
-        sw.Close()
-        Try
-            Process.Start(TextFile)
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, ex.Source)
-        End Try
+        ExportoGrilla(grilla, grilla.Name)
     End Sub
 End Class

@@ -99,7 +99,7 @@ Partial Public Class Configuracion_ABM
 
     Private Sub abrir_imagen()
         Dim nomFile As String
-        Dim openFichero As New OpenFileDialog
+        Dim openFichero As New Windows.Forms.OpenFileDialog
 
         With openFichero
             .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)

@@ -83,7 +83,7 @@ Public Class ClientesTests
     End Sub
 
     ''' <summary>The next window that fits gets the action (for windows that are no class of the program).</summary>
-    Private Shared Sub ResponderVentana(ByVal esta As Func(Of Form, Boolean), ByVal accion As Action(Of Form))
+    Friend Shared Sub ResponderVentana(ByVal esta As Func(Of Form, Boolean), ByVal accion As Action(Of Form))
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler reloj.Tick, Sub()
                                    Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso esta(x))
@@ -94,7 +94,7 @@ Public Class ClientesTests
         reloj.Start()
     End Sub
 
-    Private Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+    Friend Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Controles(h)))
     End Function
 

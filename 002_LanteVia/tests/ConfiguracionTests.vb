@@ -351,6 +351,26 @@ Public Class ConfiguracionTests
         Assert.Equal(antes, restaurado)
     End Sub
 
+    <Fact> Public Sub El_logo_de_la_empresa_se_elige_y_se_guarda()
+        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), "logo_" & Now.ToString("HHmmssfff") & ".jpg")
+        Using b As New Drawing.Bitmap(24, 12)
+            b.Save(imagen, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim antes = Valor("SELECT logo FROM conf_com WHERE ent_id = 1")
+        Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f)
+            ClientesTests.ResponderVentana(Function(x) x.GetType().Name = "DialogForm", Sub(x)
+                                                                                           ClientesTests.Controles(x).OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = imagen
+                                                                                           x.AcceptButton.PerformClick()
+                                                                                       End Sub)
+            CType(Control(f, "bSubirImagen"), Button).PerformClick()
+        End Sub)
+        Dim logo = CType(Valor("SELECT logo FROM conf_com WHERE ent_id = 1"), Byte())
+        Valor("UPDATE conf_com SET logo = ? WHERE ent_id = 1", antes)
+        Using m As New IO.MemoryStream(logo), i = Drawing.Image.FromStream(m)
+            Assert.Equal(New Drawing.Size(24, 12), i.Size)
+        End Using
+    End Sub
+
     <Fact> Public Sub La_configuracion_muestra_la_forma_de_facturacion_guardada()
         Dim forma = ""
         Dim antes = {"", ""}

@@ -175,9 +175,14 @@ Public Class RemotoTests
                                                         leido = {f.ltitulo.Text, f.tdes.Text, f.tprecio.Text, f.tstock.Text, f.tvisitas.Text}
                                                         f.Close()
                                                     End Sub)
-                 ' What Productos_ABM's remote view does with the product's alternative code.
-                 Formas.Productos_DET_REMOTO.unCodigo = "2002"
-                 Formas.Productos_DET_REMOTO.ShowDialog()
+                 ' Productos_ABM's remote view, with the product's alternative code.
+                 Dim sincroniza = Central.com_sincroniza
+                 Central.com_sincroniza = 1
+                 Using p As New Productos_ABM
+                     p.tcodalt.Text = "2002"
+                     GetType(Productos_ABM).GetMethod("bVerRemoto_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, New Object() {p.bVerRemoto, EventArgs.Empty})
+                 End Using
+                 Central.com_sincroniza = sincroniza
                  Formas.Productos_DET_REMOTO.Dispose()
                  Assert.Equal({"Mate de la tienda", "Mate de calabaza"}, leido.Take(2).ToArray())
                  Assert.Equal(99.5, CDbl(leido(2)))
