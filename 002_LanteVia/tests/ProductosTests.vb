@@ -118,6 +118,64 @@ Public Class ProductosTests
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
         Assert.Equal("TALLE M|TALLE L", CStr(Valor("SELECT group_concat(concat(att1, ' ', att1_desc) ORDER BY id SEPARATOR '|') FROM productos_att WHERE prod_id = ?", codigo)))
     End Sub
+    <Fact> Public Sub La_imagen_del_producto_pide_un_producto_y_se_guarda_y_se_vuelve_a_ver()
+        Dim codigo = "IMG" & Now.ToString("HHmmssfff")
+        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), codigo & ".jpg")
+        Using b As New Drawing.Bitmap(30, 20)
+            b.Save(imagen, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim vista As Drawing.Size
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 150, 1)
+                 Abrir("AltaDeProductoToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_ABM)()
+                 ResponderMensaje()
+                 f.bSubirImagen.PerformClick()
+                 f.RecuperoDatosProducto(codigo, 1)
+                 ClientesTests.ResponderVentana(Function(x) x.GetType().Name = "DialogForm", Sub(x)
+                                                                                                ClientesTests.Controles(x).OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = imagen
+                                                                                                x.AcceptButton.PerformClick()
+                                                                                            End Sub)
+                 f.bSubirImagen.PerformClick()
+                 f.Close()
+                 Dim g As New Productos_ABM
+                 g.Show()
+                 g.RecuperoDatosProducto(codigo, 1)
+                 vista = g.pImagenTipo.Image.Size
+                 g.Close()
+             End Sub)
+        Assert.Equal("No se puede incorporar una imagen " & vbCrLf & vbCrLf & "Seleccione un Producto", Mensajes(0))
+        Assert.Equal(New Drawing.Size(30, 20), vista)
+    End Sub
+
+    <Fact> Public Sub El_subproducto_se_edita_con_su_cantidad_precio_y_descripcion()
+        Dim codigo = "SUB" & Now.ToString("HHmmssfff")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 300, 1)
+                 Producto(codigo & "P", 20, 10)
+                 Valor("UPDATE productos SET tiene_subprod = 1 WHERE prod_id = ?", codigo)
+                 Valor("INSERT INTO productos_subprod (prod_id, subprod_id, cant, prod_preven, prod_desc, vps_id) VALUES (?, ?, 1, 20, 'Parte', 1)", codigo, codigo & "P")
+                 Abrir("AltaDeProductoToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_ABM)()
+                 f.RecuperoDatosProducto(codigo, 1)
+                 f.Tab.SelectedTab = f.TabPage6
+                 f.grilla_subprod.CurrentCell = f.grilla_subprod(1, 0)
+                 Responder(Of Ventas_PRE_Man)(Sub(d)
+                                                  d.tcantidad.Text = "3"
+                                                  d.tprecio.Text = "25"
+                                                  d.tdes.Text = "Parte nueva"
+                                                  d.menuAplicar.PerformClick()
+                                              End Sub)
+                 ResponderMensaje()
+                 f.ToolStripMenuItem4.PerformClick()
+                 Assert.Equal("TOTAL $ 75", f.ltotal.Text)
+                 f.Close()
+             End Sub)
+        Assert.Equal("3|25|Parte nueva", Valor("SELECT concat_ws('|', cant, prod_preven, prod_desc) FROM productos_subprod WHERE prod_id = ?", codigo))
+    End Sub
+
     <Fact> Public Sub La_busqueda_filtra_por_descripcion_y_stock_abre_el_producto_y_lo_manda_a_etiquetas()
         Dim codigo = "BUS" & Now.ToString("HHmmssfff")
         Dim filas As New List(Of Integer)
@@ -536,20 +594,6 @@ Public Class ProductosTests
         Assert.Equal(1, filas)
         Assert.Contains(Exportado("productos_*.csv", desde), Function(l) l.StartsWith(codigo & ";PRUEBA " & codigo))
         Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
-    End Sub
-
-    <Fact> Public Sub El_aviso_de_producto_muestra_su_texto_y_se_cierra()
-        Dim texto = ""
-        EnUI(Sub()
-                 IngresoAdministrador()
-                 Responder(Of MSGBOX_PRODUCTO)(Sub(m)
-                                                   texto = m.Label4.Text
-                                                   m.bcerrar.PerformClick()
-                                               End Sub)
-                 LanteVia.My.MyProject.Forms.MSGBOX_PRODUCTO.Label4.Text = "Error, el producto NO esta Habilitado para la venta"
-                 LanteVia.My.MyProject.Forms.MSGBOX_PRODUCTO.ShowDialog()
-             End Sub)
-        Assert.Equal("Error, el producto NO esta Habilitado para la venta", texto)
     End Sub
 
     ''' <summary>

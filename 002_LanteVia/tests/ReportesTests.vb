@@ -59,6 +59,21 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub La_nota_de_credito_C_en_PDF_lleva_sus_items()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prod = "NCC" & Now.ToString("HHmmssfff")
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prov_id, rubro_id, marca_id, iva_id, vps_id) VALUES (?, 'Yerba NC', 1, 1, 1, 1, 1)", prod)
+                 Dim nc = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_estado, fact_tipo) VALUES (1, NOW(), 200, 200, 'Confirmado', 'NOTA CREDITO C')")
+                 Valor("INSERT INTO factura_notas_credito (fact_id, ent_id, fact_fecha, fact_total, fact_subtotal, fact_estado, fact_tipo) VALUES (?, 1, NOW(), 200, 200, 'Confirmado', 'NOTA CREDITO C')", nc)
+                 Valor("INSERT INTO factura_notas_credito_det (fact_id, prod_id, prod_desc, prod_cant, prod_preciou, prod_prov_id) VALUES (?, ?, 'Yerba NC', 2, 100, 1)", nc, prod)
+                 Dim pdf = Archivo(".pdf")
+                 ImpresionFacturaElectronica_NCC(nc, "PDF", pdf, "C")
+                 Assert.Contains(File.ReadAllLines(pdf), Function(l) l.Contains("Yerba NC"))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub El_recibo_de_un_pago_se_ve_en_el_visor()
         EnUI(Sub()
                  IngresoAdministrador()

@@ -229,6 +229,33 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub Un_producto_no_habilitado_se_rechaza_con_el_aviso_de_producto()
+        Dim texto = ""
+        Dim filas = -1
+        EnUI(Sub()
+                 Dim f = Ventas()
+                 Dim empresa = Central.com_empcodigo
+                 Valor("UPDATE productos SET prod_habilitado = 'NO' WHERE prod_id = 'VT-YERBA'")
+                 ' Company code 1251 gets the product's notices in MSGBOX_PRODUCTO.
+                 Central.com_empcodigo = 1251
+                 Try
+                     Responder(Of MSGBOX_PRODUCTO)(Sub(m)
+                                                       texto = m.Label4.Text
+                                                       m.bcerrar.PerformClick()
+                                                   End Sub)
+                     Codigo(f, "VT-YERBA")
+                     filas = f.grilla.Rows.Count
+                 Finally
+                     Central.com_empcodigo = empresa
+                     Valor("UPDATE productos SET prod_habilitado = 'SI' WHERE prod_id = 'VT-YERBA'")
+                     f.Dispose()
+                 End Try
+             End Sub)
+        Assert.Equal("Error, el producto NO esta Habilitado para la venta", texto)
+        Assert.Equal(0, filas)
+    End Sub
+
+    <Fact>
     Public Sub Una_factura_B_grande_pide_el_documento_y_sale_con_CAE()
         EnUI(Sub()
                  Dim f = Ventas()
@@ -343,8 +370,21 @@ Public Class VentasTests
                  Finally
                      Central.ven_est_def = estado
                  End Try
+                 Valor("UPDATE factura SET fecha_caduca = ? WHERE fact_id = ?", Today.AddDays(5), fact)
                  Dim g = Gestion()
                  Busco(g, fact.ToString())
+
+                 ' An expiry date already past is refused; a later one is saved with its history.
+                 For Each dias In {-1, 10}
+                     Dim d = dias
+                     Responder(Of Ventas_GESTION_FECHA_REMITO)(Sub(p)
+                                                                   p.tcad.Value = Today.AddDays(d)
+                                                                   p.menuAplicar.PerformClick()
+                                                               End Sub)
+                     g.CambiarFechaCaducidadToolStripMenuItem.PerformClick()
+                 Next
+                 Assert.Equal(Today.AddDays(10), CDate(Columna("fecha_caduca", fact)))
+                 Assert.Equal(1L, CLng(Valor("SELECT count(*) FROM factura_hist WHERE fact_id = ? AND hst_accion LIKE 'Cambio de Fecha de Caducidad%'", fact)))
 
                  Responder(Of VENTAS_GESTION_FORMAPAGO_V2)(Sub(d)
                                                                d.cfpago.Text = "TARJETA DE DEBITO"

@@ -77,15 +77,31 @@ namespace CrystalDecisions.CrystalReports.Engine
             int siguiente = 0;
             using (Font letra = new Font(FontFamily.GenericMonospace, 8))
             {
+                // A row wider than the page goes on in the lines below it; its fields are spaced apart.
+                List<string> renglones = new List<string>();
                 doc.PrintPage += (s, e) =>
                 {
                     float y = e.MarginBounds.Top, alto = letra.GetHeight(e.Graphics);
+                    if (renglones.Count == 0)
+                    {
+                        // Characters per row: each taken as 3/4 of the font size wide (hundredths of an inch).
+                        int ancho = Math.Max(1, (int)(e.MarginBounds.Width / (letra.SizeInPoints * 100f / 72f * 0.75f)));
+                        foreach (string l in lineas)
+                        {
+                            string linea = l.Replace("\t", "   ");
+                            do
+                            {
+                                renglones.Add(linea.Substring(0, Math.Min(ancho, linea.Length)));
+                                linea = linea.Substring(Math.Min(ancho, linea.Length));
+                            } while (linea.Length > 0);
+                        }
+                    }
                     do
                     {
-                        e.Graphics.DrawString(lineas[siguiente++], letra, Brushes.Black, e.MarginBounds.Left, y);
+                        e.Graphics.DrawString(renglones[siguiente++], letra, Brushes.Black, e.MarginBounds.Left, y);
                         y += alto;
-                    } while (siguiente < lineas.Length && y + alto <= e.MarginBounds.Bottom);
-                    e.HasMorePages = siguiente < lineas.Length;
+                    } while (siguiente < renglones.Count && y + alto <= e.MarginBounds.Bottom);
+                    e.HasMorePages = siguiente < renglones.Count;
                 };
                 doc.Print();
             }
