@@ -422,10 +422,10 @@ Public Class Clientes_IMPORT
                 End If
 
             Next
-            ' This runs once after the loop and inside the same transaction. It copies every
-            ' cuenta_corriente row whose operacion is 'PAGO' as EFECTIVO, with no filter by the
-            ' customers imported here.
-            sql = "INSERT INTO cuenta_corriente_clie_fp (ccid, forma_pago,detalle,transaccion,importe)  SELECT id, 'EFECTIVO', '','', monto FROM cuenta_corriente c where operacion = 'PAGO'  "
+            ' This runs once after the loop and inside the same transaction. It gives each
+            ' cuenta_corriente row whose operacion is 'PAGO' and that has no payment form yet one
+            ' as EFECTIVO.
+            sql = "INSERT INTO cuenta_corriente_clie_fp (ccid, forma_pago,detalle,transaccion,importe)  SELECT id, 'EFECTIVO', '','', monto FROM cuenta_corriente c where operacion = 'PAGO' AND NOT EXISTS (SELECT 1 FROM cuenta_corriente_clie_fp x WHERE x.ccid = c.id) "
             comando.CommandText = sql
             comando.Parameters.Clear()
             comando.ExecuteNonQuery()

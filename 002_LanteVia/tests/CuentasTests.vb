@@ -786,17 +786,42 @@ Public Class CuentasTests
     ''' <summary>Reading the Excel sheet needs the ACE OLE DB provider, which does not run here: only the checks before it.</summary>
     <Fact>
     Public Sub La_importacion_de_clientes_pide_un_archivo_antes_de_comprobar_e_importar()
+        Dim nombre = Unico("Importado")
+        Dim errores = ""
+        Dim pago = 0
         EnUI(Sub()
                  IngresoAdministrador()
+                 ' A payment already in the accounts keeps its one payment form.
+                 pago = Ejecuto("INSERT INTO cuenta_corriente (cliente_id, fecha, operacion, monto, ent_id) VALUES (?, NOW(), 'PAGO', 1200, 1)", Cliente(nombre & " Previo"))
+                 Valor("INSERT INTO cuenta_corriente_clie_fp (ccid, forma_pago, detalle, transaccion, importe) VALUES (?, 'EFECTIVO', '', '', 1200)", pago)
                  Responder(Of Clientes_IMPORT)(Sub(i) i.BeginInvoke(Sub()
                                                                        i.MenuControl.PerformClick()
+                                                                       ' The sheet as the OLE DB read of the chosen file would hand it (no provider here).
+                                                                       Dim hoja As New DataTable
+                                                                       For Each c In {"Nombre", "Direccion", "Localidad", "CP", "Tel1", "Tel2", "Mail", "Categoria", "Cuit", "Lista", "Saldo"}
+                                                                           hoja.Columns.Add(c)
+                                                                       Next
+                                                                       hoja.Rows.Add(nombre & " A", "Calle 1", Nothing, "5000", "111", "", "a@example.com", "Consumidor Final", "20123456786", "Lista 2", "150,5")
+                                                                       hoja.Rows.Add(nombre & " B", "Calle 2", Nothing, "5000", "222", "", "", "Responsable Inscripto", "12345678", Nothing, "0")
+                                                                       hoja.Rows.Add(Nothing, "Calle 3", Nothing, "5000", "333", "", "", "", "", Nothing, "0")
+                                                                       i.grilla.DataSource = hoja
+                                                                       GetType(Clientes_IMPORT).GetMethod("TamanioColumnas", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(i, Nothing)
+                                                                       GetType(Clientes_IMPORT).GetField("varchivo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(i, "clientes.xls")
+                                                                       i.cloc.Checked = True
+                                                                       i.MenuControl.PerformClick()
+                                                                       errores = i.lcanerr.Text
                                                                        i.MenuImportar.PerformClick()
                                                                        i.Close()
                                                                    End Sub))
                  ResponderMensaje()
                  ResponderMensaje()
                  Abrir("menuImportarClientes_Click")
-                 Assert.Equal({"Seleccione un archivo a importar", "Seleccione un archivo a importar"}, Mensajes.ToArray())
              End Sub)
+        Assert.Equal("Seleccione un archivo a importar", Mensajes(0))
+        Assert.Contains("1", errores)
+        Assert.Contains("se importaron 2 items", Mensajes(1))
+        Assert.Equal(UCase(nombre) & " A 20123456786 CUIT Lista 2|" & UCase(nombre) & " B 12345678 DNI Lista 1",
+                     CStr(Valor("SELECT group_concat(concat_ws(' ', clie_nombres, clie_cuit, clie_tipo_doc, clie_lista_precio) ORDER BY clie_nombres SEPARATOR '|') FROM clientes WHERE clie_nombres IN (?, ?)", nombre & " A", nombre & " B")))
+        Assert.Equal(1200.0, CDbl(Valor("SELECT sum(importe) FROM cuenta_corriente_clie_fp WHERE ccid = ?", pago)))
     End Sub
 End Class

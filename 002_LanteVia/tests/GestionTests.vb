@@ -712,6 +712,7 @@ Public Class GestionTests
                                                                        End Sub)
                  Finally
                      g.Close()
+                     LanteVia.My.MyProject.Forms.MODULO_OPTICA.Dispose()
                  End Try
              End Sub)
         Assert.Equal("-1,25 Organico Dr. Uno 2004-03-09 " & Valor("SELECT clie_nomyape FROM factura_cliente WHERE fact_id = ?", fact) & " 3500", cargado)

@@ -256,6 +256,35 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub Un_producto_de_optica_pide_el_cliente_y_la_receta_da_su_precio()
+        Dim fact = 0
+        EnUI(Sub()
+                 Dim f = Ventas()
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prod_precio_manual, es_servicio, prod_pre1, prod_precos, iva_id, prov_id, rubro_id, marca_id, prod_habilitado, vps_id, prod_stock_act) " &
+                       "SELECT 'VT-ANTEOJO', 'Anteojo VT', 'NO', 2, 100, 50, 1, 1, 1, 1, 'SI', 1, 50 FROM dual WHERE NOT EXISTS (SELECT 1 FROM productos WHERE prod_id = 'VT-ANTEOJO')")
+                 ResponderMensaje()
+                 Codigo(f, "VT-ANTEOJO")
+                 EligoCliente(Cliente())
+                 f.bcliente.PerformClick()
+                 Responder(Of MODULO_OPTICA)(Sub(o)
+                                                 o.tle_od_esf.Text = "-1,25"
+                                                 o.tle_cristal_pre.Text = "1000"
+                                                 o.tle_armazon_pre.Text = "2000"
+                                                 o.tdoc_receta.Text = "Dr. VT"
+                                                 o.menuSalir.PerformClick()
+                                             End Sub)
+                 Codigo(f, "VT-ANTEOJO")
+                 f.bcerrar.PerformClick()
+                 fact = UltimaVenta(f)
+                 f.Dispose()
+                 LanteVia.My.MyProject.Forms.MODULO_OPTICA.Dispose()
+             End Sub)
+        Assert.Equal("Ingrese un Cliente para cargar el Modulo de Optica", Mensajes(0))
+        Assert.Equal(3000.0, CDbl(Columna("fact_total", fact)))
+        Assert.Equal("-1,25 1000 2000 Dr. VT", Valor("SELECT concat_ws(' ', le_od_esf, le_cristal_pre, le_armazon_pre, doc_receta) FROM factura_optica WHERE fact_id = ?", fact))
+    End Sub
+
+    <Fact>
     Public Sub Una_factura_B_grande_pide_el_documento_y_sale_con_CAE()
         EnUI(Sub()
                  Dim f = Ventas()
@@ -324,6 +353,7 @@ Public Class VentasTests
                  Assert.Equal("El mail fue enviado correctamente", Mensajes.Last())
                  Assert.Contains("Envio de Mail a Cliente", CStr(Valor("SELECT group_concat(hst_accion) FROM factura_hist WHERE fact_id = ?", fact)))
                  g.Close()
+                 LanteVia.My.MyProject.Forms.Ventas_MAIL_SENDER.Dispose()
              End Sub)
         ' The mail sink keeps each message as a file.
         Dim archivo = Directory.GetFiles("/var/lib/lantevia/correo/new").Single(Function(x) File.ReadAllLines(x).Contains("X-RcptTo: " & destino & ", copia@example.com"))
