@@ -11,11 +11,6 @@ Public Class CajaTests
             .Invoke(f, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
-    Private Shared Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
-        Valor(sql, parametros)
-        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>
     ''' Cash control on and no register open; with an amount, one opened with it a second after the rows of
     ''' earlier tests (the close counts from the opening second on). Returns its caja_id.

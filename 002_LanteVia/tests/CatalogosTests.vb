@@ -5,11 +5,6 @@ Imports System.Reflection
 ''' its menu or toolbar handler.
 ''' </summary>
 Public Class CatalogosTests
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance) _
-            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Shared Function Control(ByVal f As Form, ByVal nombre As String) As Control
         Return f.Controls.Find(nombre, True)(0)
     End Function

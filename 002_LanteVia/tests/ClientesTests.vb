@@ -9,11 +9,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' </summary>
 Public Class ClientesTests
 
-    Private Shared Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
-        Valor(sql, parametros)
-        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
-    End Function
-
     Private Shared Function Nombre(ByVal prefijo As String) As String
         Return prefijo & " " & Now.ToString("HHmmssfff")
     End Function
@@ -83,7 +78,7 @@ Public Class ClientesTests
     End Sub
 
     ''' <summary>The next window that fits gets the action (for windows that are no class of the program).</summary>
-    Friend Shared Sub ResponderVentana(ByVal esta As Func(Of Form, Boolean), ByVal accion As Action(Of Form))
+    Private Shared Sub ResponderVentana(ByVal esta As Func(Of Form, Boolean), ByVal accion As Action(Of Form))
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler reloj.Tick, Sub()
                                    Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso esta(x))
@@ -94,7 +89,7 @@ Public Class ClientesTests
         reloj.Start()
     End Sub
 
-    Friend Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+    Private Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(h) {h}.Concat(Controles(h)))
     End Function
 

@@ -5,11 +5,6 @@ Imports System.Reflection
 ''' through its menu handler as the program does.
 ''' </summary>
 Public Class ConfiguracionTests
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance) _
-            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Shared Function Control(ByVal f As Form, ByVal nombre As String) As Control
         Return f.Controls.Find(nombre, True)(0)
     End Function
@@ -358,10 +353,7 @@ Public Class ConfiguracionTests
         End Using
         Dim antes = Valor("SELECT logo FROM conf_com WHERE ent_id = 1")
         Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f)
-            ClientesTests.ResponderVentana(Function(x) x.GetType().Name = "DialogForm", Sub(x)
-                                                                                           ClientesTests.Controles(x).OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = imagen
-                                                                                           x.AcceptButton.PerformClick()
-                                                                                       End Sub)
+            ElijoArchivo(imagen)
             CType(Control(f, "bSubirImagen"), Button).PerformClick()
         End Sub)
         Dim logo = CType(Valor("SELECT logo FROM conf_com WHERE ent_id = 1"), Byte())

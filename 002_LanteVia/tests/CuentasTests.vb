@@ -7,16 +7,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' the main window and worked as a user does, on rows written for each test.
 ''' </summary>
 Public Class CuentasTests
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
-    Private Shared Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
-        Valor(sql, parametros)
-        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
-    End Function
-
     Private Shared Function Unico(ByVal prefijo As String) As String
         Return prefijo & " " & Now.ToString("HHmmssfff")
     End Function

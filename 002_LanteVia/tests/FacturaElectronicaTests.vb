@@ -8,11 +8,6 @@ Imports System.IO
 ''' </summary>
 Public Class FacturaElectronicaTests
 
-    Private Shared Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
-        Valor(sql, parametros)
-        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>A saved sale of 121 (21% VAT included) to a registered customer with this CUIT; returns its fact_id.</summary>
     Private Shared Function Venta(ByVal cuit As String) As Integer
         Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_iva, iva21, fact_items, fact_talonario, fact_fpago, fact_estado, fact_tipo) " &

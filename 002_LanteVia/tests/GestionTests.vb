@@ -30,11 +30,6 @@ Public Class GestionTests
         Return File.ReadAllLines(New DirectoryInfo(Path.GetTempPath()).GetFiles(prefijo & "_*.csv").OrderBy(Function(x) x.LastWriteTime).Last().FullName)
     End Function
 
-    ''' <summary>Runs the action on the modal window of type T the job opens, once it shows.</summary>
-    Private Shared Sub EnDialogo(Of T As Form)(ByVal accion As Action(Of T))
-        Responder(Of T)(Sub(f) f.BeginInvoke(Sub() accion(f)))
-    End Sub
-
     ''' <summary>
     ''' Clicks the menu item, whose job opens a modal window of type T, and works that window with the
     ''' action; an error inside it fails the test once the window has closed.
@@ -325,24 +320,6 @@ Public Class GestionTests
                         End Sub)
     End Sub
 
-    ''' <summary>The save dialog gets this file name and is accepted.</summary>
-    Private Shared Sub GuardoComo(ByVal archivo As String)
-        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler reloj.Tick, Sub()
-                                   Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                                   If d Is Nothing Then Exit Sub
-                                   reloj.Dispose()
-                                   Dim todos = New List(Of Control)({d})
-                                   For i = 0 To 1000
-                                       If i >= todos.Count Then Exit For
-                                       todos.AddRange(todos(i).Controls.Cast(Of Control)())
-                                   Next
-                                   todos.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.Text <> "" AndAlso Not c.Text.Contains("(*.")).Text = archivo
-                                   d.AcceptButton.PerformClick()
-                               End Sub
-        reloj.Start()
-    End Sub
-
     <Fact>
     Public Sub La_entrega_a_un_destinatario_guarda_el_documento_baja_el_stock_y_exporta_el_remito()
         Dim textos As New List(Of String), pdf = Path.Combine(Path.GetTempPath(), "entrega_" & Now.ToString("HHmmssfff") & ".pdf")
@@ -372,7 +349,7 @@ Public Class GestionTests
                                                    f.bBuscar.PerformClick()
                                                    ResponderMensaje()
                                                    Clic(f, "menuGuardar")
-                                                   GuardoComo(pdf)
+                                                   ElijoArchivo(pdf)
                                                    Clic(f, "menuExportarPDF")
                                                    textos.AddRange(Mensajes)
                                                    textos.Add(f.tdestino.Text)
@@ -626,7 +603,7 @@ Public Class GestionTests
                                        Clic(f, "menuGuardar")
                                        Clic(f, "bImprimir")
                                        impreso = ReportDocument.LastPrinted
-                                       GuardoComo(pdf)
+                                       ElijoArchivo(pdf)
                                        Clic(f, "menuExportarPDF")
                                        textos.AddRange(Mensajes)
                                    Finally

@@ -27,21 +27,6 @@ Public Class InformesJobsTests
         p2.Value = d2.Date + p2.Value.TimeOfDay
     End Sub
 
-    ''' <summary>The next save dialog (Mono's) gets this file name and is accepted.</summary>
-    Private Shared Sub GuardoComo(ByVal ruta As String)
-        Dim reloj As New Timer With {.Interval = 50}
-        AddHandler reloj.Tick, Sub()
-                                   Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
-                                   If d Is Nothing Then Exit Sub
-                                   reloj.Stop()
-                                   Dim campo = Function(o As Object, t As Type, n As String) t.GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
-                                   Dim dialogo = campo(d, d.GetType(), "owner")
-                                   CType(campo(dialogo, GetType(FileDialog), "fileNameComboBox"), ComboBox).Text = ruta
-                                   CType(campo(dialogo, GetType(FileDialog), "openSaveButton"), Button).PerformClick()
-                               End Sub
-        reloj.Start()
-    End Sub
-
     ''' <summary>Picks the item of the list that starts with the text.</summary>
     Private Shared Sub Elijo(ByVal combo As ComboBox, ByVal texto As String)
         combo.SelectedIndex = combo.FindString(texto)
@@ -471,7 +456,7 @@ Public Class InformesJobsTests
                     ' The AFIP files of the range: one line per voucher, one per voucher and rate.
                     Dim txt = Path.Combine(Path.GetTempPath(), "infjobs_ventas.txt")
                     File.Delete(txt)
-                    GuardoComo(txt)
+                    ElijoArchivo(txt)
                     CType(f.ToolStripButton1, ToolStripDropDownItem).DropDownItems(0).PerformClick()
                     Assert.Equal(2, File.ReadAllLines(txt).Length)
                     Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)

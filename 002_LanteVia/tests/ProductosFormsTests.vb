@@ -8,10 +8,6 @@ Imports System.Reflection
 Public Class ProductosFormsTests
     Private Shared ReadOnly Prefijo As String = "PFT" & Now.ToString("HHmmss")
 
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Shared Sub Clic(ByVal f As Form, ByVal boton As String)
         CType(f.Controls.Find("ToolStrip", True)(0), ToolStrip).Items(boton).PerformClick()
     End Sub

@@ -8,11 +8,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' </summary>
 Public Class ProductosTests
 
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance) _
-            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Shared Function Abierto(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
@@ -133,10 +128,7 @@ Public Class ProductosTests
                  ResponderMensaje()
                  f.bSubirImagen.PerformClick()
                  f.RecuperoDatosProducto(codigo, 1)
-                 ClientesTests.ResponderVentana(Function(x) x.GetType().Name = "DialogForm", Sub(x)
-                                                                                                ClientesTests.Controles(x).OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = imagen
-                                                                                                x.AcceptButton.PerformClick()
-                                                                                            End Sub)
+                 ElijoArchivo(imagen)
                  f.bSubirImagen.PerformClick()
                  f.Close()
                  Dim g As New Productos_ABM

@@ -16,11 +16,6 @@ Public Class RemotoTests
         End Get
     End Property
 
-    Private Shared Sub Abrir(ByVal handler As String)
-        GetType(inicioCentral).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance) _
-            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     ''' <summary>The settings schema.sql seeds, written again for a database made before them, read as the login does.</summary>
     Private Shared Sub Configuro()
         Valor("UPDATE conf_remoto SET conf_hash='scc_remoto', conf_user='sccplat', conf_pass='sccplat', conf_url='http://127.0.0.1:8086/', " &

@@ -8,11 +8,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' </summary>
 Public Class ReportesTests
 
-    Private Shared Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
-        Valor(sql, parametros)
-        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
-    End Function
-
     ''' <summary>A customer with a saved sale of two items and one payment on account; returns {clie_id, fact_id, cta_id}.</summary>
     Private Shared Function VentaGuardada(ByVal cliente As String) As Integer()
         Dim clie = Ejecuto("INSERT INTO clientes (clie_nombres, ent_id) VALUES (?, 1)", cliente)

@@ -193,4 +193,36 @@ Public Module TestSupport
             Return cmd.ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>Runs the main window's menu handler, as a click on its item does.</summary>
+    Public Sub Abrir(ByVal handler As String)
+        GetType(inicioCentral).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance) _
+            .Invoke(Central, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Runs the SQL; returns the id it inserted.</summary>
+    Public Function Ejecuto(ByVal sql As String, ByVal ParamArray parametros() As Object) As Integer
+        Valor(sql, parametros)
+        Return CInt(Valor("SELECT LAST_INSERT_ID()"))
+    End Function
+
+    ''' <summary>The next dialog T gets the action once it shows (BeginInvoke: the action may open dialogs of its own).</summary>
+    Public Sub EnDialogo(Of T As Form)(ByVal accion As Action(Of T))
+        Responder(Of T)(Sub(f) f.BeginInvoke(Sub() accion(f)))
+    End Sub
+
+    ''' <summary>The next file dialog (Mono's) gets this file name and is accepted.</summary>
+    Public Sub ElijoArchivo(ByVal ruta As String)
+        Dim espera As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler espera.Tick, Sub()
+                                    Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                    If d Is Nothing Then Exit Sub
+                                    espera.Dispose()
+                                    Dim campo = Function(o As Object, t As Type, n As String) t.GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o)
+                                    Dim dialogo = campo(d, d.GetType(), "owner")
+                                    CType(campo(dialogo, GetType(FileDialog), "fileNameComboBox"), ComboBox).Text = ruta
+                                    CType(campo(dialogo, GetType(FileDialog), "openSaveButton"), Button).PerformClick()
+                                End Sub
+        espera.Start()
+    End Sub
 End Module

@@ -64,11 +64,6 @@ Public Class VentasTests
                                    End Sub)
     End Sub
 
-    ''' <summary>Works the next modal window of type T once it shows (a message it opens gets its own answer).</summary>
-    Private Shared Sub EnDialogo(Of T As Form)(ByVal accion As Action(Of T))
-        Responder(Of T)(Sub(d) d.BeginInvoke(Sub() accion(d)))
-    End Sub
-
     ''' <summary>VENTAS_ABM as Gestión / Ventas opens it, with a fresh sale.</summary>
     Private Shared Function Ventas() As VENTAS_ABM
         IngresoAdministrador()
