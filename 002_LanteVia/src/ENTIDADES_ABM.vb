@@ -84,12 +84,30 @@ Public Class ENTIDADES_ABM
             ok = ExecuteTransaction("UPDATE entidades SET ent_descrip = ?, ent_hab = ?, ent_ventas = ?, ent_entregas = ? WHERE ent_id = ?", tdes.Text, hab, ventas, entregas, tcod.Text)
         Else
             ok = ExecuteTransaction("INSERT INTO entidades (ent_descrip, ent_hab, ent_ventas, ent_entregas) VALUES (?, ?, ?, ?)", tdes.Text, hab, ventas, entregas)
+            If ok Then CopioConfiguracion(LastInsertID())
         End If
         If ok Then
             CargoEventoLog(vlog, IIf(vedicion, "Modificacion", "Alta") & " de Entidad: " & tdes.Text & " | Habilitada: " & hab & " | Ventas: " & ventas & " | Entregas: " & entregas)
             ActualizoGrilla()
             inicializoCampos()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The login reads the entity's settings from these tables by ent_id and Configuracion_ABM only updates
+    ''' them, so the new entity starts with a copy of the rows of the entity logged into.
+    ''' </summary>
+    Private Sub CopioConfiguracion(ByVal unaEntidad As Double)
+        For Each tabla As String In {"conf_afip", "conf_com", "conf_codebar", "conf_sistema", "conf_seguridad", "conf_ventas", "config_tickets", "conf_remoto"}
+            ' Every column but ent_id and the row's own id.
+            Dim cmd As New OdbcCommand("SELECT GROUP_CONCAT(COLUMN_NAME) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = ? AND COLUMN_NAME <> 'ent_id' AND EXTRA NOT LIKE '%auto_increment%'", CONN)
+            cmd.Parameters.Add(New OdbcParameter("@tabla", tabla))
+            Dim columnas As String = cmd.ExecuteScalar
+            cmd = New OdbcCommand("INSERT INTO " & tabla & " (" & columnas & ", ent_id) SELECT " & columnas & ", ? FROM " & tabla & " WHERE ent_id = ?", CONN)
+            cmd.Parameters.Add(New OdbcParameter("@nueva", unaEntidad))
+            cmd.Parameters.Add(New OdbcParameter("@ent_id", vclass_login.ent_id))
+            cmd.ExecuteNonQuery()
+        Next
     End Sub
 
     Private Sub menuBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuBuscar.Click

@@ -545,6 +545,51 @@ Public Class ConfiguracionTests
         Assert.Equal({"Comercio Demo", "NO", "SI", "borrado"}, pasos.ToArray())
     End Sub
 
+    ''' <summary>
+    ''' An entity made in Entidades starts with the settings of the one logged into: a user given to it logs
+    ''' in (menus by the profile) and the configuration shows that entity's own rows.
+    ''' </summary>
+    <Fact> Public Sub Se_ingresa_en_una_entidad_nueva_con_su_configuracion()
+        Dim nombre = "ENTIDAD " & Now.ToString("HHmmssfff")
+        Dim usu = Ejecuto("INSERT INTO usuarios (usu_nombre, usu_nomyap, usu_clave, usu_perfil, usu_dir, usu_tel, salt) VALUES (?, 'Prueba Entidad', PASSWORD('clave'), 1, '', '', '')", nombre)
+        Dim ent = 0, comercio = ""
+        Try
+            Trabajo(Of ENTIDADES_ABM)("menuEntidades_Click", Sub(f)
+                                                              f.tdes.Text = nombre
+                                                              Clic(f, "menuGuardar")
+                                                          End Sub)
+            ent = CInt(Valor("SELECT ent_id FROM entidades WHERE ent_descrip = ?", nombre))
+            Valor("INSERT INTO entidades_vps (ent_id, vps_id) VALUES (?, 1)", ent)
+            Valor("INSERT INTO entidades_usuarios (ent_id, usu_id) VALUES (?, ?)", ent, usu)
+            ' A name of its own, told apart from what the session holds.
+            Valor("UPDATE conf_com SET com_nombre = ? WHERE ent_id = ?", nombre, ent)
+            EnUI(Sub()
+                     Dim f As New inicioLogin
+                     f.Show()
+                     f.tusu.Text = nombre
+                     f.tclave.Text = "clave"
+                     f.menuIngresar.PerformClick()
+                     Assert.True(f.IsDisposed)
+                     Assert.True(Central.EntidadesMENU.Enabled)
+                     Assert.StartsWith(nombre & " / ", Central.barraEstado_VPS_CONECTED.Text)
+                 End Sub)
+            Trabajo(Of Configuracion_ABM)("ConfiguracionDelSistemaToolStripMenuItem_Click", Sub(f) comercio = f.tcom_com.Text)
+        Finally
+            ' The administrator's session into Comercio Demo, which the other tests share.
+            EnUI(Sub()
+                     Dim f As New inicioLogin
+                     f.Show()
+                     f.Ingreso("admin", "admin")
+                     f.Close()
+                 End Sub)
+            For Each tabla In {"conf_com", "conf_codebar", "conf_sistema", "conf_seguridad", "conf_ventas", "config_tickets", "conf_afip", "conf_remoto", "entidades_vps", "entidades_usuarios", "entidades"}
+                Valor("DELETE FROM " & tabla & " WHERE ent_id = ?", ent)
+            Next
+            Valor("DELETE FROM usuarios WHERE usu_id = ?", usu)
+        End Try
+        Assert.Equal(nombre, comercio)
+    End Sub
+
     <Fact> Public Sub La_estructura_de_entidades_lista_sus_depositos()
         EnUI(Sub()
                  IngresoAdministrador()
