@@ -161,8 +161,8 @@ Public Class Clientes_INFORME_CUENTA
     Private Sub VerGestionDeVentaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerGestionDeVentaToolStripMenuItem.Click
         If grilla.Rows.Count = 0 Then Exit Sub
         Ventas_GESTION.Show()
-        Ventas_GESTION.tipobus.Text = "Remito"
-        ' Column 0 holds RemitoNro, which is why the search type is set to "Remito".
+        Ventas_GESTION.tipobus.Text = "INT"
+        ' Column 0 (RemitoNro) holds view_ventas.Numero, the sale's own number, which the "INT" search finds.
         Ventas_GESTION.SeleccionoVentaRemotamente(grilla.Item(0, grilla.CurrentRow.Index).Value)
 
     End Sub

@@ -162,7 +162,7 @@ Public Class Clientes_LIST_TEL
 
     Private Sub menuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImprimir.Click
         Dim SQL As String
-        SQL = "SELECT * FROM view_productos " & Condiciones() & " order by prod_descrip "
+        SQL = "SELECT ct.id, clie_nombres as cliente, fecha, responsable, detalle, clie_telefono, clie_mail FROM clientes_contacto_tel ct INNER JOIN clientes c ON c.clie_id=ct.clie_id LEFT JOIN vendedores v on c.clie_vendedor = v.id LEFT JOIN localidades l on c.loc_id = l.id " & Condiciones() & " order by fecha desc"
 
         CrystalReport.AbroReporte_INFORME_STOCK(SQL)
         CrystalReport.Show()

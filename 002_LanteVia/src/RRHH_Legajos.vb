@@ -92,7 +92,7 @@ Public Class RRHH_Legajos
         Dim resultado_ As String = ""
         ' leg_id <> unLegID leaves out the record being edited; a new record passes 0. With no
         ' matching row ExecuteScalar gives Nothing, which VB compares equal to "".
-        strCliente = "SELECT leg_id FROM legajos c where leg_dni = ? and leg_id <> '" & unLegID & "' "
+        strCliente = "SELECT leg_id FROM legajos c where leg_cuit = ? and leg_id <> '" & unLegID & "' "
         comidClienteExistente = New OdbcCommand(strCliente, CONN)
         comidClienteExistente.Parameters.Add(New OdbcParameter("@leg_dni", unCuit))
         resultado_ = comidClienteExistente.ExecuteScalar

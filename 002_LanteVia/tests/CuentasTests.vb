@@ -230,6 +230,9 @@ Public Class CuentasTests
                  ResponderMensaje()
                  f.menuExportar.PerformClick()
                  Assert.Equal(3, UltimoCsv("clie_contact").Length)
+                 f.menuImprimir.PerformClick()
+                 Assert.Matches(nombre & "\t[^\r\n]*\tPidio presupuesto\t", Informe())
+                 CierroInforme()
                  f.Close()
              End Sub)
     End Sub
@@ -685,6 +688,7 @@ Public Class CuentasTests
     <Fact>
     Public Sub El_legajo_se_da_de_alta_muestra_sus_pagos_imprime_el_recibo_y_borra_un_pago()
         Dim nombre = Unico("Empleado Legajo")
+        Dim cuit = "20-" & Now.ToString("HHmmssff") & "-3"
         EnUI(Sub()
                  IngresoAdministrador()
                  Abrir("AltaDeEmpleadosToolStripMenuItem_Click")
@@ -695,7 +699,7 @@ Public Class CuentasTests
                  f.menuGuardar.PerformClick()
                  Assert.Equal("El Campo DNI no puede ser vacio", Mensajes(0))
                  f.tdni.Text = "30111222"
-                 f.tcuit.Text = "20-30111222-3"
+                 f.tcuit.Text = cuit
                  f.menuGuardar.PerformClick()
                  Dim leg = CInt(f.tcod.Text)
                  Assert.Equal(nombre & "|30111222|77|EMPLEADO", Valor("SELECT concat_ws('|', leg_nomyap, leg_dni, leg_numero, leg_puesto) FROM legajos WHERE leg_id = ?", leg))
@@ -715,6 +719,15 @@ Public Class CuentasTests
                  f.menuEliminarGrillaCtaCte.PerformClick()
                  Assert.Equal("HABERES 1000", Valor("SELECT group_concat(concepto, ' ', monto) FROM legajos_pagos WHERE leg_id = ?", leg))
                  Assert.Equal(1, f.grilla_pagos.RowCount)
+                 ' A second employee with the same CUIT is refused.
+                 f.menuNuevo.PerformClick()
+                 f.traz.Text = nombre & " B"
+                 f.tpuesto.Text = "EMPLEADO"
+                 f.tcuit.Text = cuit
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.StartsWith("Error, el cuit que intenta ingresar ya esta asignado", Mensajes.Last())
+                 ResponderMensaje(DialogResult.Yes)
                  f.Close()
              End Sub)
     End Sub

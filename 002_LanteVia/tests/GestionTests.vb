@@ -186,7 +186,7 @@ Public Class GestionTests
 
     ''' <summary>A remito of one line for the customer; returns fact_id.</summary>
     Private Shared Function Remito(ByVal clie As Integer, ByVal fecha As String, ByVal total As Double, Optional ByVal estado As String = "Confirmado") As Integer
-        Dim fact = Id("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_items, fact_fpago, fact_estado, fact_tipo, fact_obs) VALUES (1, ?, ?, ?, 1, 'CUENTA CORRIENTE', ?, 'Remito', ?)",
+        Dim fact = Id("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_items, fact_fpago, fact_estado, fact_tipo, fact_obs, fact_talonario) VALUES (1, ?, ?, ?, 1, 'CUENTA CORRIENTE', ?, 'Remito', ?, 1)",
                       fecha, total, total, estado, Marca)
         Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape, clie_cuit) SELECT ?, clie_id, clie_nombres, '20-12345678-6' FROM clientes WHERE clie_id = ?", fact, clie)
         Valor("INSERT INTO factura_detalle (fact_id, prod_id, prod_desc, prod_cant, prod_preciou) VALUES (?, 'GES-1', 'Articulo', 1, ?)", fact, total)
@@ -211,7 +211,7 @@ Public Class GestionTests
 
     <Fact>
     Public Sub El_estado_de_cuenta_lista_las_ventas_del_cliente_en_el_periodo_exporta_e_imprime_y_pide_el_cliente()
-        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = "", reimpreso = ""
+        Dim ventas As New List(Of Integer), filas As Object() = Nothing, csv As String() = Nothing, impreso As String = "", resumen As String = "", reimpreso = "", gestion = ""
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim clie = Cliente(Marca)
@@ -239,6 +239,9 @@ Public Class GestionTests
                      f.grilla.CurrentCell = f.grilla(0, 1)
                      f.ImprimirPedidoXToolStripMenuItem.PerformClick()
                      reimpreso = ReportDocument.LastPrinted
+                     f.VerGestionDeVentaToolStripMenuItem.PerformClick()
+                     gestion = LanteVia.My.MyProject.Forms.Ventas_GESTION.grilla.RowCount & " " & LanteVia.My.MyProject.Forms.Ventas_GESTION.ltot.Text
+                     LanteVia.My.MyProject.Forms.Ventas_GESTION.Close()
                  Finally
                      Clic(f, "menuSalir")
                  End Try
@@ -252,6 +255,7 @@ Public Class GestionTests
         Assert.Contains(Marca, resumen)
         Assert.StartsWith("imp_REMITO_v2.rpt", reimpreso)
         Assert.Contains(vbTab & ventas(1) & vbTab, reimpreso)
+        Assert.Equal("1 Total $ 120,5", gestion)
         BorroVentas()
     End Sub
 
