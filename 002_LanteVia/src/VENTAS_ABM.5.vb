@@ -295,7 +295,7 @@ Partial Public Class VENTAS_ABM
                 ParametroTexto(NRO_COMANDO, grilla.Item(16, i).Value) & ", " & _
                 ParametroTexto(NRO_COMANDO, clase_producto.rubro_desc_producto) & ", " & _
                 ParametroTexto(NRO_COMANDO, clase_producto.marca_desc_producto) & ",  " & _
-                ParametroTexto(NRO_COMANDO, clase_producto.marca_desc_producto) & ", " & _
+                ParametroTexto(NRO_COMANDO, clase_producto.proveedor_desc_producto) & ", " & _
                 ParametroTexto(NRO_COMANDO, vclass_login.VPS_DESC) & ", " & _
                 ParametroTexto(NRO_COMANDO, clase_producto.unidad) & ", " & _
                 ParametroTexto(NRO_COMANDO, clase_producto.proveedor_id_producto) & ", " & ParametroTexto(NRO_COMANDO, clase_producto.subrubro_desc_producto) & ", '" & _

@@ -187,7 +187,7 @@ Partial Public Class VENTAS_ABM
                       "','" + grilla.Item(16, i1).Value + _
                       "', '" + ventitms.rubro_desc_producto + _
                       "', '" + ventitms.marca_desc_producto + _
-                      "',  '" + ventitms.marca_desc_producto + _
+                      "',  '" + ventitms.proveedor_desc_producto + _
                       "', '" + vclass_login.VPS_DESC + _
                       "', '" + ventitms.unidad + _
                       "', '" & ventitms.proveedor_id_producto & _

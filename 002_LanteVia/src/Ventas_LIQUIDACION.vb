@@ -169,7 +169,7 @@ Public Class Ventas_LIQUIDACION
 
     Private Sub menuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImprimir.Click
         Dim unSTRING As String
-        unSTRING = "SELECT * FROM view_ventas " & Condiciones()
+        unSTRING = "SELECT * FROM view_ventas WHERE fact_id IN (SELECT fact_id FROM factura WHERE 1=1 " & Condiciones() & ")"
 
         CrystalReport.AbroReporte_INFORME_VENTAS(unSTRING, rep_titulo)
         CrystalReport.Show()

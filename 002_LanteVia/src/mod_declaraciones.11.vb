@@ -660,8 +660,8 @@ Partial Module mod_declaraciones
             comd.ExecuteNonQuery()
 
             ' Sale rows carry the quantity in CantVend and 0 in CantComp; purchase rows do the
-            ' reverse. No state or type filter is applied to invoices. UNION drops rows that are
-            ' equal in all five columns, so two identical lines on the same date count once.
+            ' reverse. Only sales that moved stock are taken, as the sale does: no quote or credit
+            ' note, and no deleted sale (it gave its stock back). UNION ALL keeps every line.
             comd.CommandText = "CREATE OR REPLACE ALGORITHM=UNDEFINED  SQL SECURITY DEFINER " &
                 "VIEW view_stock_mov AS " &
                 "SELECT prod_id, " &
@@ -670,7 +670,7 @@ Partial Module mod_declaraciones
                 "0 as CantComp, " &
                 "fact_fecha as fecha " &
                 "FROM factura_detalle fd " &
-                "INNER JOIN factura f ON (f.fact_id=fd.fact_id)  UNION " &
+                "INNER JOIN factura f ON (f.fact_id=fd.fact_id) WHERE f.fact_tipo NOT IN ('PRESUPUESTO', 'NOTA DE CREDITO') AND f.fact_estado <> 'Eliminado' UNION ALL " &
                 " SELECT prod_id, " &
                 "prod_descrip, " &
                 "0, " &

@@ -635,9 +635,12 @@ Public Class CuentasTests
                  Next
                  f.menuBuscar.PerformClick()
                  f.grilla.CurrentCell = f.grilla.Item(0, 0)
-                 Dim comision = ""
+                 Dim comision = "", impreso = ""
                  Responder(Of Ventas_LIQUIDACION)(Sub(l) l.BeginInvoke(Sub()
                                                                           comision = l.lcom.Text
+                                                                          l.menuImprimir.PerformClick()
+                                                                          impreso = Informe()
+                                                                          CierroInforme()
                                                                           l.menuGuardar.PerformClick()
                                                                           l.Close()
                                                                       End Sub))
@@ -645,6 +648,9 @@ Public Class CuentasTests
                  ResponderMensaje()
                  f.LiquidacionDeComisionesToolStripMenuItem.PerformClick()
                  Assert.Equal("Total Comision $ 150", comision)
+                 For Each v In ventas
+                     Assert.Matches("(?m)^" & v & "\t[^\r\n]*\t" & nombre & "\t", impreso)
+                 Next
                  Assert.Equal("150|2", Valor("SELECT concat(l.monto, '|', count(*)) FROM liquidaciones l INNER JOIN liquidaciones_det d ON d.liq_id = l.liq_id WHERE vendedor = ? GROUP BY l.liq_id", nombre))
                  Assert.Equal("XX,XX", Valor("SELECT group_concat(comision_vendedor) FROM factura WHERE fact_id IN (?, ?)", ventas(0), ventas(1)))
 

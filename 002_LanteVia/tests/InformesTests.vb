@@ -236,14 +236,21 @@ Public Class InformesTests
     <Fact> Public Sub El_informe_de_movimientos_de_stock_suma_lo_vendido_por_producto()
         Ventas()
         Try
+            ' One more line equal to B's on its date counts again; a quote and a deleted sale moved no stock.
+            EnUI(Sub()
+                     Dim yerba = Function(n As Integer) New Object() {"INF-P1", "Yerba Prueba", n, 100, 60, "Marca A"}
+                     Venta("2001-02-06 11:00", "Remito", "EFECTIVO", "", DBNull.Value, yerba(3))
+                     Venta("2001-02-06 12:00", "PRESUPUESTO", "EFECTIVO", "", DBNull.Value, yerba(4))
+                     Valor("UPDATE factura SET fact_estado = 'Eliminado' WHERE fact_id = ?", Venta("2001-02-06 13:00", "Remito", "EFECTIVO", "", DBNull.Value, yerba(1)))
+                 End Sub)
             Dim r = Informe(Of Informe_Stock_MOV)("InformeDeMovimientosDeStockToolStripMenuItem_Click", Desde, Hasta,
                                                   Sub(f) Control(f, "tprod").Text = "Prueba")
             Assert.Equal({"INF-P2", "INF-P1"}, Columna(r.Filas, "Codigo"))
-            Assert.Equal({"2", "5"}, Columna(r.Filas, "Vendido"))
-            Assert.Equal({"Codigo;Producto;Vendido;Comprado", "INF-P2;Azucar Prueba;2;0", "INF-P1;Yerba Prueba;5;0"}, r.Csv)
+            Assert.Equal({"2", "8"}, Columna(r.Filas, "Vendido"))
+            Assert.Equal({"Codigo;Producto;Vendido;Comprado", "INF-P2;Azucar Prueba;2;0", "INF-P1;Yerba Prueba;8;0"}, r.Csv)
             Assert.StartsWith("rep_stock_MOV.rpt", r.Impreso)
             Assert.Contains("Movimientos de Stock del 05/02/2001 al 06/02/2001", r.Impreso)
-            Assert.Equal(4, LineasImpresas(r.Impreso).Count(Function(l) l.StartsWith("INF-P")))
+            Assert.Equal(5, LineasImpresas(r.Impreso).Count(Function(l) l.StartsWith("INF-P")))
         Finally
             EnUI(AddressOf Borro)
         End Try

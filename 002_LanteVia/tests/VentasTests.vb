@@ -395,6 +395,8 @@ Public Class VentasTests
                  Finally
                      Central.ven_est_def = estado
                  End Try
+                 Dim proveedores = "SELECT group_concat(proveedor SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?"
+                 Assert.Equal("Proveedor General|Proveedor General", Valor(proveedores, fact))
                  Valor("UPDATE factura SET fecha_caduca = ? WHERE fact_id = ?", Today.AddDays(5), fact)
                  Dim g = Gestion()
                  Busco(g, fact.ToString())
@@ -447,6 +449,13 @@ Public Class VentasTests
                  g.ActualizarPreciosToolStripMenuItem.PerformClick()
                  Assert.Equal(1650.0, CDbl(Columna("fact_total", fact)))
                  Assert.Equal("1100|550", Valor("SELECT group_concat(prod_preciou ORDER BY prod_preciou DESC SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+
+                 ' The edited sale writes its lines again, each under its product's supplier.
+                 g.MenuEditarVenta.PerformClick()
+                 Dim v = LanteVia.My.MyProject.Forms.VENTAS_ABM
+                 v.bcerrar.PerformClick()
+                 v.Dispose()
+                 Assert.Equal("Proveedor General|Proveedor General", Valor(proveedores, fact))
                  g.Close()
              End Sub)
     End Sub
