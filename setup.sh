@@ -124,6 +124,16 @@ start_mail_sink() {
         -c aiosmtpd.handlers.Mailbox "$MAIL_DIR"
 }
 
+# The program writes its price list to C:\Backups\ (inicioCentral.4.vb), relative to its working folder: under
+# Mono with MONO_IOMAP that is C:/Backups/ there. In the program's folder and the tests' it leads to /Backups,
+# where the backup's mysqldump stand-in writes C:\Backups\.
+link_backups() {
+    local d
+    for d in 002_LanteVia/src/bin/Debug/net48 002_LanteVia/tests/bin/Debug/net48; do
+        mkdir -p /Backups "$d/C:" && ln -sfn /Backups "$d/C:/Backups"
+    done
+}
+
 start_mariadb
 create_database "$DB" 002_LanteVia/db/schema.sql
 write_dsn "$DSN" "$DB"
@@ -135,3 +145,4 @@ sql -e "GRANT ALL ON scc_obsabex.* TO '$DB_USER'@'localhost'"
 write_dsn sccprof "$REMOTE_DB"
 start_web_platform
 start_mail_sink
+link_backups

@@ -436,9 +436,9 @@ Partial Public Class Productos_ABM
             objTrans = CONN.BeginTransaction
             If Not unProducto.Guardo_Atributo(Me.tcod.Text, vEditAtt_ID, Me.catt1.Text, Me.tatt_det1.Text, Me.catt2.Text, Me.tatt_det2.Text, Me.tatt_stock.Text, tvHabilita, objTrans) Then
                 objTrans.Commit()
-                Me.tstoact.Text = SumoColumnaStock(4)
                 MsgBox("Operacion realizada exitosamente", MsgBoxStyle.Information, vsistema_nombre)
                 ACTUALIZO_GRILLA_ATRIBUTOS()
+                Me.tstoact.Text = SumoColumnaStock(4)
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, vsistema_nombre)

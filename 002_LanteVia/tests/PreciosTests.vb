@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
@@ -57,10 +58,17 @@ Public Class PreciosTests
                  Assert.Equal(2, f.grilla.RowCount)
                  Formula(f, "Rentabilidad 1", "Porcentaje", "10")
                  ResponderMensaje()
+                 Central.sys_lispre_auto = 1
                  f.menuGuardar.PerformClick()
+                 Central.sys_lispre_auto = 0
+                 Do While f.BackgroundWorker_LP.IsBusy
+                     Application.DoEvents()
+                 Loop
                  f.menuSalir.PerformClick()
                  Assert.Equal("La operación fue realizada correctamente", Mensajes(0))
              End Sub)
+        Dim lista = New DirectoryInfo("C:/Backups").GetFiles("ListaPrecios_*.csv").OrderBy(Function(a) a.LastWriteTime).Last()
+        Assert.Contains(";10;100;133;", File.ReadAllLines(lista.FullName).Single(Function(l) l.StartsWith("'" & codigo & "A;")))
         Assert.Equal({33.0, 133.0}, {Producto(codigo & "A", "prod_rent1"), Producto(codigo & "A", "prod_pre1")})
         Assert.Equal({0.0, 90.0}, {Producto(codigo & "B", "prod_rent1"), Producto(codigo & "B", "prod_pre1")})
         Assert.Equal("10>10", Historia(codigo & "A"))

@@ -104,12 +104,15 @@ Public Class ProductosTests
                  f.tatt_stock.Text = "2"
                  ResponderMensaje()
                  f.Button2.PerformClick()
+                 f.tobs.Text = "NOTA"
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
                  f.menuSalir.PerformClick()
                  Assert.Equal({"El Campo Descripcion no puede ser vacio", "La operación fue realizada correctamente",
-                               "La operación fue realizada correctamente", "Operacion realizada exitosamente", "Operacion realizada exitosamente"}, Mensajes)
+                               "La operación fue realizada correctamente", "Operacion realizada exitosamente", "Operacion realizada exitosamente", "La operación fue realizada correctamente"}, Mensajes)
              End Sub)
         Assert.Equal({100.0, 130.0, 6.0}, {CDbl(Campo(codigo, "prod_precos")), CDbl(Campo(codigo, "prod_pre1")), CDbl(Campo(codigo, "prod_stock_act"))})
-        Assert.Equal("0>10|10>7|0>4|0>2", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
+        Assert.Equal("0>10|10>7|0>4|0>2|4>6", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
         Assert.Equal("TALLE M|TALLE L", CStr(Valor("SELECT group_concat(concat(att1, ' ', att1_desc) ORDER BY id SEPARATOR '|') FROM productos_att WHERE prod_id = ?", codigo)))
     End Sub
