@@ -14,7 +14,7 @@ Partial Module mod_declaraciones
     ''' This is compared as text with the version stored in the database. Raising it above the
     ''' stored value is what makes the upgrade pass run.
     ''' </summary>
-    Public vsistema_version As String = "4.5.4"
+    Public vsistema_version As String = "4.5.5"
     Public vsistema_ult_act As String = "28/12/2023"
     Public vsistema_nombre As String = "SCC Plataforma"
     Public vsistema_DSN As String = "sccplat_demo"
@@ -114,7 +114,7 @@ Partial Module mod_declaraciones
         Dim devuelve As Integer
 
         ' String.Compare orders the two version strings as text, character by character, not as
-        ' numbers. With "4.5.4" here and "4.5.3" stored, it returns a positive value and the
+        ' numbers. With "4.5.5" here and "4.5.4" stored, it returns a positive value and the
         ' upgrade pass runs.
         devuelve = String.Compare(vsistema_version, LIBRERIAS.Version_Sistema_BD())
         ' Only a result of exactly 1 starts the upgrade. A matching version, or one the database

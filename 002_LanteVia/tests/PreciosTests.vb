@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
@@ -67,8 +66,8 @@ Public Class PreciosTests
                  f.menuSalir.PerformClick()
                  Assert.Equal("La operación fue realizada correctamente", Mensajes(0))
              End Sub)
-        Dim lista = New DirectoryInfo("C:/Backups").GetFiles("ListaPrecios_*.csv").OrderBy(Function(a) a.LastWriteTime).Last()
-        Assert.Contains(";10;100;133;", File.ReadAllLines(lista.FullName).Single(Function(l) l.StartsWith("'" & codigo & "A;")))
+        Dim lista = New IO.DirectoryInfo("C:/Backups").GetFiles("ListaPrecios_*.csv").OrderBy(Function(a) a.LastWriteTime).Last()
+        Assert.Contains(";10;100;133;", IO.File.ReadAllLines(lista.FullName).Single(Function(l) l.StartsWith("'" & codigo & "A;")))
         Assert.Equal({33.0, 133.0}, {Producto(codigo & "A", "prod_rent1"), Producto(codigo & "A", "prod_pre1")})
         Assert.Equal({0.0, 90.0}, {Producto(codigo & "B", "prod_rent1"), Producto(codigo & "B", "prod_pre1")})
         Assert.Equal("10>10", Historia(codigo & "A"))
