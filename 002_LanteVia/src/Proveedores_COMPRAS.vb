@@ -966,12 +966,10 @@ Public Class Proveedores_COMPRAS
                                   0, Convert.ToString(dr.Item("prod_costo")), Convert.ToString(dr.Item("prod_stock_ped")), 0,
                                    Convert.ToString(dr.Item("prod_total_costo")), Convert.ToString(dr.Item("prod_stock_act")), Convert.ToString(dr.Item("prod_costo")), 0)
 
-                ' The supplier name is taken from the last row read, and cprov.Text then selects
-                ' that supplier by its text.
-                unProv = dr.Item("prov_razsoc")
+                ' The order's supplier is selected by its id: the combo lists "razón social (fantasía)".
+                cprov.SelectedValue = dr.Item("prov_id")
             End While
             dr.Close()
-            cprov.Text = unProv
             lcant.Text = "Cantidad en Seleccion: " & grilla.Rows.Count.ToString
             ltotal.Text = "Total $" & SumoColumna(vtotal).ToString()
             ' A nonzero vpedido_id makes Guardar mark this order ENTREGADO and link it to the new

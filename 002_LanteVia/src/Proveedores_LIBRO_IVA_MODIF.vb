@@ -141,7 +141,7 @@ Public Class Proveedores_LIBRO_IVA_MODIF
         cm = New OdbcCommand(sSQLs, class_ConexionODBC.CONN)
         rs = cm.ExecuteReader
         If rs.Read Then
-            tfec.Text = Convert.ToString(rs.Item("compra_fecha"))
+            tfec.Value = rs.Item("compra_fecha")
             tfac.Text = Convert.ToString(rs.Item("compra_fact"))
             ctipo.Text = Convert.ToString(rs.Item("fact_tipo"))
             cprov.Text = Convert.ToString(rs.Item("prov_razsoc"))
@@ -158,7 +158,7 @@ Public Class Proveedores_LIBRO_IVA_MODIF
             ' recomputes ttot, so the stored total can be replaced by the sum of the boxes.
             ttot.Text = Convert.ToString(rs("compra_monto_fact"))
             timpInt.Text = Convert.ToString(rs.Item("imp_int"))
-            tfec_per.Text = Convert.ToString(rs.Item("fecha_periodo"))
+            tfec_per.Value = rs.Item("fecha_periodo")
         End If
         ' Closes the reader so the shared connection can run the later commands.
         rs.Close()

@@ -494,11 +494,13 @@ Public Class CuentasTests
 
     <Fact>
     Public Sub La_compra_carga_un_pedido_y_otro_producto_suma_el_stock_y_deja_la_deuda()
-        Dim nombre = Unico("Proveedor Compra")
+        ' After the seeded "Proveedor General", so not the first of the supplier list, and with a fantasy name.
+        Dim nombre = Unico("Proveedor Z Compra")
         Dim factura = "0002-" & Now.ToString("HHmmssff")
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim prov = Proveedor(nombre)
+                 Valor("UPDATE proveedores SET fantasia = 'Fantasia' WHERE prov_id = ?", prov)
                  Dim p1 = Producto(prov, 5, 2, 10)
                  Dim p2 = Producto(prov, 20, 0, 4)
                  Dim p3 = Producto(prov, 7, 1, 0)
@@ -511,7 +513,7 @@ Public Class CuentasTests
                  Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS
                  f.tbus.Text = ped.ToString
                  f.menuBuscar.PerformClick()
-                 Assert.Equal(nombre, f.cprov.Text)
+                 Assert.Equal(nombre & " (Fantasia)", f.cprov.Text)
                  Responder(Of Productos_BUS_OBJ)(Sub(b)
                                                      b.tbus.Text = p3
                                                      Disparo(b.grilla, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -533,9 +535,9 @@ Public Class CuentasTests
                  f.menuGuardar.PerformClick()
                  Assert.Equal("La operación fue realizada correctamente, el stock fue actualizado", Mensajes.Last())
                  Assert.Equal(p1 & " 7," & p2 & " 4," & p3 & " 3", Valor("SELECT group_concat(prod_id, ' ', prod_stock_act ORDER BY prod_id) FROM productos WHERE prod_id IN (?, ?, ?)", p1, p2, p3))
-                 Assert.Equal("ENTREGADO", Valor("SELECT ped_estado FROM pedidos WHERE ped_id = ?", ped))
+                 Assert.Equal("ENTREGADO|" & prov, Valor("SELECT concat(ped_estado, '|', c.prov_id) FROM pedidos p INNER JOIN compras c ON c.compra_id = p.compra_id WHERE ped_id = ?", ped))
                  Assert.Equal("DEUDA 134,PAGO ANTICIPO 27", Valor("SELECT group_concat(operacion, ' ', monto ORDER BY id) FROM cuenta_corriente_prov WHERE prov_id = ?", prov))
-                 Assert.Equal(107.0, CDbl(Valor("SELECT compra_monto_fact - f_pagos_proveedor(prov_id, compra_id) FROM compras WHERE compra_fact = ?", factura)))
+                 Assert.Equal(107.0, CDbl(Valor("SELECT compra_monto_fact - f_pagos_proveedor(prov_id, compra_id) FROM compras WHERE compra_fact = ? AND prov_id = ?", factura, prov)))
                  f.Close()
              End Sub)
     End Sub
@@ -575,13 +577,15 @@ Public Class CuentasTests
                  Dim prov = Proveedor(nombre)
                  Dim p = Producto(prov, 10, 0, 0)
                  Dim c1 = CompraConIva(prov, "A", 100, p, 10)
-                 CompraConIva(prov, "A", 300, p, 30)
+                 Dim c2 = CompraConIva(prov, "A", 300, p, 30)
                  Abrir("LibroIVAComprasToolStripMenuItem_Click")
                  Dim f = LanteVia.My.MyProject.Forms.Proveedores_LIBRO_IVA_COMPRAS
                  f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
                  f.ctipo.Text = "A y B y C"
                  f.menuNuevo.PerformClick()
-                 Assert.Equal({"100|21|121", "300|63|363", "400|84|484"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Neto21").Value & "|" & r.Cells("IVA21").Value & "|" & r.Cells("Total").Value).ToArray())
+                 Dim filas = f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Neto21").Value & "|" & r.Cells("IVA21").Value & "|" & r.Cells("Total").Value).ToArray()
+                 ' Both purchases share a date, all the book orders by: their order is not defined.
+                 Assert.Equal({"100|21|121", "300|63|363", "400|84|484"}, filas.Take(2).OrderBy(Function(x) x).Concat(filas.Skip(2)))
                  f.ToolStripButton2.PerformClick()
                  Assert.StartsWith("rep_libro_iva_compras", Informe())
                  Assert.Contains(nombre, Informe())
@@ -596,6 +600,22 @@ Public Class CuentasTests
                  Assert.Equal(2, f.grilla.RowCount)
                  Assert.Equal(30.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = ?", p)))
                  Assert.Equal("Eliminacion Compra Nro: " & c1 & "|-10", Valor("SELECT concat(forma_act, '|', stock_nue - stock_ant) FROM productos_hist WHERE prod_id = ?", p))
+
+                 Valor("UPDATE compras SET fecha_periodo = ? WHERE compra_id = ?", Today.AddMonths(-1), c2)
+                 Dim cargada = ""
+                 ElijoFila(f.grilla, 0, c2)
+                 EnDialogo(Of Proveedores_LIBRO_IVA_MODIF)(Sub(m)
+                                                               cargada = m.tfec.Value.ToString("yyyy-MM-dd") & "|" & m.tfec_per.Value.ToString("yyyy-MM-dd") & "|" & m.tneto21.Text & "|" & m.ttot.Text
+                                                               m.tfec.Value = Today.AddDays(-1)
+                                                               m.tneto21.Text = "310"
+                                                               m.botonGUARDAR.PerformClick()
+                                                               m.Close()
+                                                           End Sub)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.ModificarCompraToolStripMenuItem.PerformClick()
+                 Assert.Equal(Today.ToString("yyyy-MM-dd") & "|" & Today.AddMonths(-1).ToString("yyyy-MM-dd") & "|300|363", cargada)
+                 Assert.Equal(Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:00|" & Today.AddMonths(-1).ToString("yyyy-MM-dd") & "|310|373", Valor("SELECT concat(compra_fecha, '|', fecha_periodo, '|', neto21, '|', compra_monto_fact) FROM compras WHERE compra_id = ?", c2))
                  f.Close()
              End Sub)
     End Sub
