@@ -916,13 +916,12 @@ Public Class Proveedores_COMPRAS
     End Sub
 
     Private Sub EjecutoBusqueda(ByVal unPed_ID As Integer)
-        Dim Consulta, unProv As String
+        Dim Consulta As String
         Dim Cmd As OdbcCommand
         Dim dr As OdbcDataReader
         Dim CheckColumn As New DataGridViewCheckBoxColumn()
         Try
             Me.Cursor = Cursors.WaitCursor
-            unProv = ""
 
             ' Only order lines with prod_stock_ped above 0 are loaded, and the ordered quantity
             ' becomes the grid quantity.

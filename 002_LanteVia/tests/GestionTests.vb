@@ -240,8 +240,9 @@ Public Class GestionTests
                      f.ImprimirPedidoXToolStripMenuItem.PerformClick()
                      reimpreso = ReportDocument.LastPrinted
                      f.VerGestionDeVentaToolStripMenuItem.PerformClick()
-                     gestion = LanteVia.My.MyProject.Forms.Ventas_GESTION.grilla.RowCount & " " & LanteVia.My.MyProject.Forms.Ventas_GESTION.ltot.Text
-                     LanteVia.My.MyProject.Forms.Ventas_GESTION.Close()
+                     Dim g = LanteVia.My.MyProject.Forms.Ventas_GESTION
+                     gestion = g.grilla.RowCount & " " & g.ltot.Text
+                     g.Close()
                  Finally
                      Clic(f, "menuSalir")
                  End Try
