@@ -20,6 +20,7 @@ Public Class ALQUILER_V2
     ''' it.
     ''' </summary>
     Dim vALQUILER_ID As Double = 0
+    Dim vALQUILER_CLIENTE As String = ""
     Dim vtitulo As String = "ALQUILER DE MERCADERIA"
     Dim vlog As String = "Alquiler de Mercaderia"
 
@@ -247,7 +248,7 @@ Public Class ALQUILER_V2
 
         ' Default file extension
         saveFile1.DefaultExt = unTipo
-        saveFile1.FileName = unCliente.nombre_cliente & "_" & vALQUILER_ID
+        saveFile1.FileName = vALQUILER_CLIENTE & "_" & vALQUILER_ID
 
         ' Available file extensions
         saveFile1.Filter = "Archivos de (*." & unTipo & ")|*." & unTipo & ""
@@ -407,7 +408,7 @@ Public Class ALQUILER_V2
     ''' </summary>
     Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click
         Me.Close()
-        Me.Dispose()
+        If Not Me.IsDisposed AndAlso Not Me.Visible Then Me.Dispose()
 
     End Sub
 
@@ -705,6 +706,7 @@ Public Class ALQUILER_V2
 
                 ' obtengo datos del producto
                 codx = grilla.Item(vCodigo, f).Value
+                unProducto.BUSCO_PRODUCTO_TRANSACTION(codx, vclass_login.VPS_ID, trans)
                 ' vIvaITEM comes from the hidden IVAPROD column. The price without IVA is the sale
                 ' price minus the IVA share that CalculoIVA_Producto returns, and prod_iva_xcant
                 ' is that share times the quantity. If the share of 121 were 21, quantity 2 gives
@@ -806,6 +808,7 @@ Public Class ALQUILER_V2
 
 
             trans.Commit()
+            vALQUILER_CLIENTE = unCliente.nombre_cliente
 
             ' Reached only after Commit.
             MsgBox("La operación fue realizada correctamente", vbInformation + vbOKOnly, vsistema_nombre)
@@ -955,10 +958,10 @@ Public Class ALQUILER_V2
 
             ' A nonzero result sends the typed code through the search dialog, which also returns
             ' Retorno_ATT_ID. Zero loads the product straight from the code.
-            If LIBRERIAS.ProductoID_TieneAtributo(tcod.Text, vclass_login.VPS_ID) <> 0 Then
+            If LIBRERIAS.ProductoID_TieneAtributo(unCodigo, vclass_login.VPS_ID) <> 0 Then
                 BusqProd.vLlamado_por = "Entregas"
                 BusqProd.vlimite = " limit 50 "
-                BusqProd.tbus.Text = tcod.Text
+                BusqProd.tbus.Text = unCodigo
                 BusqProd.ShowDialog()
 
                 unProducto = New Productos_CLASS((BusqProd.RetornoProducto), vclass_login.VPS_ID, BusqProd.Retorno_ATT_ID)
@@ -1081,6 +1084,12 @@ Public Class ALQUILER_V2
             Exit Sub
         End If
 
+        If Not IsNumeric(tcant.Text) Then
+            MsgBox("Error, verifique la cantidad ingresada", vbCritical, vsistema_nombre)
+            tcant.Focus()
+            Exit Sub
+        End If
+
         '-------------------
         grilla.Rows.Add(1)
         grilla.Item(vCodigo, grilla.RowCount - 1).Value = unProducto.codigo_producto
@@ -1118,6 +1127,7 @@ Public Class ALQUILER_V2
     Private Sub EliminarDeGrillaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EliminarDeGrillaToolStripMenuItem.Click
         If grilla.RowCount > 0 Then
             grilla.Rows.Remove(grilla.CurrentRow)
+            tsubtotal.Text = SumoColumna_TOTALES_VENTA()
         End If
     End Sub
 
