@@ -44,6 +44,7 @@ Public Class ATRIBUTOS_DE_PRODUCTOS
         ocom = New System.Data.Odbc.OdbcCommand(consulta_compra, class_ConexionODBC.CONN)
         Dim lector As System.Data.Odbc.OdbcDataReader
         lector = ocom.ExecuteReader()
+        Try
 
         grilla.Rows.Clear()
         Do While lector.Read()
@@ -52,7 +53,9 @@ Public Class ATRIBUTOS_DE_PRODUCTOS
             grilla.Rows.Add(lector.GetString(0), lector.GetString(1), lector.GetString(2), lector.GetString(3))
         Loop
         litems.Text = "Cantidad de Items en Seleccion: " & grilla.RowCount
+        Finally
         lector.Close()
+        End Try
     End Sub
 
     Private Sub menuSalir_Click(sender As System.Object, e As System.EventArgs) Handles menuSalir.Click
