@@ -26,9 +26,9 @@ Public Class BUSCAR_ENTREGA_INICIAL
     End Sub
     Private Sub EjecutoConsulta()
         Try
-            ' DISTINCT over detail rows shows an order once per different combination of the five
-            ' selected values.
-            Dim consulta As String = "SELECT distinct p.ped_id as PedidoNro, pd.fecha as Fecha, operador as Operador, estado as Estado,host as Host FROM pedidos_web_det pd INNER JOIN pedidos_web p ON p.ped_id = pd.ped_id  " + Condiciones() + " order by fecha desc"
+            ' Detail rows are grouped per order, so each order is shown once with its latest
+            ' detail date.
+            Dim consulta As String = "SELECT p.ped_id as PedidoNro, max(pd.fecha) as Fecha, operador as Operador, estado as Estado,host as Host FROM pedidos_web_det pd INNER JOIN pedidos_web p ON p.ped_id = pd.ped_id  " + Condiciones() + " group by p.ped_id, operador, estado, host order by max(pd.fecha) desc"
             Dim dAdapter As New Odbc.OdbcDataAdapter(consulta, class_ConexionODBC.CONN_STRING)
             Dim dTable As New DataTable
             dAdapter.Fill(dTable)
