@@ -53,7 +53,7 @@ Public Class BUSCAR_REMITO
                 cmmd.ExecuteNonQuery()
             End Using
 
-            ' Acumulado adds each row's Deuda to the running total as the rows are produced, e.g.
+            ' Acumulado adds each row's Deuda to the running total in the displayed order, e.g.
             ' debts 100.5 and 50 give 100.5 then 150.5.
             Dim vSql As String = " SELECT f.fact_id as Factura, fact_fecha as Fecha,fact_fpago as TipoFactura ,fact_items as Items, fact_total as Importe , f_pagos_cliente(clie_id,f.fact_id) as Pago, (fact_total - f_pagos_cliente(clie_id,f.fact_id)) as Deuda, round(@acumulador:=@acumulador +  (fact_total - f_pagos_cliente(clie_id,f.fact_id)),2) as Acumulado" & _
             " FROM factura f INNER JOIN factura_cliente fc ON f.fact_id = fc.fact_id " & Condiciones() & " order by fecha desc"
@@ -64,6 +64,11 @@ Public Class BUSCAR_REMITO
                 da.SelectCommand.Parameters.Add(New OdbcParameter("@clie_id", CStr(vClieID)))
                 Dim dt As New DataTable
                 da.Fill(dt)
+                Dim vAcum As Double = 0
+                For Each r As DataRow In dt.Rows
+                    vAcum += CDbl(r("Deuda"))
+                    r("Acumulado") = Math.Round(vAcum, 2)
+                Next
                 grilla.DataSource = dt
             End Using
 
@@ -145,7 +150,7 @@ Public Class BUSCAR_REMITO
     End Sub
 
     Private Sub AgregarRemitoACompactacionToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AgregarRemitoACompactacionToolStripMenuItem.Click
-        vRemito = grilla.Item(0, grilla.CurrentRow.Index).Value
+        If grilla.CurrentRow IsNot Nothing Then vRemito = grilla.Item(0, grilla.CurrentRow.Index).Value
         Me.Close()
     End Sub
 
