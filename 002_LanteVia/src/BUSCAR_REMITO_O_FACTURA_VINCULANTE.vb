@@ -189,7 +189,9 @@ Public Class BUSCAR_REMITO_O_FACTURA_VINCULANTE
 
     Private Sub AgregarRemitoACompactacionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AgregarRemitoACompactacionToolStripMenuItem.Click
 
-        vRemito = CStr(grilla.Item(0, grilla.CurrentRow.Index).Value)
+        If grilla.CurrentRow IsNot Nothing Then
+            vRemito = CStr(grilla.Item(0, grilla.CurrentRow.Index).Value)
+        End If
         Close()
 
     End Sub
@@ -228,7 +230,7 @@ Public Class BUSCAR_REMITO_O_FACTURA_VINCULANTE
         If grilla.Rows.Count = 0 Then
             vFechaRemito = ""
         Else
-            vFechaRemito = CStr(grilla.Item(1, grilla.CurrentRow.Index).Value)
+            vFechaRemito = CStr(grilla.Item(2, grilla.CurrentRow.Index).Value)
         End If
 
         RetornoFechaRemito = vFechaRemito
@@ -241,7 +243,7 @@ Public Class BUSCAR_REMITO_O_FACTURA_VINCULANTE
         If grilla.Rows.Count = 0 Then
             vTipo = ""
         Else
-            vTipo = CStr(grilla.Item(2, grilla.CurrentRow.Index).Value)
+            vTipo = CStr(grilla.Item(3, grilla.CurrentRow.Index).Value)
         End If
 
         RetornoTipo = vTipo
@@ -254,7 +256,7 @@ Public Class BUSCAR_REMITO_O_FACTURA_VINCULANTE
         If grilla.Rows.Count = 0 Then
             vImporte = 0
         Else
-            vImporte = CDbl(grilla.Item(6, grilla.CurrentRow.Index).Value)
+            vImporte = CDbl(grilla.Item(7, grilla.CurrentRow.Index).Value)
         End If
 
         RetornoDeuda = vImporte
