@@ -125,7 +125,7 @@ Public Class BUSCAR_REMITO_PROV
 
     Private Sub AgregarRemitoACompactacionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AgregarRemitoACompactacionToolStripMenuItem.Click
         ' Column 0 is CompraID. Closing by Esc or Salir leaves vRemito at "0".
-        vRemito = grilla(0, grilla.CurrentRow.Index).Value
+        If grilla.CurrentRow IsNot Nothing Then vRemito = grilla(0, grilla.CurrentRow.Index).Value
         Me.Close()
     End Sub
 
@@ -156,6 +156,7 @@ Public Class BUSCAR_REMITO_PROV
 
 
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         vRemito = grilla(0, grilla.CurrentRow.Index).Value
         Me.Close()
     End Sub
