@@ -92,7 +92,7 @@ Public Class BUSQUEDA_MASIVA
                         " LEFT JOIN marcas t ON p.marca_id= t.id" & _
                         " INNER JOIN cotizaciones c  ON c.mon_id = p.mon_id  " & _
                         " " & Condiciones(parametros) & _
-                        " ORDER BY prod_descrip "
+                        " ORDER BY prod_descrip " & condicion
 
             dataAdapter = New Odbc.OdbcDataAdapter(consulta, class_ConexionODBC.CONN_STRING)
             ' ODBC placeholders are positional, so values must be added in the same order
@@ -116,6 +116,7 @@ Public Class BUSQUEDA_MASIVA
             vPuedoLeer = True
 
         Catch ex As Exception
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -285,6 +286,10 @@ Public Class BUSQUEDA_MASIVA
             Exit Sub
         End If
 
+        If vclass_login.PermisosUsuario = 2 And inicioCentral.seg_prodopen_enc = False Then 'es encargado sin permiso
+            Exit Sub
+        End If
+
 
         If grilla.Rows.Count = 0 Then
             Exit Sub
@@ -360,11 +365,11 @@ Public Class BUSQUEDA_MASIVA
             _filter = "1 = 1 " & Filtro_Desc()
 
             If cmarca.Text <> "Todos" Then
-                _filter = _filter & " and ([Marca] like '" & Me.cmarca.Text & "%' ) "
+                _filter = _filter & " and ([Marca] like '" & Me.cmarca.Text.Replace("'", "''") & "%' ) "
             End If
 
             If cprov.Text <> "Todos" Then
-                _filter = _filter & " and ([Proveedor] like '" & Me.cprov.Text & "%' ) "
+                _filter = _filter & " and ([Proveedor] like '" & Me.cprov.Text.Replace("'", "''") & "%' ) "
             End If
 
             bindingSource1.Filter = _filter
@@ -464,6 +469,11 @@ Public Class BUSQUEDA_MASIVA
 
     Private Sub CargarImagen()
         On Error Resume Next
+
+        ' The previous picture is released before the next one is loaded.
+        Dim imagenAnterior As Image = pImagenTipo.Image
+        pImagenTipo.Image = Nothing
+        If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
 
         ' Uses the shared connection, so it must already be open.
         Dim clsComando As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id=? AND vps_id = " & vclass_login.VPS_ID & " ", class_ConexionODBC.CONN)
