@@ -19,6 +19,7 @@ Public Class CHEQUES_ABM
         temitido.Text = ""
         tcuit.Text = ""
         ctipo.Text = ""
+        unChequeID = 0
 
         temitido.Enabled = False
         ' A new cheque starts in the "Inicial" status with the recipient field disabled, the same
@@ -76,6 +77,7 @@ Public Class CHEQUES_ABM
             temitido.Text = Convert.ToString(sqlrd("emitido_a"))
 
             vEdicion = True
+            RecuperoCheque = True
         End If
         sqlrd.Close()
     End Function
@@ -110,7 +112,7 @@ Public Class CHEQUES_ABM
             tnum.Focus()
             Exit Sub
         End If
-        If CDbl(timp.Text) <= 0 Then
+        If Not IsNumeric(timp.Text) OrElse CDbl(timp.Text) <= 0 Then
             MsgBox("Ingrese un importe válido para el cheque", vbCritical, vsistema_nombre)
             timp.Focus()
             Exit Sub
@@ -344,7 +346,7 @@ Public Class CHEQUES_ABM
             End If
 
             ' A rounded quotient equal to the exact one means the sum divides evenly by 11.
-            If Math.Round((mk_cntr / 11), 0) = (mk_cntr / 11) Then
+            If mk_p_nro.Length = 11 AndAlso Math.Round((mk_cntr / 11), 0) = (mk_cntr / 11) Then
                 mk_valor = True
             Else
                 mk_valor = False
