@@ -116,7 +116,9 @@ Partial Public Class Clientes_ABM
     Private Sub menuSalir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuSalir.Click
         Me.Close()
 
-        Me.Dispose()
+        If Not Me.Visible Then
+            Me.Dispose()
+        End If
 
     End Sub
     'fin clase
