@@ -388,7 +388,7 @@ Public Class BUSQUEDA_MASIVA
         Dim _filter As String
         _filter = ""
 
-        palabras = Me.tbus.Text()
+        palabras = Me.tbus.Text().Replace("'", "''")
 
         palabrados = Split(palabras, " ")
 

@@ -306,9 +306,9 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
                 ' When cod_busq_sec is 1, codes match anywhere in the text; otherwise Codigo and
                 ' CodAlt must match exactly. Proveedor always matches anywhere, and any row that
                 ' passes the description test is kept as well.
-                vfiltro = " (([Codigo] like '%" & tbus.Text.Trim & "%' ) OR ([CodAlt] like '%" & tbus.Text.Trim & "%' ) OR ([Proveedor] like '%" & tbus.Text.Trim & "%' )) OR ( " & Filtro_Desc() & " )"
+                vfiltro = " (([Codigo] like '%" & tbus.Text.Trim.Replace("'", "''") & "%' ) OR ([CodAlt] like '%" & tbus.Text.Trim.Replace("'", "''") & "%' ) OR ([Proveedor] like '%" & tbus.Text.Trim.Replace("'", "''") & "%' )) OR ( " & Filtro_Desc() & " )"
             Else
-                vfiltro = " (([Codigo] = '" & tbus.Text.Trim & "' ) OR ([CodAlt] = '" & tbus.Text.Trim & "' ) OR ([Proveedor] like '%" & tbus.Text.Trim & "%' )) OR ( " & Filtro_Desc() & " )"
+                vfiltro = " (([Codigo] = '" & tbus.Text.Trim.Replace("'", "''") & "' ) OR ([CodAlt] = '" & tbus.Text.Trim.Replace("'", "''") & "' ) OR ([Proveedor] like '%" & tbus.Text.Trim.Replace("'", "''") & "%' )) OR ( " & Filtro_Desc() & " )"
             End If
 
             'APLICO EL FILTRO
@@ -333,7 +333,7 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
 
         ' Each space-separated word must appear in the description. "tornillo 8" gives LIKE
         ' '%tornillo%' AND LIKE '%8%'. Empty text gives one empty word, LIKE '%%'.
-        arDescrip = Split(tbus.Text, " ")
+        arDescrip = Split(tbus.Text.Replace("'", "''"), " ")
 
         For Each vdescrip In arDescrip
             If vfiltro = "" Then
@@ -383,6 +383,7 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
     Private Sub SeleccionarProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeleccionarProductoToolStripMenuItem.Click
         ' Any value other than these three does nothing. Each target receives the code and
         ' prod_id_att.
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Select Case vLlamado_por
             Case "Compras"
                 Proveedores_COMPRAS.Agrego_Un_Producto_A_Grilla_EXTERNO(grilla.Item(0, grilla.CurrentRow.Index).Value, grilla.Item(9, grilla.CurrentRow.Index).Value)
