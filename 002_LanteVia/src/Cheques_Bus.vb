@@ -66,7 +66,7 @@ Public Class Cheques_Bus
             grilla(4, grilla.RowCount - 1).Value = SumoColumna(4)
 
             TamanioColumnas()
-            lcant.Text = "Cantidad en Seleccion: " & grilla.Rows.Count.ToString
+            lcant.Text = "Cantidad en Seleccion: " & (grilla.Rows.Count - 1).ToString
 
         Catch ex As Exception
 
@@ -244,8 +244,8 @@ Public Class Cheques_Bus
             ' A row matches if the whole text appears in Banco, ChequeNro or Destino, or if every
             ' word matches Banco or EmitidoA. For example, "nacion perez" matches Banco "nacion"
             ' with EmitidoA "perez".
-            filtro = " (([Banco] like '%" + tbus.Text.Trim + "%' ) OR ([ChequeNro] like '%" + tbus.Text.Trim + _
-                                                    "%' ) OR ([Destino] like '%" + tbus.Text.Trim + "%' )) OR ( " & Filtro_Desc() & " )"
+            filtro = " (([Banco] like '%" + EscapoLike(tbus.Text.Trim) + "%' ) OR ([ChequeNro] like '%" + EscapoLike(tbus.Text.Trim) + _
+                                                    "%' ) OR ([Destino] like '%" + EscapoLike(tbus.Text.Trim) + "%' )) OR ( " & Filtro_Desc() & " )"
             bindingSource1.Filter = filtro
             lcant.Text = "Cantidad en Seleccion: " & grilla.Rows.Count.ToString
         Catch ex As Exception
@@ -257,7 +257,7 @@ Public Class Cheques_Bus
         Dim aPal() As String
         Dim unfiltro As String = ""
         ' Empty text splits into one empty word, giving a '%%' term.
-        aPal = Split(tbus.Text, " ")
+        aPal = Split(EscapoLike(tbus.Text), " ")
         For Each pal As String In aPal
             If unfiltro = "" Then
                 unfiltro = "  ([Banco] LIKE '%" & pal & "%' OR [EmitidoA] LIKE '%" & pal & "%' ) "
@@ -268,6 +268,21 @@ Public Class Cheques_Bus
         Filtro_Desc = unfiltro
     End Function
 
+    Private Function EscapoLike(ByVal texto As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each ch As Char In texto
+            Select Case ch
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(ch).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
+
     Private Sub AbrirProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirProductoToolStripMenuItem.Click
         If grilla.RowCount = 0 Then
             Exit Sub
@@ -276,18 +291,20 @@ Public Class Cheques_Bus
     End Sub
 
     Private Sub AbroCHEQUE()
+        Dim unCHEQ As CHEQUES_ABM = Nothing
         Try
 
             ' A non-numeric id, such as on the TOTAL row, opens nothing.
             If IsNumeric(grilla(0, grilla.CurrentRow.Index).Value) = False Then
                 Exit Sub
             End If
-            Dim unCHEQ As New CHEQUES_ABM
+            unCHEQ = New CHEQUES_ABM
             unCHEQ.Show()
             unCHEQ.RecuperoCheque(grilla(0, grilla.CurrentRow.Index).Value)
             unCHEQ.Focus()
         Catch ex As Exception
-
+            If unCHEQ IsNot Nothing Then unCHEQ.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
