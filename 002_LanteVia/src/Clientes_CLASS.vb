@@ -38,6 +38,7 @@ Public Class Clientes_CLASS
         comando = New OdbcCommand(sSQL, CONN)
         comando.Parameters.Add(New OdbcParameter("clie_id", If(unCodigo, "")))
         registro = comando.ExecuteReader()
+        Try
         ' With no matching row every field keeps its default (Nothing, False, 0), yet the balance
         ' below is still computed for the id.
         If registro.Read Then
@@ -66,8 +67,11 @@ Public Class Clientes_CLASS
             clie_transport = Convert.ToString(registro("transp_des"))
             clie_hab_cta = IIf(Convert.ToString(registro("clie_hab_cta")) = "SI", True, False)
         End If
-        ' The reader is closed before the balance queries below reuse the same connection.
-        registro.Close()
+        Finally
+            ' The reader is closed before the balance queries below reuse the same connection.
+            registro.Close()
+            comando.Dispose()
+        End Try
         ' Payments minus debt, so a positive value is credit in the customer's favour, e.g. 500
         ' paid against 800 owed gives -300.
         clie_saldo = Cliente_Pago(unCodigo) - Cliente_Deuda(unCodigo)
