@@ -92,7 +92,7 @@ Module Clientes_Cta_Cte_MODULO
         Dim comando As OdbcCommand
         Dim resp As Double
         Dim registro As OdbcDataReader
-        Dim sSQL As String = "SELECT f.fact_id  FROM factura f INNER JOIN cuenta_corriente cc ON f.fact_id=cc.fact_id INNER JOIN factura_cliente fc ON f.fact_id=fc.fact_id WHERE fc.clie_id = '" & unClie_id & "'  and (f.fact_total - f_pagos_cliente(fc.clie_id,f.fact_id)) >0 order by f.fact_id asc limit 1"
+        Dim sSQL As String = "SELECT f.fact_id  FROM factura f INNER JOIN cuenta_corriente cc ON f.fact_id=cc.fact_id INNER JOIN factura_cliente fc ON f.fact_id=fc.fact_id WHERE fc.clie_id = '" & unClie_id & "'  and (f.fact_total - f_pagos_cliente(fc.clie_id,f.fact_id)) >0 and operacion ='DEUDA' order by f.fact_id asc limit 1"
         comando = New OdbcCommand(sSQL, CONN)
         registro = comando.ExecuteReader()
         If registro.Read Then
