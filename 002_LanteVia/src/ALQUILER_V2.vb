@@ -333,7 +333,7 @@ Public Class ALQUILER_V2
 
         For j = 0 To rows - 1
             For i = 0 To cols - 1
-                sql = sql & grilla.Item(i, j).Value & ";"
+                sql = sql & CampoCsv(grilla.Item(i, j).Value) & ";"
 
             Next
             sql = Mid(sql, 1, (sql.ToString.Length) - 1)

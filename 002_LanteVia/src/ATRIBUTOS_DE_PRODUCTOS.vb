@@ -162,7 +162,7 @@ Public Class ATRIBUTOS_DE_PRODUCTOS
         header = Nothing
         For fila = 0 To nf - 1
             For col = 0 To nc - 1
-                header = header & grilla.Item(col, fila).Value & ";"
+                header = header & CampoCsv(grilla.Item(col, fila).Value) & ";"
             Next
             header = Mid(header, 1, header.ToString.Length - 1)
             writer.WriteLine(header)

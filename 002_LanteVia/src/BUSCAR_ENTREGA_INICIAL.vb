@@ -75,7 +75,7 @@ Public Class BUSCAR_ENTREGA_INICIAL
         For rowN = 0 To (rowCount - 1)
             'for each columns
             For n = 0 To (columnN - 1)
-                sb = sb & grilla.Item(n, rowN).Value & ";"
+                sb = sb & CampoCsv(grilla.Item(n, rowN).Value) & ";"
 
             Next n
 

@@ -126,7 +126,7 @@ Public Class BUSCAR_REMITO
 
         For row = 0 To intFilas - 1
             For Col = 0 To intColumnas - 1
-                line = line & grilla.Item(Col, row).Value & ";"
+                line = line & CampoCsv(grilla.Item(Col, row).Value) & ";"
             Next
 
             line = Mid(line, 1, line.ToString.Length - 1)

@@ -158,7 +158,7 @@ Public Class BUSCAR_REMITO_O_FACTURA_VINCULANTE
 
             For j = 0 To Columnas - 1
 
-                archivoRecibo = archivoRecibo & grilla.Item(j, i).Value & ";"
+                archivoRecibo = archivoRecibo & CampoCsv(grilla.Item(j, i).Value) & ";"
 
             Next j
 

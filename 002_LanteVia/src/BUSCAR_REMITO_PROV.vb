@@ -99,7 +99,7 @@ Public Class BUSCAR_REMITO_PROV
 
         For w As Object = 0 To iRows - 1
             For i As Object = 0 To iCols - 1
-                sLineaParaEscribir = sLineaParaEscribir & grilla.Item(i, w).Value & ";"
+                sLineaParaEscribir = sLineaParaEscribir & CampoCsv(grilla.Item(i, w).Value) & ";"
             Next
             sLineaParaEscribir = Mid(sLineaParaEscribir, 1, sLineaParaEscribir.ToString.Length - 1)
             osw.WriteLine(sLineaParaEscribir)

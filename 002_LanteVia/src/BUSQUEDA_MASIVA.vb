@@ -218,7 +218,7 @@ Public Class BUSQUEDA_MASIVA
         For i = 0 To r - 1
             'recorro columnas
             For j = 0 To c - 1
-                linea = linea & grilla(j, i).Value & ";"
+                linea = linea & CampoCsv(grilla(j, i).Value) & ";"
             Next
             'grabo linea
             linea = Mid(linea, 1, linea.ToString.Length - 1)

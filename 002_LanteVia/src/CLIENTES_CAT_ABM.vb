@@ -193,7 +193,7 @@ Public Class CLIENTES_CAT_ABM
         valor = Nothing
         For iRow = 0 To rowsTotal - 1
             For iCol = 0 To colsTotal - 1
-                valor = valor & grilla.Item(iCol, iRow).Value & ";"
+                valor = valor & CampoCsv(grilla.Item(iCol, iRow).Value) & ";"
             Next
             valor = Mid(valor, 1, valor.ToString.Length - 1)
             streamWriter1.WriteLine(valor)

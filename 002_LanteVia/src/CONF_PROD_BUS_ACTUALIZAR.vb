@@ -209,7 +209,7 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
 
         For filadata = 0 To filas - 1
             For n = 0 To columnas - 1
-                stringdata = stringdata & grilla.Item(n, filadata).Value & ";"
+                stringdata = stringdata & CampoCsv(grilla.Item(n, filadata).Value) & ";"
             Next n
 
             stringdata = Mid(stringdata, 1, stringdata.ToString().Length - 1)

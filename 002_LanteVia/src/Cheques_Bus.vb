@@ -163,7 +163,7 @@ Public Class Cheques_Bus
         renglon = Nothing
         For r = 0 To filas - 1
             For c = 0 To col - 1
-                renglon = renglon & grilla.Item(c, r).Value & ";"
+                renglon = renglon & CampoCsv(grilla.Item(c, r).Value) & ";"
             Next
             renglon = Mid(renglon, 1, renglon.ToString.Length - 1)
             sw.WriteLine(renglon)

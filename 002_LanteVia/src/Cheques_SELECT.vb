@@ -125,7 +125,7 @@ Public Class Cheques_SELECT
         strline = Nothing
         For x = 0 To total_rows - 1
             For y = 0 To total_cols - 1
-                strline = strline & grilla.Item(y, x).Value & ";"
+                strline = strline & CampoCsv(grilla.Item(y, x).Value) & ";"
             Next
             strline = Mid(strline, 1, CInt(strline.ToString.Length) - 1)
             escritor.WriteLine(strline)

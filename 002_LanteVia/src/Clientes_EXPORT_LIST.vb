@@ -198,7 +198,7 @@ Public Class Clientes_EXPORT_LIST
         labelColumnas = Nothing
         For i = 0 To filas - 1
             For j = 0 To columnas - 1
-                fichero = fichero & grilla.Item(j, i).Value & ";"
+                fichero = fichero & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             fichero = Mid(fichero, 1, fichero.ToString.Length - 1)
             sw.WriteLine(fichero)

@@ -133,7 +133,7 @@ Public Class Clientes_INFORME_CUENTA
         linea = Nothing
         For i = 0 To gFila - 1
             For j = 0 To gCol - 1
-                linea = linea & grilla.Item(j, i).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             sw.WriteLine(linea)

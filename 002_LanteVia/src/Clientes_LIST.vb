@@ -276,7 +276,7 @@ Public Class Clientes_LIST
 
         For Fila = 0 To FilaMax
             For Columna = 0 To ColumnaMax
-                lDataRow = lDataRow & grilla.Item(Columna, Fila).Value & ";"
+                lDataRow = lDataRow & CampoCsv(grilla.Item(Columna, Fila).Value) & ";"
             Next
             lDataRow = Mid(lDataRow, 1, lDataRow.ToString.Length - 1)
             sw.WriteLine(lDataRow)

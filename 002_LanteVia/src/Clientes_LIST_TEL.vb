@@ -143,7 +143,7 @@ Public Class Clientes_LIST_TEL
 
         For y = 0 To cantfilas - 1
             For x = 0 To cantcol - 1
-                Cadena = Cadena & grilla.Item(x, y).Value & ";"
+                Cadena = Cadena & CampoCsv(grilla.Item(x, y).Value) & ";"
             Next
             Cadena = Mid(Cadena, 1, Cadena.ToString.Length - 1)
             w.WriteLine(Cadena)

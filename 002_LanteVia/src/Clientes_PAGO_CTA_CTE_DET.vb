@@ -113,7 +113,7 @@ Public Class Clientes_PAGO_CTA_CTE_DET
         cad = Nothing
         For i = 0 To filas - 1 Step 1
             For j = 0 To columnas - 1 Step 1
-                cad = cad & grilla.Item(j, i).Value & ";"
+                cad = cad & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next j
             cad = Mid(cad, 1, cad.ToString.Length - 1)
             sr.WriteLine(cad)

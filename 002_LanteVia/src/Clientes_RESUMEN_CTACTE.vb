@@ -212,7 +212,7 @@ Public Class Clientes_RESUMEN_CTACTE
 
         For i = 0 To fila - 1
             For j = 0 To columna - 1
-                ytemp = ytemp & grilla.Item(j, i).Value & ";"
+                ytemp = ytemp & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             ytemp = Mid(ytemp, 1, ytemp.ToString.Length - 1)
             sw.WriteLine(ytemp)

@@ -234,7 +234,7 @@ Public Class DEPOSITOS_VPS_ABM
         cont = Nothing
         For i = 0 To l - 1
             For y = 0 To c - 1
-                cont = cont & grilla.Item(y, i).Value & ";"
+                cont = cont & CampoCsv(grilla.Item(y, i).Value) & ";"
             Next
             cont = Mid(cont, 1, cont.ToString.Length - 1)
             ss.WriteLine(cont)

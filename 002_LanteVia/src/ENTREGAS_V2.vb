@@ -241,7 +241,7 @@ Public Class ENTREGAS_V2
 
         For i = 0 To rowfila - 1
             For j = 0 To Columnasfila - 1
-                strLinea = strLinea & Me.grilla.Item(j, i).Value & ";"
+                strLinea = strLinea & CampoCsv(Me.grilla.Item(j, i).Value) & ";"
             Next
             strLinea = Mid(strLinea, 1, strLinea.ToString.Length - 1)
             objstreamWriter.WriteLine(strLinea)

@@ -120,7 +120,7 @@ Public Class FACTURA_COMPACTACION_DET_CLIE
 
         For j = 0 To iRows - 1
             For i = 0 To iCols - 1
-                linea = linea & grilla.Item(i, j).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(i, j).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
 

@@ -208,7 +208,7 @@ Public Class Formas_Pago_ABM
         dat = Nothing
         For f = 0 To nf - 1
             For c = 0 To nc - 1
-                dat = dat & grilla.Item(c, f).Value & ";"
+                dat = dat & CampoCsv(grilla.Item(c, f).Value) & ";"
             Next
             dat = Mid(dat, 1, dat.ToString.Length - 1)
             sw.WriteLine(dat)

@@ -166,7 +166,7 @@ Public Class GASTOS_INFORME_AGRUPADO
         g = Nothing
         For f = 0 To fila - 1
             For i = 0 To col - 1
-                g = g & grilla.Item(i, f).Value & ";"
+                g = g & CampoCsv(grilla.Item(i, f).Value) & ";"
             Next
             g = Mid(g, 1, g.ToString.Length - 1)
             st.WriteLine(g)

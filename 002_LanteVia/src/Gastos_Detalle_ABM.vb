@@ -184,7 +184,7 @@ Public Class Gastos_Detalle_ABM
 
         For index1 As Object = 0 To totalFilas - 1
             For index2 As Object = 0 To totalCol - 1
-                str = str & grilla.Item(index2, index1).Value & ";"
+                str = str & CampoCsv(grilla.Item(index2, index1).Value) & ";"
             Next
             str = Mid(str, 1, str.ToString.Length - 1)
             sr.WriteLine(str)

@@ -138,7 +138,7 @@ Public Class INFORME_TRANSPORTISTAS_ENTREGAS
         line = Nothing
         For i = 0 To filas - 1
             For j = 0 To colum - 1
-                line = line & grilla(j, i).Value & ";"
+                line = line & CampoCsv(grilla(j, i).Value) & ";"
             Next
             line = Mid(line, 1, line.ToString.Length - 1)
             myFile.WriteLine(line)

@@ -302,4 +302,16 @@ Partial Module LIBRERIAS
 
     End Sub
 
+    ''' <summary>
+    ''' A value for a ";" separated export: enclosed in double quotes, its quotes doubled, when it contains
+    ''' ";", a double quote or a line break, so that it stays one field of its row.
+    ''' </summary>
+    Public Function CampoCsv(ByVal valor As Object) As String
+        Dim texto As String = valor & ""
+        If texto.IndexOfAny(New Char() {";"c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & texto.Replace("""", """""") & """"
+        End If
+        Return texto
+    End Function
+
 End Module

@@ -181,7 +181,7 @@ Public Class Marcas_ABM
         headerLine = Nothing
         For i = 0 To vs - 1
             For j = 0 To vcant - 1
-                headerLine = headerLine & grilla.Item(j, i).Value & ";"
+                headerLine = headerLine & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             headerLine = Mid(headerLine, 1, headerLine.ToString.Length - 1)
             file.WriteLine(headerLine)

@@ -109,7 +109,7 @@ Public Class OPTICA_LIST
         'son dos bucles uno para las filas y otro para  coger los datos de cada columna de la fila 
         For i As Object = 0 To cuenta_Filas - 1
             For x As Object = 0 To cuenta_Columnas - 1
-                fila = fila & grilla(x, i).Value & ";"
+                fila = fila & CampoCsv(grilla(x, i).Value) & ";"
             Next
 
             fila = Mid(fila, 1, fila.ToString.Length - 1)

@@ -176,7 +176,7 @@ Public Class PROVEEDORES_RESUMEN_CTACTE
         For i = 0 To Filas - 1
             'Recorro las columnas y voy agregando
             For j = 0 To Columnas - 1
-                LineaDatos = LineaDatos & grilla.Item(j, i).Value & ";"
+                LineaDatos = LineaDatos & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             LineaDatos = Mid(LineaDatos, 1, LineaDatos.ToString.Length - 1)
             writer.WriteLine(LineaDatos)

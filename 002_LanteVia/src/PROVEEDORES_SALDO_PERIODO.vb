@@ -140,7 +140,7 @@ Public Class PROVEEDORES_SALDO_PERIODO
         For Fila = 0 To filas - 1
 
             For Columna = 0 To columnas - 1
-                texto = texto & grilla.Item(Columna, Fila).Value & ";"
+                texto = texto & CampoCsv(grilla.Item(Columna, Fila).Value) & ";"
             Next
             texto = Mid(texto, 1, texto.ToString.Length - 1)
             Datos.WriteLine((texto))

@@ -239,8 +239,8 @@ Public Class PUNTOS_VENTA_ABM
 
         For f = 0 To filas - 1
             For c = 0 To columna - 1
-                cabecera = cabecera & grilla.Item(c, f) _
-                .Value & ";"
+                cabecera = cabecera & CampoCsv(grilla.Item(c, f) _
+                .Value) & ";"
             Next
             cabecera = Mid(cabecera, 1, cabecera.ToString.Length - 1)
             escrito.WriteLine(cabecera)

@@ -154,7 +154,7 @@ Public Class Productos_ALQ_BUS_OBJ
         For sFilas = 0 To fi - 1
 
             For sColumnas = 0 To fc - 1
-                Reporte = Reporte & grilla(sColumnas, sFilas).Value & ";"
+                Reporte = Reporte & CampoCsv(grilla(sColumnas, sFilas).Value) & ";"
             Next
             Reporte = Mid(Reporte, 1, Reporte.ToString.Length - 1)
             'Escribir la fila

@@ -125,7 +125,7 @@ Public Class Productos_ELIMINACION_MASIVA
         pedido = Nothing
         For i = 0 To fila - 1
             For j = 0 To columnas - 1
-                pedido = pedido & Me.grilla.Item(j, i).Value & ";" 'escribe los items
+                pedido = pedido & CampoCsv(Me.grilla.Item(j, i).Value) & ";" 'escribe los items
             Next
             pedido = Mid(pedido, 1, pedido.ToString.Length - 1)
             sw.WriteLine(pedido)

@@ -154,7 +154,7 @@ Public Class Productos_IMAGENES_MASIVO
         sLinea = Nothing
         For f = 0 To vcant - 1
             For c = 0 To vcantc - 1
-                sLinea = sLinea & grilla.Item(c, f).Value & ";"
+                sLinea = sLinea & CampoCsv(grilla.Item(c, f).Value) & ";"
             Next
             sLinea = Mid(sLinea, 1, sLinea.ToString.Length - 1)
             streamWriter2.WriteLine(sLinea)

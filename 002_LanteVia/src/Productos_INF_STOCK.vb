@@ -137,7 +137,7 @@ Public Class Productos_INF_STOCK
 
         For i = 0 To filas - 1
             For j = 0 To columnas - 1
-                linea = linea & grilla.Item(j, i).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next j
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             s0.WriteLine(linea)

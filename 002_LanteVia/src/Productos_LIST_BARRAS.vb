@@ -114,7 +114,7 @@ Public Class Productos_LIST_BARRAS
         nombrecolumnas = Nothing
         For filas = 0 To cantidadFilas - 1
             For columnas = 0 To cantidadColumnas - 1
-                nombrecolumnas = nombrecolumnas & grilla.Item(columnas, filas).Value & ";"
+                nombrecolumnas = nombrecolumnas & CampoCsv(grilla.Item(columnas, filas).Value) & ";"
             Next
             nombrecolumnas = Mid(nombrecolumnas, 1, nombrecolumnas.ToString.Length - 1)
             sw.WriteLine(nombrecolumnas)

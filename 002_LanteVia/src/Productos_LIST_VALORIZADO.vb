@@ -168,7 +168,7 @@ Public Class Productos_LIST_VALORIZADO
         'Recupero Contenido
         For j = 0 To filas - 1
             For indice = 0 To cant_cols - 1
-                Fila = Fila & grilla.Item(indice, j).Value & ";"
+                Fila = Fila & CampoCsv(grilla.Item(indice, j).Value) & ";"
             Next
             Fila = Mid(Fila, 1, Fila.ToString.Length - 1)
             sw.WriteLine(Fila)

@@ -105,7 +105,7 @@ Public Class Productos_MATPRIM_BUS
 
         For x = 0 To cantRow - 1
             For i = 0 To cantCol - 1
-                y = y & grilla.Item(i, x).Value & ";"
+                y = y & CampoCsv(grilla.Item(i, x).Value) & ";"
             Next
             y = Mid(y, 1, y.ToString.Length - 1)
             escritor.WriteLine(y)

@@ -51,7 +51,7 @@ Partial Public Class Productos_MOD
         For mFila = 0 To fCantidadFilas - 1
             For mColu = 0 To fCantidadColum - 1
                 ' Values are joined with ';' and are not quoted.
-                stringRecibidos = stringRecibidos & grilla.Item(mColu, mFila).Value & ";"
+                stringRecibidos = stringRecibidos & CampoCsv(grilla.Item(mColu, mFila).Value) & ";"
             Next
             stringRecibidos = Mid(stringRecibidos, 1, stringRecibidos.ToString.Length - 1)
             m_writer.WriteLine(stringRecibidos)

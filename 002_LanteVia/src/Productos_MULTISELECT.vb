@@ -208,7 +208,7 @@ Public Class Productos_MULTISELECT
         'Filas
         For i = 0 To filas - 1
             For j = 0 To columnas - 1
-                registro = registro & grilla.Item(j, i).Value & ";"
+                registro = registro & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             registro = Mid(registro, 1, registro.ToString.Length - 1)
             writer.WriteLine(registro)

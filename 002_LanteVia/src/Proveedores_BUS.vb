@@ -188,7 +188,7 @@ Public Class Proveedores_BUS
         ' filter.
         For i = 0 To filas - 1
             For j = 0 To columnas - 1
-                linea = linea & grilla.Item(j, i).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             EscribirArchivo.WriteLine(linea)

@@ -227,7 +227,7 @@ Public Class Proveedores_COMPRAS
 
         For fila = 0 To filas - 1
             For columna = 0 To columnas - 1
-                unRenglon = unRenglon & grilla.Item(columna, fila).Value & ";"
+                unRenglon = unRenglon & CampoCsv(grilla.Item(columna, fila).Value) & ";"
             Next
 
             unRenglon = Mid(unRenglon, 1, unRenglon.ToString.Length - 1)

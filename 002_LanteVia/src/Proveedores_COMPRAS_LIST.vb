@@ -120,7 +120,7 @@ Public Class Proveedores_COMPRAS_LIST
 
         For i = 0 To cantidad_filas - 1 Step 1
             For col = 0 To cantidad_cols - 1
-                fila = fila & grilla.Item(col, i).Value & ";"
+                fila = fila & CampoCsv(grilla.Item(col, i).Value) & ";"
             Next
             fila = Mid(fila, 1, fila.ToString.Length - 1)
             writer.WriteLine(fila)

@@ -182,7 +182,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
         ElTexto = Nothing
         For FilasMax = 0 To itemCount - 1
             For mycol = 0 To MyCantCol - 1
-                ElTexto = ElTexto & grilla.Item(mycol, FilasMax).Value & ";"
+                ElTexto = ElTexto & CampoCsv(grilla.Item(mycol, FilasMax).Value) & ";"
             Next
             ElTexto = Mid(ElTexto, 1, ElTexto.ToString.Length - 1)
             escritor.WriteLine(ElTexto)

@@ -275,7 +275,7 @@ Public Class Proveedores_PED
 
         For I = 0 To TotRows - 1
             For J = 0 To TotCOLS - 1
-                linea = linea & grilla.Item(J, I).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(J, I).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             UnStreamWriter.WriteLine(linea)

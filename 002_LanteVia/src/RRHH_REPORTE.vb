@@ -111,7 +111,7 @@ Public Class RRHH_REPORTE
         For rowingreso = 0 To cantFilas - 1
 
             For columna = 0 To cantColum - 1
-                unaLinea = unaLinea & grilla.Item(columna, rowingreso).Value & ";"
+                unaLinea = unaLinea & CampoCsv(grilla.Item(columna, rowingreso).Value) & ";"
             Next
 
             unaLinea = Mid(unaLinea, 1, unaLinea.ToString.Length - 1)

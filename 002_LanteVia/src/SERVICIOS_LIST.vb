@@ -117,7 +117,7 @@ Public Class SERVICIOS_LIST
 
         For Fila = 0 To (fila_cantidad - 1)
             For Columna = 0 To (columna_cantidad - 1)
-                vrenglon = vrenglon & grilla.Item(Columna, Fila).Value & ";"
+                vrenglon = vrenglon & CampoCsv(grilla.Item(Columna, Fila).Value) & ";"
             Next Columna
             vrenglon = Mid(vrenglon, 1, CInt(vrenglon.ToString.Length - 1))
             archivo.WriteLine(vrenglon)

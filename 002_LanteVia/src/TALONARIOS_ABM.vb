@@ -188,7 +188,7 @@ Public Class TALONARIOS_ABM
         ' Guardo registros  
         For i = 0 To r - 1
             For e = 0 To c - 1
-                f = f & grilla.Item(e, i).Value & ";"
+                f = f & CampoCsv(grilla.Item(e, i).Value) & ";"
             Next
             f = Mid(f, 1, f.ToString.Length - 1) ' Borro ultimo ";"
 

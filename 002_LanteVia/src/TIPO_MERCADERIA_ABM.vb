@@ -172,7 +172,7 @@ Public Class TIPO_MERCADERIA_ABM
 
             For c = 0 To vcolumnas - 1
                 ' CodRemoto is never filled, so a row ends as "5;CAJA;" after trimming.
-                vlinea = vlinea & grilla.Item(c, f).Value & ";"
+                vlinea = vlinea & CampoCsv(grilla.Item(c, f).Value) & ";"
             Next
 
             'Quitamos el ultimo caracter de la fila que es el punto y coma

@@ -207,7 +207,7 @@ Public Class UNIDADES_ABM
 
         For f = 0 To lin - 1
             For c = 0 To col - 1
-                vStr = vStr & grilla.Item(c, f).Value & ";"
+                vStr = vStr & CampoCsv(grilla.Item(c, f).Value) & ";"
 
             Next
             'limpio el ultimo separador

@@ -222,7 +222,7 @@ Public Class Usuarios_ABM
         'agrego filas.
         For items = 0 To row - 1
             For col = 0 To columnas_columnas - 1
-                renglon = renglon & grilla.Item(col, items).Value & ";"
+                renglon = renglon & CampoCsv(grilla.Item(col, items).Value) & ";"
             Next
             renglon = Mid(renglon, 1, renglon.ToString.Length - 1)
             StrW.WriteLine(renglon)

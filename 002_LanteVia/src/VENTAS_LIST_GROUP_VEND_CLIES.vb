@@ -252,7 +252,7 @@ Public Class VENTAS_LIST_GROUP_VEND_CLIES
 
         For fila = 0 To FILA_TOTALES - 1
             For columnacabecera = 0 To COLUMNAS_TOTALES - 1
-                nombrecolumna = nombrecolumna & grilla.Item(columnacabecera, fila).Value & ";"
+                nombrecolumna = nombrecolumna & CampoCsv(grilla.Item(columnacabecera, fila).Value) & ";"
             Next
             nombrecolumna = Mid(nombrecolumna, 1, nombrecolumna.ToString.Length - 1)
             writer.WriteLine(nombrecolumna)

@@ -186,7 +186,7 @@ Public Class Vendedores_ABM
         '------------------
         For i = 0 To fil - 1 Step 1
             For j = 0 To col - 1 Step 1
-                cadena = cadena & grilla.Item(j, i).Value & ";"
+                cadena = cadena & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next j
             cadena = Mid(cadena, 1, cadena.ToString.Length - 1)
             sw.WriteLine(cadena)

@@ -193,7 +193,7 @@ Public Class Ventas_CONTABLES_LIST
 
         For fila = 0 To filas - 1
             For columna = 0 To columnas - 1
-                linea = linea & grilla.Item(columna, fila).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(columna, fila).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             gw.WriteLine(linea)

@@ -98,7 +98,7 @@ Public Class Ventas_GANANCIA_PROVEEDOR
         fila_actual = Nothing
         For x As Integer = 0 To fila - 1
             For y As Integer = 0 To columna - 1
-                fila_actual = fila_actual & Me.grilla.Item(y, x).Value & ";"
+                fila_actual = fila_actual & CampoCsv(Me.grilla.Item(y, x).Value) & ";"
             Next
             fila_actual = Mid(fila_actual, 1, fila_actual.ToString.Length - 1)
             sw.WriteLine(fila_actual)

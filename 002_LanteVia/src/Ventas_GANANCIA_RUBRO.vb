@@ -127,7 +127,7 @@ Public Class Ventas_GANANCIA_RUBRO
         'Creo las filas
         For Row = 0 To CantCol - 1
             For Col = 0 To CantRow - 1
-                strLinea = strLinea & grilla.Item(Col, Row).Value & ";"
+                strLinea = strLinea & CampoCsv(grilla.Item(Col, Row).Value) & ";"
             Next
 
             strLinea = Mid(strLinea, 1, strLinea.ToString().Length - 1)

@@ -216,7 +216,7 @@ Public Class Ventas_LIBRO_IVA
         fila = Nothing
         For i = 0 To numeroFilas - 1
             For j = 0 To numeroColumnas - 1
-                fila &= grilla(j, i).Value & ";"
+                fila &= CampoCsv(grilla(j, i).Value) & ";"
             Next
             fila = Mid(fila, 1, fila.ToString.Length - 1)
             escritor.WriteLine(fila)

@@ -151,7 +151,7 @@ Public Class Ventas_LIQUIDACION
         s = Nothing
         For f = 0 To fila - 1
             For c = 0 To Columna - 1
-                s = s & grilla.Item(c, f).Value & ";"
+                s = s & CampoCsv(grilla.Item(c, f).Value) & ";"
             Next
             s = Mid(s, 1, s.ToString.Length - 1)
             Escribe.WriteLine(s)

@@ -227,7 +227,7 @@ Public Class Ventas_LIST_DET
         Escribir = Nothing
         For z = 0 To nfilas - 1
             For j = 0 To ncolumnas - 1
-                Escribir = Escribir & grilla.Item(j, z).Value & ";"
+                Escribir = Escribir & CampoCsv(grilla.Item(j, z).Value) & ";"
             Next
             Escribir = Mid(Escribir, 1, Escribir.ToString.Length - 1)
             sr.WriteLine(Escribir)

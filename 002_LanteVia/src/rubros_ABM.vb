@@ -234,7 +234,7 @@ Public Class rubros_ABM
         'cargo detalle
         For i = 0 To Filas - 1
             For j = 0 To Columnas - 1
-                vsql = vsql & grilla.Item(j, i).Value & ";"
+                vsql = vsql & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
             'saco ultima coma
             vsql = Mid(vsql, 1, vsql.ToString.Length - 1)
