@@ -60,7 +60,7 @@ Public Class Clientes_LIST_TEL
         If Not (cloc.Text = "TODOS") And Not (cloc.Text = "") Then
             sCondicion = sCondicion & " and l.descrip = " & Valor(comando, cloc.Text) & " "
         End If
-        If Not cven.Text = "TODOS" Then
+        If Not (cven.Text = "TODOS") And Not (cven.Text = "") Then
             sCondicion = sCondicion & " and nomyape = " & Valor(comando, cven.Text) & " "
         End If
         ' An empty name box gives "%%", which matches every non-null name.
