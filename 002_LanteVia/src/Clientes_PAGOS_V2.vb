@@ -64,6 +64,8 @@ Public Class Clientes_PAGOS_V2
         lClieID.Text = ""
         vImporteRemitosPagar = 0
         ccaja.Text = vCaja
+        lTotalFormasPago.Text = "TOTAL $ " + vImporteFormasPago.ToString()
+        Calculo_Total_Pagos()
 
     End Sub
 
@@ -361,6 +363,7 @@ Public Class Clientes_PAGOS_V2
         End If
 
         vImporteFormasPago = SumoColumna(3, grilla_fpago)
+        lTotalFormasPago.Text = "TOTAL $ " + vImporteFormasPago.ToString()
         Calculo_Total_Pagos()
 
     End Sub
@@ -378,6 +381,11 @@ Public Class Clientes_PAGOS_V2
         ' The Text value is compared numerically, so "0" and an empty total both stop the save.
         If timpTot.Text = 0 Then
             MsgBox("ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero", MsgBoxStyle.Critical, vsistema_nombre)
+            Exit Sub
+        End If
+
+        If vClienteID = 0 Then
+            MsgBox("Seleccione un Cliente", MsgBoxStyle.Critical, vsistema_nombre)
             Exit Sub
         End If
 
