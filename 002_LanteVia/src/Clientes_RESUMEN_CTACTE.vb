@@ -96,7 +96,7 @@ Public Class Clientes_RESUMEN_CTACTE
         Dim adHoc As String = ""
 
         If inicioCentral.vClientesPublicos = "NO" Then
-            adHoc = " AND ent_id =  '" & vclass_login.ent_id & "' "
+            adHoc = " AND view_cliente_cta_cte.ent_id =  '" & vclass_login.ent_id & "' "
         End If
 
         where = " WHERE 1= 1 and fecha >= '" & Format(fecha1.Value, "yyyy-MM-dd 00:00:00") & "' and fecha <= '" & Format(fecha2.Value, "yyyy-MM-dd 23:59:59") & "'  "
