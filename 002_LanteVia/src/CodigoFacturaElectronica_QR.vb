@@ -36,7 +36,8 @@ Module CodigoFacturaElectronica_QR
             End If
 
             Dim cmdQR As New OdbcCommand(vDatosQR, class_ConexionODBC.CONN)
-            With cmdQR.ExecuteReader
+            Using rdrQR As OdbcDataReader = cmdQR.ExecuteReader
+            With rdrQR
                 ' If no row matches, these fields stay Nothing and are still passed to
                 ' GenerarImagen.
                 If .Read Then
@@ -66,6 +67,7 @@ Module CodigoFacturaElectronica_QR
                 End If
                 .Close()
             End With
+            End Using
 
 
             je = CreateObject("PyQR")
@@ -95,17 +97,21 @@ Module CodigoFacturaElectronica_QR
         Dim picture As PictureBox = New PictureBox
         Try
             picture.Image = Image.FromFile(filename)
-            Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream()
+            Using ms As System.IO.MemoryStream = New System.IO.MemoryStream()
             picture.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
             ' The ? parameters are bound by position, so the Add order must follow the column
             ' list.
             command.Parameters.Add("", OdbcType.VarChar).Value = CStr(vFact_id)
-            command.Parameters.Add("", OdbcType.VarBinary).Value = ms.GetBuffer
+            command.Parameters.Add("", OdbcType.VarBinary).Value = ms.ToArray
             command.Parameters.Add("", OdbcType.VarChar).Value = If(unTipo, "")
             command.Parameters.Add("", OdbcType.VarChar).Value = If(unaURL, "")
             command.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbNewLine & vbNewLine & ex.Message, vbCritical, "ATENCION")
+        Finally
+            If picture.Image IsNot Nothing Then picture.Image.Dispose()
+            picture.Dispose()
         End Try
     End Sub
 
