@@ -199,6 +199,7 @@ Public Class Conexiones_ABM
     End Sub
 
     Private Sub MenuEditarConexion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditarConexion.Click
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Dim vindex As Integer = grilla.CurrentRow.Index
         tcod.Text = grilla.Item(0, vindex).Value
         tnombre.Text = grilla.Item(1, vindex).Value
@@ -262,6 +263,7 @@ Public Class Conexiones_ABM
 
         Dim vsql As String
         Dim mensaje As MsgBoxResult
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         ' Reads the hidden ID column of the current row.
         Dim vconexion_id As Integer = grilla.Item(0, grilla.CurrentRow.Index).Value
 
