@@ -300,7 +300,7 @@ Partial Class Configuracion_ABM
         Me.Label114.Text = "Formato de Facturas"
         Me.Label114.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.ttick_rec.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ttick_rec.Location = New System.Drawing.Point(200, 242)
+        Me.ttick_rec.Location = New System.Drawing.Point(408, 242)
         Me.ttick_rec.Name = "ttick_rec"
         Me.ttick_rec.Size = New System.Drawing.Size(146, 22)
         Me.ttick_rec.TabIndex = 306
