@@ -154,7 +154,7 @@ Partial Public Class Configuracion_ABM
         reader.Close()
         Exit Sub
 L0:
-        reader.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     Private Sub menuConfigPtoVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuConfigPtoVenta.Click
