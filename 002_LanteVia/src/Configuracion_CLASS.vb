@@ -47,6 +47,7 @@ Public Class Configuracion_CLASS
         ' them. An invoice name with no rows at all yields an object holding only defaults.
         Call InicializoValores()
         Dim reader As OdbcDataReader = cmd.ExecuteReader()
+        Try
         ' Rows whose campo matches no case are ignored. If a campo appears more than once, the
         ' last row read wins.
         While reader.Read()
@@ -155,7 +156,9 @@ Public Class Configuracion_CLASS
                     vPie.negrita = Convert.ToBoolean(reader.Item("negrita"))
             End Select
         End While
+        Finally
         reader.Close()
+        End Try
     End Sub
 
     ''' <summary>
