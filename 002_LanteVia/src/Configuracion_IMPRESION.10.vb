@@ -44,6 +44,7 @@ Partial Module Configuracion_IMPRESION
             Case Else
                 imp_factura = New imp_factura_B_AFIP_v2
         End Select
+        Try
 
         Dim thistable = New DataTable
         Dim adp = New Odbc.OdbcDataAdapter(consulta, class_ConexionODBC.CONN_STRING)
@@ -116,6 +117,10 @@ Partial Module Configuracion_IMPRESION
                 ' Prints sys_can_fb copies uncollated. Page bounds of 0 and 0 mean all pages.
                 imp_factura.PrintToPrinter(inicioCentral.sys_can_fb, False, 0, 0)
         End Select
+        Finally
+            imp_factura.Close()
+            imp_factura.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Same flow as the NCB routine above, but it uses the C layouts and writes "Impresion de NCC"
@@ -149,6 +154,7 @@ Partial Module Configuracion_IMPRESION
             Case Else
                 imp_factura = New imp_factura_C_AFIP_v2
         End Select
+        Try
 
         Dim thistable = New DataTable
         Dim adp = New Odbc.OdbcDataAdapter(consulta, class_ConexionODBC.CONN_STRING)
@@ -213,6 +219,10 @@ Partial Module Configuracion_IMPRESION
                 imp_factura.SetParameterValue(0, TipoFact)
                 imp_factura.PrintToPrinter(inicioCentral.sys_can_fb, False, 0, 0)
         End Select
+        Finally
+            imp_factura.Close()
+            imp_factura.Dispose()
+        End Try
     End Sub
 
 
