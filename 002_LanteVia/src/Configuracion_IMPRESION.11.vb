@@ -52,6 +52,7 @@ Partial Module Configuracion_IMPRESION
         ' the Select Case.
         If inicioCentral.com_empcodigo = 1418 Then oRep = New imp_factura_A_AFIP_alnotro
         If inicioCentral.com_empcodigo = 1381 Then oRep = New imp_factura_A_AFIP_peltavorpt
+        Try
 
 
         ' The history row is written before the data is read, so the action is logged even if the
@@ -146,6 +147,10 @@ Partial Module Configuracion_IMPRESION
 
 
         End Select
+        Finally
+            oRep.Close()
+            oRep.Dispose()
+        End Try
 
 
     End Sub
