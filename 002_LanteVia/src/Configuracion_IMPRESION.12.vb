@@ -65,6 +65,7 @@ Partial Module Configuracion_IMPRESION
 
         End Select
 
+        Try
         Dim OrdenDataAdapter1 As New OdbcDataAdapter(sql, CONN_STRING)
         Dim OrdenDataTable1 As New DataTable
         OrdenDataAdapter1.Fill(OrdenDataTable1)
@@ -149,6 +150,10 @@ Partial Module Configuracion_IMPRESION
 
 
         End Select
+        Finally
+            CrReport_.Close()
+            CrReport_.Dispose()
+        End Try
 
 
     End Sub
