@@ -68,11 +68,14 @@ Partial Module Configuracion_IMPRESION
         vy1 = vy
         ' Starts at vDesde and runs to the last grid row.
         For n As Integer = vDesde To vGrilla.RowCount - 1
+            vPIva = 0
             vx = 0.5
+            vfont.Dispose()
             vfont = New Font("Arial", vparam.vcodigo.tamanio, FontStyle.Regular)
             e.Graphics.DrawString(vGrilla.Item(0, n).Value, vfont, System.Drawing.Brushes.Black, ConversionCM_to_Pixel(vx, 0), ConversionCM_to_Pixel(vy1, vfont.Height))
 
             vx = 2
+            vfont.Dispose()
             vfont = New Font("Arial", vparam.vdetalle.tamanio, FontStyle.Regular)
             ' Cuts the description to its first 22 characters.
             e.Graphics.DrawString(Microsoft.VisualBasic.Left(vGrilla.Item(1, n).Value, 22), vfont, System.Drawing.Brushes.Black, ConversionCM_to_Pixel(vx, 0), ConversionCM_to_Pixel(vy1, vfont.Height))
@@ -82,9 +85,11 @@ Partial Module Configuracion_IMPRESION
             ' and prices.
             vy1 += 0.5
             vx = 1
+            vfont.Dispose()
             vfont = New Font("Arial", vparam.vcant.tamanio, FontStyle.Regular)
             e.Graphics.DrawString("Cant " + vGrilla.Item(2, n).Value.ToString, vfont, System.Drawing.Brushes.Black, ConversionCM_to_Pixel(vx, 0), ConversionCM_to_Pixel(vy1, vfont.Height))
             vx = 4
+            vfont.Dispose()
             vfont = New Font("Arial", vparam.vpunit.tamanio, FontStyle.Regular)
             ' Rounds to sys_cant_dec decimals. With 2 decimals, 3.14159 prints as 3.14.
             vPunit = Math.Round(vGrilla.Item(3, n).Value, inicioCentral.sys_cant_dec)
@@ -92,6 +97,7 @@ Partial Module Configuracion_IMPRESION
 
             vx = 5.5
 
+            vfont.Dispose()
             vfont = New Font("Arial", vparam.vimporte.tamanio, FontStyle.Regular)
             vPIva = Math.Round(vGrilla.Item(4, n).Value, inicioCentral.sys_cant_dec)
             e.Graphics.DrawString("$ " + vPIva.ToString, vfont, System.Drawing.Brushes.Black, ConversionCM_to_Pixel(vx, 0), ConversionCM_to_Pixel(vy1, vfont.Height))
@@ -100,10 +106,10 @@ Partial Module Configuracion_IMPRESION
             vy1 += 0.5
             ' Adds the rounded amounts and rounds again at every step.
             vIvaTotal = Math.Round(vIvaTotal + vPIva, inicioCentral.sys_cant_dec)
-            ' The total adds the unrounded amounts, while the printed amounts are rounded. With 2
-            ' decimals and three amounts of 0.333, the lines show 0.33 each but the total prints
-            ' 0.999.
-            vTotalMonto += CDbl(vGrilla.Item(4, n).Value)
+            ' The total adds the rounded amounts, so it matches the printed amounts. With 2
+            ' decimals and three amounts of 0.333, the lines show 0.33 each and the total prints
+            ' 0.99.
+            vTotalMonto = Math.Round(vTotalMonto + vPIva, inicioCentral.sys_cant_dec)
         Next
 
 
