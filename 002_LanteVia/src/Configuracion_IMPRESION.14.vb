@@ -26,6 +26,7 @@ Partial Module Configuracion_IMPRESION
     & "                           FROM   view_ventas_detalle view_ventas_detalle INNER JOIN conf_com conf_com ON view_ventas_detalle.ent_id=conf_com.ent_id  " _
     & " WHERE   numero= " & unNumeroVenta & " "
 
+        Try
         obj_ds = New imp_PROFORMA_v2_alnotro
         StrCom = New OdbcDataAdapter(sql, CONN_STRING)
         DtsCom = New DataTable
@@ -120,6 +121,13 @@ Partial Module Configuracion_IMPRESION
 
                 obj_ds.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        Finally
+            If obj_ds IsNot Nothing Then
+                obj_ds.Close()
+                obj_ds.Dispose()
+            End If
+            StrCom.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -185,6 +193,7 @@ Partial Module Configuracion_IMPRESION
 
         ' Both 80mm comandera formats without data or logo, and the one with logo, use the 80mm
         ' layout. The A4 formats, 55mm and any unknown value use the image layout.
+        Try
         Select Case inicioCentral.rem_format
 
             Case Is = "Remito A4"
@@ -209,6 +218,8 @@ Partial Module Configuracion_IMPRESION
         ' This runs after the format switch, so for this company code it replaces whatever layout
         ' rem_format chose.
         If inicioCentral.com_empcodigo = 1418 Then
+            obj_ds.Close()
+            obj_ds.Dispose()
             obj_ds = New imp_PRESUPUESTO_v2_alnotro
         End If
 
@@ -291,6 +302,13 @@ Partial Module Configuracion_IMPRESION
                 obj_ds.Refresh()
                 obj_ds.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        Finally
+            If obj_ds IsNot Nothing Then
+                obj_ds.Close()
+                obj_ds.Dispose()
+            End If
+            StrCom.Dispose()
+        End Try
 
     End Sub
 
