@@ -13,6 +13,7 @@ Partial Module Configuracion_IMPRESION
         ' printed, and a product with several image rows is printed once per row.
         Dim CadenaSQL As String = " SELECT conf_com.com_nombre, conf_com.com_direccion, conf_com.com_telefono, view_ventas_detalle.Fecha, view_ventas_detalle.FormaPago, view_ventas_detalle.cliente, view_ventas_detalle.prod_desc, view_ventas_detalle.prod_cant, view_ventas_detalle.prod_preciou, view_ventas_detalle.clie_localidad, view_ventas_detalle.clie_iva, view_ventas_detalle.clie_direccion, view_ventas_detalle.Total, view_ventas_detalle.fact_obs, view_ventas_detalle.fact_desc, view_ventas_detalle.fact_subtotal, view_ventas_detalle.prod_id, view_ventas_detalle.fact_recargo, view_ventas_detalle.fact_tipo, conf_com.com_mail, view_ventas_detalle.clie_telefono, view_ventas_detalle.clie_id, view_ventas_detalle.clie_telefono2, view_ventas_detalle.clie_cuit, view_ventas_detalle.clie_tipo_doc, view_ventas_detalle.clie_mail, view_ventas_detalle.clie_cp, conf_com.enc_remito, view_ventas_detalle.fact_numero, view_ventas_detalle.fact_talonario, view_ventas_detalle.pto_venta, conf_com.logo, productos_imagen.imagen, view_ventas_detalle.com_id  FROM   (view_ventas_detalle view_ventas_detalle INNER JOIN conf_com conf_com ON view_ventas_detalle.com_id=conf_com.com_id) INNER JOIN productos_imagen productos_imagen ON view_ventas_detalle.prod_id=productos_imagen.prod_id   WHERE   numero= " & unNumeroVenta & " "
         Dim rsDatos As New imp_REMITO_v2_CON_IMAGEN
+        Try
         Dim myDataAdapter As New Odbc.OdbcDataAdapter(CadenaSQL, CONN_STRING)
         Dim myData As New DataTable()
         ' The query runs before the history insert, so a failing query throws before anything is
@@ -101,6 +102,10 @@ Partial Module Configuracion_IMPRESION
                 rsDatos.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
 
+        Finally
+            rsDatos.Close()
+            rsDatos.Dispose()
+        End Try
 
     End Sub
 
@@ -124,6 +129,7 @@ Partial Module Configuracion_IMPRESION
             CadenaSQL = "SELECT 0 as fact_numero, conf_com.com_nombre, conf_com.com_direccion, conf_com.com_telefono, view_ventas_detalle.Numero, view_ventas_detalle.Fecha, view_ventas_detalle.FormaPago, view_ventas_detalle.cliente, view_ventas_detalle.prod_desc, view_ventas_detalle.prod_cant, view_ventas_detalle.prod_preciou, view_ventas_detalle.clie_localidad, view_ventas_detalle.clie_iva, view_ventas_detalle.clie_direccion, view_ventas_detalle.fact_fecha_facturacion, conf_com.com_cuit, view_ventas_detalle.Total, view_ventas_detalle.fact_obs, view_ventas_detalle.cae, view_ventas_detalle.fact_desc, view_ventas_detalle.fiscal_iva, conf_com.com_ib, conf_com.com_iniact , view_ventas_detalle.fiscal_numero, view_ventas_detalle.pto_venta, view_ventas_detalle.fiscal_total,fact_iva, cae_venc, codigo_afip, clie_cuit, fact_recargo, fact_desc,fact_subtotal, fact_tipo, com_mail ,fact_talonario, '" & tipo_numeracion & "' as tipo_numeracion                       ,view_ventas_detalle.ent_id  ,view_ventas_detalle.com_id  , imagen_qr    , '' as mesa_id ,abona_con  ,fact_tipo , nota_credito_nro         FROM   view_ventas_detalle view_ventas_detalle INNER JOIN conf_com conf_com ON view_ventas_detalle.ent_id=conf_com.ent_id  WHERE   numero= " & unNumeroVenta & " "
         End If
 
+        Try
         ' Any fac_format not listed falls back to the A4 layout.
         Select Case inicioCentral.fac_format
             Case "Factura A4"
@@ -220,6 +226,12 @@ Partial Module Configuracion_IMPRESION
                 rsDatos.SetParameterValue(0, TipoFact)
                 rsDatos.PrintToPrinter(inicioCentral.sys_can_fb, False, 0, 0)
         End Select
+        Finally
+            If rsDatos IsNot Nothing Then
+                rsDatos.Close()
+                rsDatos.Dispose()
+            End If
+        End Try
     End Sub
 
 End Module

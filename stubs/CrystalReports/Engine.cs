@@ -44,6 +44,9 @@ namespace CrystalDecisions.CrystalReports.Engine
         // The data is pushed with SetDataSource; there is nothing to read again.
         public void Refresh() { }
 
+        // Lets go of the data the report was given.
+        public void Close() { datos = null; }
+
         // The program's own ODBC connection fills the data; the stand-in connects to nothing.
         public void SetDatabaseLogon(string user, string password) { }
 
