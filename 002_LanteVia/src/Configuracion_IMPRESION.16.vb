@@ -37,6 +37,8 @@ Partial Module Configuracion_IMPRESION
 
         End Select
 
+        Try
+
 
         Dim availableTables As CrystalDecisions.Shared.TableLogOnInfos = New CrystalDecisions.Shared.TableLogOnInfos()
 
@@ -96,6 +98,8 @@ Partial Module Configuracion_IMPRESION
                 unFormato.SetDataSource(myDT)
                 unFormato.Refresh()
 
+                unFormato.SetParameterValue(0, inicioCentral.ctic_enc_rem)
+
                 CrDiskFileDestinationOptions.DiskFileName = unPath
 
                 With unFormato.ExportOptions
@@ -119,11 +123,18 @@ Partial Module Configuracion_IMPRESION
                 unFormato.SetDataSource(myDT)
                 unFormato.Refresh()
 
+                unFormato.SetParameterValue(0, inicioCentral.ctic_enc_rem)
+
                 ' sys_can_rem is the number of copies, printed uncollated; start and end page 0
                 ' print every page.
                 unFormato.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
 
         End Select
+
+        Finally
+            unFormato.Close()
+            unFormato.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -278,7 +289,8 @@ Partial Module Configuracion_IMPRESION
 
         End Select
 
-
+        unFormato.Close()
+        unFormato.Dispose()
 
     End Sub
 
