@@ -83,6 +83,7 @@ Partial Module Configuracion_IMPRESION
             Case Else
                 objRpt = New imp_ALQUILER_v2()
         End Select
+        Try
 
         Dim dataAdapter As New Odbc.OdbcDataAdapter(sconsulta, class_ConexionODBC.CONN_STRING)
         Dim tablaDatos As New DataTable()
@@ -168,6 +169,10 @@ Partial Module Configuracion_IMPRESION
                 objRpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
 
         End Select
+        Finally
+            objRpt.Close()
+            objRpt.Dispose()
+        End Try
 
 
     End Sub
@@ -214,6 +219,7 @@ Partial Module Configuracion_IMPRESION
             Case Else
                 objRpt = New imp_ALQUILER_DUP_v2()
         End Select
+        Try
 
         Dim dataAdapter As New Odbc.OdbcDataAdapter(sconsulta, class_ConexionODBC.CONN_STRING)
         Dim tablaDatos As New DataTable()
@@ -288,5 +294,9 @@ Partial Module Configuracion_IMPRESION
                 objRpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
 
         End Select
+        Finally
+            objRpt.Close()
+            objRpt.Dispose()
+        End Try
     End Sub
 End Module
