@@ -98,6 +98,8 @@ Partial Module Configuracion_IMPRESION
                 Rpt_formato.SetDataSource(DataTable)
                 Rpt_formato.Refresh()
 
+                Rpt_formato.SetParameterValue(0, inicioCentral.ctic_enc_rem)
+
                 DiskOpts.DiskFileName = unPath
 
                 With Rpt_formato.ExportOptions
@@ -116,9 +118,13 @@ Partial Module Configuracion_IMPRESION
                 Rpt_formato.PrintOptions.PrinterName = IIf(inicioCentral.sys_imp_Remito = "Impresora por defecto", ImpresoraPorDefecto, inicioCentral.sys_imp_Remito)
                 Rpt_formato.SetDataSource(DataTable)
                 Rpt_formato.Refresh()
+                Rpt_formato.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 ' Start and end page 0 print every page, uncollated.
                 Rpt_formato.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+
+        Rpt_formato.Close()
+        Rpt_formato.Dispose()
 
 
     End Sub
@@ -140,6 +146,8 @@ Partial Module Configuracion_IMPRESION
         rpt.SetDataSource(myDataTable)
         rpt.Refresh()
         rpt.PrintToPrinter(1, False, 0, 0)
+        rpt.Close()
+        rpt.Dispose()
 
     End Sub
 
@@ -283,6 +291,9 @@ Partial Module Configuracion_IMPRESION
                 rpt_Factura.PrintToPrinter(inicioCentral.sys_can_fa, False, 0, 0)
 
         End Select
+
+        rpt_Factura.Close()
+        rpt_Factura.Dispose()
 
     End Sub
 
