@@ -78,6 +78,7 @@ Partial Module Configuracion_IMPRESION
 
 
         End Select
+        Try
         Dim da_dfact As New OdbcDataAdapter(strSQLdetalle, CONN_STRING)
         Dim dt_dfact As New DataTable
         ' A sale number with no detail rows leaves the table empty, and nothing below stops the
@@ -180,6 +181,10 @@ Partial Module Configuracion_IMPRESION
                 ' Copies come from sys_can_fa, uncollated; start and end page 0 print every page.
                 unReporte.PrintToPrinter(inicioCentral.sys_can_fa, False, 0, 0)
         End Select
+        Finally
+            unReporte.Close()
+            unReporte.Dispose()
+        End Try
 
     End Sub
 
@@ -239,6 +244,7 @@ Partial Module Configuracion_IMPRESION
             Case Else
                 unReporte = New imp_factura_C_AFIP_v2
         End Select
+        Try
         Dim da_dfact As New OdbcDataAdapter(strSQLdetalle, CONN_STRING)
         Dim dt_dfact As New DataTable
         ' An empty result does not stop the history entry or the report below.
@@ -334,6 +340,10 @@ Partial Module Configuracion_IMPRESION
                 ' Copies come from sys_can_fa, uncollated; pages 0 to 0 print the whole report.
                 unReporte.PrintToPrinter(My.Forms.inicioCentral.sys_can_fa, False, 0, 0)
         End Select
+        Finally
+            unReporte.Close()
+            unReporte.Dispose()
+        End Try
 
     End Sub
 
