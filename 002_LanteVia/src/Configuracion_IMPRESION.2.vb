@@ -37,42 +37,49 @@ Partial Module Configuracion_IMPRESION
 
         '' FECHA mes
         Xpos = vctl.vmes.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vmes.tamanio, FontStyle.Regular)
         Ypos = vctl.vmes.margen_sup
         e.Graphics.DrawString(dtFecha.ToString("MM"), vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' FECHA año
         Xpos = vctl.vanio.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vanio.tamanio, FontStyle.Regular)
         Ypos = vctl.vanio.margen_sup
         e.Graphics.DrawString(dtFecha.ToString("yy"), vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' CLIENTE
         Xpos = vctl.vclie_dat.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vclie_dat.tamanio, FontStyle.Regular)
         Ypos = vctl.vclie_dat.margen_sup
         e.Graphics.DrawString(vVenta.cliente_desc_venta, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' LOCALIDAD
         Xpos = vctl.vlocalidad.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vlocalidad.tamanio, FontStyle.Regular)
         Ypos = vctl.vlocalidad.margen_sup
         e.Graphics.DrawString(vVenta.cliente_loc_venta, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' CONDICION DE IVA
         Xpos = vctl.vcondiva.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vcondiva.tamanio, FontStyle.Regular)
         Ypos = vctl.vcondiva.margen_sup
         e.Graphics.DrawString(vVenta.cliente_iva_venta, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' DIRECCION
         Xpos = vctl.vclie_dir.margen_izq
-        vfont = New Font("Arial", vctl.vdetalle.tamanio, FontStyle.Regular)
+        vfont.Dispose()
+        vfont = New Font("Arial", vctl.vclie_dir.tamanio, FontStyle.Regular)
         Ypos = vctl.vclie_dir.margen_sup
         e.Graphics.DrawString(vVenta.cliente_dir_venta & "-" & vVenta.cliente_loc_venta, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
 
         '' CUIT
         Xpos = vctl.vcuit.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vcuit.tamanio, FontStyle.Regular)
         Ypos = vctl.vcuit.margen_sup
         e.Graphics.DrawString(vVenta.cliente_cuit, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
@@ -87,11 +94,13 @@ Partial Module Configuracion_IMPRESION
 
             '' CANTIDAD
             Xpos = vctl.vcant.margen_izq
+            vfont.Dispose()
             vfont = New Font("Arial", vctl.vcant.tamanio, FontStyle.Regular)
             e.Graphics.DrawString(vGrilla.Item(2, X).Value, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos_cant, vfont.Height))
 
             '' CODIGO
             Xpos = vctl.vcodigo.margen_izq
+            vfont.Dispose()
             vfont = New Font("Arial", vctl.vcodigo.tamanio, FontStyle.Regular)
             ' The code is drawn on the quantity's row position, so both columns stay aligned line
             ' by line.
@@ -99,17 +108,20 @@ Partial Module Configuracion_IMPRESION
 
             '' detalle
             Xpos = vctl.vdetalle.margen_izq
+            vfont.Dispose()
             vfont = New Font("Arial", vctl.vdetalle.tamanio, FontStyle.Regular)
             e.Graphics.DrawString(vGrilla.Item(1, X).Value, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos_detalle, vfont.Height))
 
             '' PRECIO UNITARIO
             vImporte = Math.Round(vGrilla.Item(3, X).Value, inicioCentral.sys_cant_dec)
             Xpos = vctl.vpunit.margen_izq
+            vfont.Dispose()
             vfont = New Font("Arial", vctl.vpunit.tamanio, FontStyle.Regular)
             e.Graphics.DrawString(vImporte.ToString, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos_punit, vfont.Height))
 
             '' IMPORTE
             Xpos = vctl.vimporte.margen_izq
+            vfont.Dispose()
             vfont = New Font("Arial", vctl.vimporte.tamanio, FontStyle.Regular)
             e.Graphics.DrawString(vGrilla.Item(4, X).Value, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos_importe, vfont.Height))
 
@@ -128,9 +140,11 @@ Partial Module Configuracion_IMPRESION
         '' PIE DE VENTA
         '' importe total
         Xpos = vctl.vtotal.margen_izq
+        vfont.Dispose()
         vfont = New Font("Arial", vctl.vtotal.tamanio, FontStyle.Regular)
         Ypos = vctl.vtotal.margen_sup
         e.Graphics.DrawString(vImporteTotal.ToString, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos, vfont.Height))
+        vfont.Dispose()
 
         ' The invoice is a single page, and no continuation page is requested.
         e.HasMorePages = False
@@ -212,6 +226,8 @@ Partial Module Configuracion_IMPRESION
                 ' Prints sys_can_rem copies, uncollated. Page bounds of 0 and 0 print every page.
                 imp_Rem_obj.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        imp_Rem_obj.Close()
+        imp_Rem_obj.Dispose()
 
     End Sub
 
