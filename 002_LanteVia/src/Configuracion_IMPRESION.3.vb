@@ -94,6 +94,7 @@ Partial Module Configuracion_IMPRESION
                     .DestinationOptions = xdisk
                     .FormatOptions = xpdf
                 End With
+                rpt.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 rpt.Export()
             Case Else
                 ' IIf evaluates both branches, so ImpresoraPorDefecto is read even when a named
@@ -104,8 +105,11 @@ Partial Module Configuracion_IMPRESION
                 rpt.Refresh()
                 ' sys_can_rem is the number of copies, and they are not collated. Start and end
                 ' page 0 print every page.
+                rpt.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 rpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
     ''' <summary>
@@ -171,13 +175,17 @@ Partial Module Configuracion_IMPRESION
                     .DestinationOptions = xdisk
                     .FormatOptions = xpdf
                 End With
+                rpt.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 rpt.Export()
             Case Else
                 rpt.PrintOptions.PrinterName = IIf(inicioCentral.sys_imp_Remito = "Impresora por defecto", ImpresoraPorDefecto, inicioCentral.sys_imp_Remito)
                 rpt.SetDataSource(dt)
                 rpt.Refresh()
+                rpt.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 rpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        rpt.Close()
+        rpt.Dispose()
 
     End Sub
 
@@ -259,6 +267,8 @@ Partial Module Configuracion_IMPRESION
                 rpt.SetParameterValue(0, inicioCentral.ctic_enc_rem)
                 rpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        rpt.Close()
+        rpt.Dispose()
     End Sub
 
 End Module
