@@ -147,6 +147,8 @@ Partial Module Configuracion_IMPRESION
                 ' every page.
                 newRpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        newRpt.Close()
+        newRpt.Dispose()
 
     End Sub
 
@@ -265,6 +267,8 @@ Partial Module Configuracion_IMPRESION
                 newRpt.Refresh()
                 newRpt.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        newRpt.Close()
+        newRpt.Dispose()
 
     End Sub
 
