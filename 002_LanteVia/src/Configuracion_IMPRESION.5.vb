@@ -21,81 +21,97 @@ Partial Module Configuracion_IMPRESION
         lapiz = New Font("Arial", vClas.vdia.tamanio, FontStyle.Regular)
         yY = vClas.vdia.margen_sup
         e.Graphics.DrawString(vFechaHoy.ToString("dd"), lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vmes.margen_izq
         lapiz = New Font("Arial", vClas.vmes.tamanio, FontStyle.Regular)
         yY = vClas.vmes.margen_sup
         e.Graphics.DrawString(vFechaHoy.ToString("MM"), lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vanio.margen_izq
         lapiz = New Font("Arial", vClas.vanio.tamanio, FontStyle.Regular)
         yY = vClas.vanio.margen_sup
         e.Graphics.DrawString(vFechaHoy.ToString("yy"), lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vclie_dat.margen_izq
         lapiz = New Font("Arial", vClas.vclie_dat.tamanio, FontStyle.Regular)
         yY = vClas.vclie_dat.margen_sup
         e.Graphics.DrawString("Juan Ejemplo Gomez", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vclie_dir.margen_izq
-        lapiz = New Font("Arial", vClas.vdetalle.tamanio, FontStyle.Regular)
+        lapiz = New Font("Arial", vClas.vclie_dir.tamanio, FontStyle.Regular)
         yY = vClas.vclie_dir.margen_sup
         e.Graphics.DrawString("Calle Ejemplo 123 1er Piso - Ciudad Ejemplo", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vcondiva.margen_izq
         lapiz = New Font("Arial", vClas.vcondiva.tamanio, FontStyle.Regular)
         yY = vClas.vcondiva.margen_sup
         e.Graphics.DrawString("Resp. Inscripto", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vlocalidad.margen_izq
         lapiz = New Font("Arial", vClas.vlocalidad.tamanio, FontStyle.Regular)
         yY = vClas.vlocalidad.margen_sup
         e.Graphics.DrawString("La Plata", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vcuit.margen_izq
         lapiz = New Font("Arial", vClas.vcuit.tamanio, FontStyle.Regular)
         yY = vClas.vcuit.margen_sup
         e.Graphics.DrawString("30-00000000-00", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vcant.margen_izq
         lapiz = New Font("Arial", vClas.vcant.tamanio, FontStyle.Regular)
         yY = vClas.vcant.margen_sup
         e.Graphics.DrawString("1", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vcodigo.margen_izq
         lapiz = New Font("Arial", vClas.vcodigo.tamanio, FontStyle.Regular)
         yY = vClas.vcodigo.margen_sup
         e.Graphics.DrawString("1021ABC", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vdetalle.margen_izq
         lapiz = New Font("Arial", vClas.vdetalle.tamanio, FontStyle.Regular)
         yY = vClas.vdetalle.margen_sup
         e.Graphics.DrawString("CANILLA METAL 1 D", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vpunit.margen_izq
         lapiz = New Font("Arial", vClas.vpunit.tamanio, FontStyle.Regular)
         yY = vClas.vpunit.margen_sup
         e.Graphics.DrawString("52.25", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vimporte.margen_izq
         lapiz = New Font("Arial", vClas.vimporte.tamanio, FontStyle.Regular)
         yY = vClas.vimporte.margen_sup
         e.Graphics.DrawString("52.25", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vsubtot.margen_izq
         lapiz = New Font("Arial", vClas.vsubtot.tamanio, FontStyle.Regular)
         yY = vClas.vsubtot.margen_sup
         e.Graphics.DrawString("42.15", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vtotiva.margen_izq
         lapiz = New Font("Arial", vClas.vtotiva.tamanio, FontStyle.Regular)
         yY = vClas.vtotiva.margen_sup
         e.Graphics.DrawString("10.10", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
         xX = vClas.vtotal.margen_izq
         lapiz = New Font("Arial", vClas.vtotal.tamanio, FontStyle.Regular)
         yY = vClas.vtotal.margen_sup
         e.Graphics.DrawString("52.25", lapiz, Brushes.Black, ConversionCM_to_Pixel(xX, 0), ConversionCM_to_Pixel(yY, lapiz.Height))
+        lapiz.Dispose()
 
 
         ' The test layout always fits on one page.
