@@ -100,7 +100,7 @@ Partial Module Configuracion_IMPRESION
 
         '--------------------------------------------------------DIRECCION
         vCant_X = configRecuperada.vclie_dir.margen_izq
-        vFuente = New Font("Arial", configRecuperada.vdetalle.tamanio, FontStyle.Regular)
+        vFuente = New Font("Arial", configRecuperada.vclie_dir.tamanio, FontStyle.Regular)
         vCant_Y = configRecuperada.vclie_dir.margen_sup
 
         e.Graphics.DrawString(vVenta.cliente_dir_venta & "-" & vVenta.cliente_loc_venta, vFuente, Brushes.Black, ConversionCM_to_Pixel(vCant_X, 0), ConversionCM_to_Pixel(vCant_Y, vFuente.Height))
@@ -115,6 +115,8 @@ Partial Module Configuracion_IMPRESION
 
         '------------------------------------------------------------------------
         For i = vDesde To vHasta - 1
+            dImporte = 0
+            cImporte = 0
 
             '--------------------------------------------------------CANTIDAD
             vCant_X = configRecuperada.vcant.margen_izq
@@ -123,6 +125,7 @@ Partial Module Configuracion_IMPRESION
             ' Grid columns used: 0 code, 1 description, 2 quantity, 4 line total, 6 unit price.
             ' The code shares the quantity column's Y.
             e.Graphics.DrawString(vGrilla.Item(2, i).Value, vFuente, Brushes.Black, ConversionCM_to_Pixel(vCant_X, 0), ConversionCM_to_Pixel(vCant_Mostrar, vFuente.Height))
+            vFuente.Dispose()
 
 
             '--------------------------------------------------------CODIGO
@@ -131,12 +134,14 @@ Partial Module Configuracion_IMPRESION
             vFuente = New Font("Arial", configRecuperada.vcodigo.tamanio, FontStyle.Regular)
 
             e.Graphics.DrawString(vGrilla.Item(0, i).Value, vFuente, Brushes.Black, ConversionCM_to_Pixel(vCant_X, 0), ConversionCM_to_Pixel(vCant_Mostrar, vFuente.Height))
+            vFuente.Dispose()
 
             '--------------------------------------------------------DETALLE
             vDetalle_X = configRecuperada.vdetalle.margen_izq
             vFuente = New Font("Arial", configRecuperada.vdetalle.tamanio, FontStyle.Regular)
 
             e.Graphics.DrawString(vGrilla.Item(1, i).Value, vFuente, Brushes.Black, ConversionCM_to_Pixel(vDetalle_X, 0), ConversionCM_to_Pixel(vDetalle_Mostrar, vFuente.Height))
+            vFuente.Dispose()
 
 
             '---------------------------------------------------------UNITARIO
@@ -149,6 +154,7 @@ Partial Module Configuracion_IMPRESION
             ' Double.ToString uses the current culture and drops trailing zeros, so 12.50 prints
             ' as "12.5".
             e.Graphics.DrawString(dImporte.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vPrecio_X, 0), ConversionCM_to_Pixel(vPrecio_Mostrar, vFuente.Height))
+            vFuente.Dispose()
             '-------------------------------------------------------IMPORTE
             cImporte = Math.Round((dImporte * vGrilla.Item(2, i).Value), My.Forms.inicioCentral.sys_cant_dec)
 
@@ -156,6 +162,7 @@ Partial Module Configuracion_IMPRESION
             vFuente = New Font("Arial", configRecuperada.vimporte.tamanio, FontStyle.Regular)
 
             e.Graphics.DrawString(cImporte.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vTOT_IVA_X, 0), ConversionCM_to_Pixel(vTOT_IVA_Mostrar, vFuente.Height))
+            vFuente.Dispose()
 
             ' Every item line moves all four columns down by the same step, so ten lines span 5.0
             ' units.
@@ -182,14 +189,14 @@ Partial Module Configuracion_IMPRESION
         vFuente = New Font("Arial", configRecuperada.vsubtot.tamanio, FontStyle.Regular)
         vSubtot_y = configRecuperada.vsubtot.margen_sup
 
-        e.Graphics.DrawString(suma_subt_iva_MOSTRAR.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vSubtot_x, 0), ConversionCM_to_Pixel(vSubtot_y, vFuente.Height))
+        e.Graphics.DrawString(subTotal_acum.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vSubtot_x, 0), ConversionCM_to_Pixel(vSubtot_y, vFuente.Height))
 
         '----------------------------------TOTAL IVA
         vTOT_IVA_X_x = configRecuperada.vtotiva.margen_izq
         vFuente = New Font("Arial", configRecuperada.vtotiva.tamanio, FontStyle.Regular)
         vTOT_IVA_X_y = configRecuperada.vtotiva.margen_sup
 
-        e.Graphics.DrawString(subTotal_acum.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vTOT_IVA_X_x, 0), ConversionCM_to_Pixel(vTOT_IVA_X_y, vFuente.Height))
+        e.Graphics.DrawString(suma_subt_iva_MOSTRAR.ToString, vFuente, Brushes.Black, ConversionCM_to_Pixel(vTOT_IVA_X_x, 0), ConversionCM_to_Pixel(vTOT_IVA_X_y, vFuente.Height))
 
         '-----------------------------------TOTAL
 
