@@ -31,6 +31,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetParameterValue(0, inicioCentral.com_nombre)
         ' One copy, not collated; start and end page 0 mean every page of the report is printed.
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_TSC_51x24(ByVal unaQuery As String)
@@ -47,6 +49,8 @@ Partial Module Configuracion_IMPRESION
         ' Refresh.
         reportDoc.SetParameterValue(0, inicioCentral.com_nombre)
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_TSC_38x20(ByVal unaQuery As String)
@@ -62,6 +66,8 @@ Partial Module Configuracion_IMPRESION
         ' Unlike the 51x24 layouts, no parameter is set, so this report receives only the query
         ' rows.
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_TSC_34x15(ByVal unaQuery As String)
@@ -75,6 +81,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_HONEYWEEL_50x25(ByVal unaQuery As String)
@@ -88,6 +96,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_38x20(ByVal unaQuery As String)
@@ -103,6 +113,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_29x20(ByVal unaQuery As String)
@@ -118,6 +130,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_40x30(ByVal unaQuery As String)
@@ -131,6 +145,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_29x20_NEW(ByVal unaQuery As String)
@@ -144,6 +160,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_24x60(ByVal unaQuery As String)
@@ -157,6 +175,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_ZEBRA_50x25(ByVal unaQuery As String)
@@ -170,6 +190,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_90x29(ByVal unaQuery As String)
@@ -184,6 +206,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_25x15(ByVal unaQuery As String)
@@ -197,6 +221,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_29x42(ByVal unaQuery As String)
@@ -210,6 +236,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_30x15(ByVal unaQuery As String)
@@ -223,6 +251,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_17x54(ByVal unaQuery As String)
@@ -236,6 +266,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_62x20_x2(ByVal unaQuery As String)
@@ -249,6 +281,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_62x20_x1(ByVal unaQuery As String)
@@ -262,6 +296,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_62x20_Art(ByVal unaQuery As String)
@@ -275,6 +311,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_62x29(ByVal unaQuery As String)
@@ -288,6 +326,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_BROTHER_62x29_sp(ByVal unaQuery As String)
@@ -301,6 +341,8 @@ Partial Module Configuracion_IMPRESION
         reportDoc.SetDataSource(dtReporteEtiqueta)
         reportDoc.Refresh()
         reportDoc.PrintToPrinter(1, False, 0, 0)
+        reportDoc.Close()
+        reportDoc.Dispose()
     End Sub
 
 
@@ -410,6 +452,11 @@ Partial Module Configuracion_IMPRESION
             ' The error is shown and then swallowed. The caller gets no return value or exception,
             ' so it cannot tell whether the file at unPath was written.
             MsgBox("Se produjo el siguiente error: " & Err.Description, MsgBoxStyle.Critical, vsistema_nombre)
+
+        Finally
+
+            reportDoc.Close()
+            reportDoc.Dispose()
 
         End Try
 
