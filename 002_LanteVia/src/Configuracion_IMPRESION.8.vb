@@ -85,14 +85,17 @@ Partial Module Configuracion_IMPRESION
         ' configured rem_format is ignored. The two codes exclude each other, so their order does
         ' not matter.
         If inicioCentral.com_empcodigo = 1418 Then
+            report.Dispose()
             report = New imp_REMITO_v2_alnotro
         End If
 
 
         If inicioCentral.com_empcodigo = 1543 Then
+            report.Dispose()
             report = New imp_REMITO_v2_horiz_RF
         End If
 
+        Try
         Dim da As New OdbcDataAdapter(qry, class_ConexionODBC.CONN_STRING)
         Dim dt As New DataTable
 
@@ -183,6 +186,10 @@ Partial Module Configuracion_IMPRESION
                 ' Prints sys_can_rem copies uncollated. Start and end page 0 prints every page.
                 report.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        Finally
+            report.Close()
+            report.Dispose()
+        End Try
 
     End Sub
 
@@ -241,14 +248,17 @@ Partial Module Configuracion_IMPRESION
         ' These overrides use the delivery note layouts, not an ENTREGA layout, and still run
         ' after the format choice.
         If inicioCentral.com_empcodigo = 1418 Then
+            report.Dispose()
             report = New imp_REMITO_v2_alnotro
         End If
 
 
         If inicioCentral.com_empcodigo = 1543 Then
+            report.Dispose()
             report = New imp_REMITO_v2_horiz_RF
         End If
 
+        Try
         Dim da As New OdbcDataAdapter(qry, class_ConexionODBC.CONN_STRING)
         Dim dt As New DataTable
 
@@ -331,6 +341,10 @@ Partial Module Configuracion_IMPRESION
                 report.Refresh()
                 report.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        Finally
+            report.Close()
+            report.Dispose()
+        End Try
 
     End Sub
 
