@@ -64,8 +64,11 @@ Partial Module Configuracion_IMPRESION
         ' Company code 1418 replaces whatever layout rem_format chose above. This check must stay
         ' after the Select Case, or the chosen layout would win.
         If inicioCentral.com_empcodigo = 1418 Then
+            repREMITO.Close()
+            repREMITO.Dispose()
             repREMITO = New imp_REMITO_v2_alnotro
         End If
+        Try
 
         ' Fill opens and closes the connection itself. If the number matches no sale, the table is
         ' empty and the report gets no rows.
@@ -151,6 +154,10 @@ Partial Module Configuracion_IMPRESION
                 ' leaves copies uncollated.
                 repREMITO.PrintToPrinter(inicioCentral.sys_can_rem, False, 0, 0)
         End Select
+        Finally
+            repREMITO.Close()
+            repREMITO.Dispose()
+        End Try
 
     End Sub
 
@@ -206,6 +213,7 @@ Partial Module Configuracion_IMPRESION
             Case "Factura Ticket 80cm con logo" : repFactB = New imp_factura_B_AFIP_80cm_logo
             Case Else : repFactB = New imp_factura_B_AFIP_v2
         End Select
+        Try
 
         Dim da As New OdbcDataAdapter(unComando, class_ConexionODBC.CONN_STRING)
         Dim ds As New DataTable
@@ -300,6 +308,10 @@ Partial Module Configuracion_IMPRESION
                 ' Copies come from sys_can_fb. Start and end page 0 print every page.
                 repFactB.PrintToPrinter(inicioCentral.sys_can_fb, False, 0, 0)
         End Select
+        Finally
+            repFactB.Close()
+            repFactB.Dispose()
+        End Try
 
     End Sub
 
