@@ -63,74 +63,88 @@ Partial Module Configuracion_IMPRESION
         fuente = New Font("Arial", mConfiguracion_CLASS.vdia.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vdia.margen_sup
         e.Graphics.DrawString(dtFecha.ToString("dd"), fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vmes.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vmes.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vmes.margen_sup
         e.Graphics.DrawString(dtFecha.ToString("MM"), fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vanio.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vanio.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vanio.margen_sup
         e.Graphics.DrawString(dtFecha.ToString("yy"), fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vclie_dat.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vclie_dat.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vclie_dat.margen_sup
         e.Graphics.DrawString("Cliente De Prueba", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vclie_dir.margen_izq    'columna izquierda
-        fuente = New Font("Arial", mConfiguracion_CLASS.vdetalle.tamanio, FontStyle.Regular)
+        fuente = New Font("Arial", mConfiguracion_CLASS.vclie_dir.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vclie_dir.margen_sup
         e.Graphics.DrawString("Calle Ejemplo 123 1er Piso - Ciudad Ejemplo", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vcondiva.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vcondiva.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vcondiva.margen_sup
         e.Graphics.DrawString("Resp. Inscripto", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vlocalidad.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vlocalidad.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vlocalidad.margen_sup
 
         e.Graphics.DrawString("Ciudad Ejemplo", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vcuit.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vcuit.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vcuit.margen_sup
 
         e.Graphics.DrawString("30-12345678-9", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vcant.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vcant.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vcant.margen_sup
 
         e.Graphics.DrawString("2", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vcodigo.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vcodigo.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vcodigo.margen_sup
         e.Graphics.DrawString("1021ABC", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vdetalle.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vdetalle.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vdetalle.margen_sup
         e.Graphics.DrawString("GRIFERIA SOBREMESADA V.RED PAFFONI", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vpunit.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vpunit.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vpunit.margen_sup
         e.Graphics.DrawString("22.35", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vimporte.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vimporte.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vimporte.margen_sup
         e.Graphics.DrawString("44.7", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
         x = mConfiguracion_CLASS.vtotal.margen_izq    'columna izquierda
         fuente = New Font("Arial", mConfiguracion_CLASS.vtotal.tamanio, FontStyle.Regular)
         y = mConfiguracion_CLASS.vtotal.margen_sup
         e.Graphics.DrawString("44.7", fuente, Brushes.Black, ConversionCM_to_Pixel(x, 0), ConversionCM_to_Pixel(y, fuente.Height))
+        fuente.Dispose()
 
 
         ' The calibration test is always a single page.
