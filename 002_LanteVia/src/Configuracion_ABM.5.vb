@@ -74,10 +74,10 @@ Partial Public Class Configuracion_ABM
     End Sub
 
     Private Sub bSubirImagen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bSubirImagen.Click
-        ' If the picker is cancelled or the file is refused, GuardoImagen still runs and saves the
-        ' image already in the box.
+        Dim actual As Image = pImagenTipo.Image
         Call abrir_imagen()
-        Call GuardoImagen()
+        ' The save only runs when a new picture was loaded into the box.
+        If pImagenTipo.Image IsNot actual Then Call GuardoImagen()
     End Sub
 
     Private Sub GuardoImagen()
@@ -87,7 +87,7 @@ Partial Public Class Configuracion_ABM
             ' The logo is re-encoded as JPEG whatever its source format. If the box holds no image
             ' this throws, and the error goes to the message box below.
             Me.pImagenTipo.Image.Save(stream, System.Drawing.Imaging.ImageFormat.Jpeg)
-            cmd.Parameters.Add("", OdbcType.VarBinary).Value = stream.GetBuffer()
+            cmd.Parameters.Add("", OdbcType.VarBinary).Value = stream.ToArray()
             ' Each company (ent_id) has its own logo row. The UPDATE affects no rows when that row
             ' does not exist.
             cmd.Parameters.Add("", OdbcType.VarChar).Value = vclass_login.ent_id
@@ -117,8 +117,11 @@ Partial Public Class Configuracion_ABM
                 MsgBox("Error, la imagen no debe superar los 100k", MsgBoxStyle.Critical, vsistema_nombre)
                 Exit Sub
             Else
-                ' Image.FromFile keeps the file open for as long as the image is alive.
-                pImagenTipo.Image = Image.FromFile(nomFile)
+                Dim anterior As Image = pImagenTipo.Image
+                Using archivo As Image = Image.FromFile(nomFile)
+                    pImagenTipo.Image = New Bitmap(archivo)
+                End Using
+                If anterior IsNot Nothing Then anterior.Dispose()
             End If
 
         End If

@@ -85,7 +85,7 @@ Public Class Configuracion_WEB
         Exit Sub
 ' Any error while reading or decoding jumps here, leaving whatever image the box already showed.
 salir:
-        leo_img.Close()
+        If leo_img IsNot Nothing Then leo_img.Close()
     End Sub
     Private Sub GuardoImagenPortada()
         Dim iml As OdbcCommand
@@ -97,7 +97,7 @@ salir:
             'Pero antes fijate que le decimos el formato
             PictureBox2.Image.Save(stream, Imaging.ImageFormat.Jpeg)
             'Guardamos los datos
-            iml.Parameters.Add("", OdbcType.VarBinary).Value = stream.GetBuffer
+            iml.Parameters.Add("", OdbcType.VarBinary).Value = stream.ToArray
             iml.Parameters.Add("", OdbcType.VarChar).Value = vclass_login.ent_id
             iml.ExecuteNonQuery()
         Catch ex As Exception
@@ -123,14 +123,18 @@ salir:
                 MsgBox("Error, la imagen no debe superar los 100k", MsgBoxStyle.Critical, vsistema_nombre)
                 Exit Sub
             End If
-            PictureBox2.Image = System.Drawing.Image.FromFile(direccion)
+            Dim anterior As System.Drawing.Image = PictureBox2.Image
+            Using archivo As System.Drawing.Image = System.Drawing.Image.FromFile(direccion)
+                PictureBox2.Image = New System.Drawing.Bitmap(archivo)
+            End Using
+            If anterior IsNot Nothing Then anterior.Dispose()
         End If
     End Sub
     Private Sub bCambiarImagenPortada_Click(sender As Object, e As EventArgs) Handles bCambiarImagenPortada.Click
+        Dim actual As System.Drawing.Image = PictureBox2.Image
         Call abrir_imagenPortada()
-        ' This save runs even when the dialog was cancelled or the file rejected, so the picture
-        ' currently shown is written again.
-        Call GuardoImagenPortada()
+        ' The save only runs when a new picture was loaded into the box.
+        If PictureBox2.Image IsNot actual Then Call GuardoImagenPortada()
     End Sub
 
     Private Sub menuGuardar_Click(sender As Object, e As EventArgs) Handles menuGuardar.Click
