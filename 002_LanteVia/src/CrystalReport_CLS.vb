@@ -52,7 +52,7 @@ Partial Public Class CrystalReport
         Dim oDa As New OdbcDataAdapter(unaQuery, CONN_STRING)
         Dim oDs As New DataTable
         oDa.Fill(oDs)
-        rptDoc.SetParameterValue(0, "demo")
+        rptDoc.SetParameterValue(0, valorNombre.Value)
         rptDoc.SetDataSource(oDs)
         rptDoc.Refresh()
         CrystalReportViewer1.ReportSource = rptDoc
@@ -315,6 +315,8 @@ Partial Public Class CrystalReport
         rptDoc.DataDefinition.ParameterFields.Item("unTitulo").CurrentValues.Add(valorNombre)
         rptDoc.Refresh()
         rptDoc.PrintToPrinter(1, False, 0, 0)
+        rptDoc.Close()
+        rptDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_INFORME_VALORIZADO(ByVal unaQuery As String, ByVal unTitulo As String)
@@ -874,6 +876,8 @@ Partial Public Class CrystalReport
             .FormatOptions = pdfOpts
         End With
         rptDoc.Export()
+        rptDoc.Close()
+        rptDoc.Dispose()
     End Sub
 
     Public Sub AbroReporte_NOTA_CREDITO(ByVal unaQuery As String)
