@@ -61,6 +61,7 @@ Public Class DEPOSITOS_VPS_ABM
 
     Private Sub grilla_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grilla.CellClick
         Dim fila As Integer
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         fila = grilla.CurrentRow.Index
         tcod.Text = grilla.Item(0, fila).Value
         tdes.Text = grilla.Item(1, fila).Value
@@ -218,8 +219,14 @@ Public Class DEPOSITOS_VPS_ABM
         ' OpenWrite does not truncate, so the old file is deleted first; otherwise a shorter
         ' export would keep old trailing bytes.
         archivo = Application.StartupPath & "\" & vtitulo & ".csv"
-        System.IO.File.Delete(archivo)
-        Dim fs As System.IO.Stream = System.IO.File.OpenWrite(archivo)
+        Dim fs As System.IO.Stream
+        Try
+            System.IO.File.Delete(archivo)
+            fs = System.IO.File.OpenWrite(archivo)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, vsistema_nombre)
+            Exit Sub
+        End Try
         Dim ss As New System.IO.StreamWriter(fs, System.Text.Encoding.UTF8)
         cont = ""
         For y = 0 To c - 1
