@@ -50,6 +50,7 @@ Public Class ENTIDAD_USUARIOS
         Dim cmd As New OdbcCommand(tSql, CONN)
         Dim rs As OdbcDataReader
         rs = cmd.ExecuteReader
+        Try
         ' The grid is cleared before refilling so repeated refreshes do not stack rows.
         grilla.Rows.Clear()
         Do While rs.Read
@@ -57,7 +58,10 @@ Public Class ENTIDAD_USUARIOS
             rs.GetString(0), rs.GetString(1), rs.GetString(2), rs.GetString(3), rs.GetString(4))
         Loop
         litems.Text = "Cantidad de Items en Seleccion: " & grilla.RowCount
-        rs.Close()
+        Finally
+            rs.Close()
+            cmd.Dispose()
+        End Try
 
 
     End Sub
@@ -111,9 +115,10 @@ Public Class ENTIDAD_USUARIOS
         vRespuesta = MessageBox.Show("Esta seguro que desea eliminar el acceso al usuario " & tUSU & " de la Entidad  " & lentidad.Text & "?", vsistema_nombre, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         ' The default button is No, so Enter cancels the delete.
         If vRespuesta = MsgBoxResult.Yes Then
-            ExecuteTransaction(tSql)
-            CargoEventoLog(vlog, tLog)
-            ActualizoGrilla()
+            If ExecuteTransaction(tSql) Then
+                CargoEventoLog(vlog, tLog)
+                ActualizoGrilla()
+            End If
         End If
 
 
