@@ -11,7 +11,7 @@ Public Class GASTOS_ABM
 
         ccaja.Text = "SI"
         LlenoCombo_GASTOS_DETALLE(cgast)
-        cgast.Text = cgast.Items(0)
+        If cgast.Items.Count > 0 Then cgast.Text = cgast.Items(0)
     End Sub
 
     Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click

@@ -496,8 +496,7 @@ Partial Module LIBRERIAS
 
 #Region "LlenoCombo_GASTOS_DETALLE"
     ''' <summary>
-    ''' The table must have at least one row. Setting SelectedIndex to 0 on an empty list raises an
-    ''' ArgumentOutOfRangeException.
+    ''' Selects the first row; an empty table leaves the combo with no selection.
     ''' </summary>
     Sub LlenoCombo_GASTOS_DETALLE(ByRef unCombo As ComboBox)
         Dim rec_cuentas As OdbcCommand
@@ -512,7 +511,7 @@ Partial Module LIBRERIAS
         While reader_cuentas.Read
             unCombo.Items.Add(reader_cuentas.GetString(0))
         End While
-        unCombo.SelectedIndex = 0
+        If unCombo.Items.Count > 0 Then unCombo.SelectedIndex = 0
         reader_cuentas.Close()
     End Sub
 #End Region
