@@ -138,10 +138,11 @@ Public Class Gastos_Detalle_ABM
             MessageBoxDefaultButton.Button2)
 
             If result = MsgBoxResult.Yes Then
-                class_ConexionODBC.ExecuteTransaction(sql)
-                class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text)
-                ActualizoGrilla()
-                inicializoCampos()
+                If class_ConexionODBC.ExecuteTransaction(sql) Then
+                    class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text)
+                    ActualizoGrilla()
+                    inicializoCampos()
+                End If
             End If
 
         End If
@@ -166,9 +167,14 @@ Public Class Gastos_Detalle_ABM
         Next
         Dim path As String = Application.StartupPath & "\" & nombreArchivo & ".csv"
 
-        System.IO.File.Delete(path)
-
-        Dim pathFile As System.IO.Stream = System.IO.File.OpenWrite(path)
+        Dim pathFile As System.IO.Stream = Nothing
+        Try
+            System.IO.File.Delete(path)
+            pathFile = System.IO.File.OpenWrite(path)
+        Catch ex As System.IO.IOException
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ex.Source)
+            Exit Sub
+        End Try
         Dim sr As New System.IO.StreamWriter(pathFile, System.Text.Encoding.UTF8)
 
         Dim str As Object = ""
