@@ -37,7 +37,7 @@ Public Class INFORME_TRANSPORTISTAS_ENTREGAS
 
         Try
 
-            Dim consulta As String = "SELECT  fecha as Fecha ,  prod_id as Codigo, prod_desc as Producto, sum(prod_cant) as Cant, clie_transport as Transportista  FROM view_ventas_detalle  " & Condiciones() & "  group by prod_id, clie_transport "
+            Dim consulta As String = "SELECT  max(fecha) as Fecha ,  prod_id as Codigo, max(prod_desc) as Producto, sum(prod_cant) as Cant, clie_transport as Transportista  FROM view_ventas_detalle  " & Condiciones() & "  group by prod_id, clie_transport "
 
 
             Dim adaptador = New OdbcDataAdapter(consulta, class_ConexionODBC.CONN_STRING)
