@@ -341,7 +341,8 @@ L0:
 
         cmd_CONF = New OdbcCommand("SELECT prod_observaciones  FROM productos WHERE prod_id = ? and vps_id = '" & vclass_login.VPS_ID & "' ", CONN)
         cmd_CONF.Parameters.Add(New OdbcParameter("prod_id", If(unProdID, "")))
-        respuesta = cmd_CONF.ExecuteScalar
+        Dim valor As Object = cmd_CONF.ExecuteScalar
+        respuesta = If(IsDBNull(valor), "", valor)
         Return respuesta
 
     End Function
@@ -396,7 +397,7 @@ L0:
 
             ' Bundle price = cost × (1 + rent/100), e.g. cost 200 and rent 25 give 250. Rows with
             ' prod_rent 0 keep their price. This runs outside any transaction.
-            cmd.CommandText = "UPDATE productos_bulto set prod_pre = (select (prod_precos* ((prod_rent/100)+1)) from productos where productos.prod_id = productos_bulto.prod_id AND vps_id = " & vclass_login.ent_id & " )  WHERE prod_id= ? and prod_rent <> 0 "
+            cmd.CommandText = "UPDATE productos_bulto set prod_pre = (select (prod_precos* ((prod_rent/100)+1)) from productos where productos.prod_id = productos_bulto.prod_id AND vps_id = " & vclass_login.VPS_ID & " )  WHERE prod_id= ? and prod_rent <> 0 "
             cmd.Parameters.Add(New OdbcParameter("prod_id", If(unProd, "")))
             cmd.ExecuteNonQuery()
 
@@ -485,6 +486,7 @@ L0:
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            Throw
         End Try
     End Sub
 #End Region
