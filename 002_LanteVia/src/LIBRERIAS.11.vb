@@ -328,8 +328,8 @@ errHandler:
             unprod_id = prodrow.Item("prod_id")
             If Recupero_Producto_Configuracion_Costos_AUTOMATICA(unprod_id, tran) = "AUTOMATICO" Then
                 unCosto = Recupero_Costo_Automatico_SubProducto(unprod_id, tran, unVPSid)
-                ' Passing 0 makes the repricing use the logged-in branch, not unVPSid.
-                ACTUALIZO_PRECIOS_segun_costo_proveedor(unprod_id, unCosto, tran, 0)
+                ' The repricing is written to the kit in branch unVPSid.
+                ACTUALIZO_PRECIOS_segun_costo_proveedor(unprod_id, unCosto, tran, unVPSid)
             End If
         Next
     End Sub
@@ -348,13 +348,16 @@ errHandler:
                 If Existe_Producto_En_Deposito(unProdID, unaSucu, tran) Then
                     UPDATE_PRODUCTO_EN_SUCURSAL(unProdID, unaSucu, tran)
                 Else
-                    ALTA_PRODUCTO_EN_SUCURSAL(unProdID, unaSucu, tran)
+                    If ALTA_PRODUCTO_EN_SUCURSAL(unProdID, unaSucu, tran) Then
+                        Throw New Exception("No se pudo dar de alta el producto en la sucursal " & unaSucu)
+                    End If
                 End If
             Next
         Catch ex As Exception
-            ' The exception is not rethrown, so the caller gets no error, and tran is already
-            ' rolled back and cannot be committed.
+            ' tran is rolled back here and cannot be committed; the exception is rethrown to the
+            ' caller.
             tran.Rollback()
+            Throw
         End Try
     End Sub
     ''' <summary>
