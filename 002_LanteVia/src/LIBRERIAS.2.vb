@@ -337,6 +337,7 @@ Partial Module LIBRERIAS
         rs.Close()
         Exit Sub
 CASO_ERROR:
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         MsgBox("Se produjo el siguiente error: " & Err.Description, MsgBoxStyle.Critical, vsistema_nombre)
     End Sub
 
@@ -501,7 +502,7 @@ CASO_ERROR:
 
     ''' <summary>
     ''' Matches valor as text against the string Convertir gives for unValor. Returns 0 when there
-    ''' is no row or on error.
+    ''' is no row; an error is passed to the caller.
     ''' </summary>
     Public Function Recupero_IVA_ID_SEGUN_VALOR(ByVal unValor As Double, tran As System.Data.Odbc.OdbcTransaction) As Double
         On Error GoTo CASO_ERROR
@@ -521,7 +522,9 @@ CASO_ERROR:
 
         Exit Function
 CASO_ERROR:
-        class_ConexionODBC.CrearConexion()
+        Dim ex As Exception = Err.GetException()
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_SUBRUBRO_ID(ByVal unaDescrip As String) As Integer
@@ -568,7 +571,9 @@ CASO_ERROR:
 
         Exit Function
 CASO_ERROR:
-        class_ConexionODBC.CrearConexion()
+        Dim ex As Exception = Err.GetException()
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_SUBRUBRO3_ID(ByVal unaDescrip As String) As Integer
@@ -614,7 +619,9 @@ CASO_ERROR:
 
         Exit Function
 CASO_ERROR:
-        class_ConexionODBC.CrearConexion()
+        Dim ex As Exception = Err.GetException()
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+        Throw ex
     End Function
 
 End Module

@@ -84,8 +84,7 @@ error_handler:
         strSql = "SELECT id from marcas WHERE descrip = ? "
         objCMD = New System.Data.Odbc.OdbcCommand(strSql, CONN)
         objCMD.Parameters.Add("@descrip", If(unaDescrip, ""))
-        ' When CONN has an open transaction, the command needs it assigned or ExecuteReader
-        ' raises, and the handler would then return 0.
+        ' When CONN has an open transaction, the command needs it assigned or ExecuteReader raises.
         objCMD.Transaction = tran
         dataReader = objCMD.ExecuteReader
         If dataReader.Read Then
@@ -94,8 +93,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_LOCALIDAD_ID(ByVal unaDescrip As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
@@ -116,8 +116,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_PROVEEDOR_ID_PRODUCTO(ByVal unProdID As String, ByVal tran As System.Data.Odbc.OdbcTransaction) _
@@ -164,8 +165,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_PROVEEDOR_ID(ByVal unaDescrip As String) As Integer
@@ -246,8 +248,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
     Public Function Recupero_CLIENTE_DESC(ByVal unClieID As Integer) As String
@@ -388,8 +391,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
     ''' <summary>
@@ -441,8 +445,9 @@ error_handler:
         dataReader.Close()
         Exit Function
 error_handler:
-        CrearConexion()
-        Exit Function
+        Dim ex As Exception = Err.GetException()
+        If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then dataReader.Close()
+        Throw ex
     End Function
 
 
