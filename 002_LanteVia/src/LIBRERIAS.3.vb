@@ -643,9 +643,9 @@ error_handler:
         objCMD.Parameters.Add("@prod_id", If(unProdID, ""))
         dataReader = objCMD.ExecuteReader
 
-        ' SUM over no matching rows gives NULL, and GetDouble on it raises. This function has no
-        ' handler, so the caller gets the exception.
-        If dataReader.Read Then
+        ' SUM over no matching rows gives NULL, which leaves the result at 0. This function has no
+        ' handler, so other failures reach the caller.
+        If dataReader.Read AndAlso Not dataReader.IsDBNull(0) Then
             Stock_Producto_en_Remito = dataReader.GetDouble(0)
         End If
         dataReader.Close()
