@@ -293,7 +293,7 @@ salir:
         dr.Close()
     End Sub
     Public Sub LlenoCombo_Vendedores_NomYApellido(ByRef unCombo As ComboBox)
-        On Error Resume Next
+        On Error GoTo salir
         Dim sql As String
 
         sql = "SELECT nomyape FROM vendedores where activo ='SI' "
@@ -310,8 +310,12 @@ salir:
 
         Loop
 
-        unCombo.SelectedIndex = 0
+        If unCombo.Items.Count > 0 Then unCombo.SelectedIndex = 0
         dr.Close()
+        Exit Sub
+salir:
+        MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & Err.Description, MsgBoxStyle.Critical, vsistema_nombre)
+        If dr IsNot Nothing Then dr.Close()
     End Sub
 
     Public Function Existe_Venta(ByVal unNumero As Double) As Boolean
@@ -435,6 +439,7 @@ salir:
         Dim unNombre As String
         Dim unStockCri As Double
         Dim unProdId_Aux As String = ""
+        Dim aConnection As OleDbConnection = Nothing
 
         comm1.Connection = class_ConexionODBC.CONN
 
@@ -453,7 +458,7 @@ salir:
             sqlOLEDB_ = "SELECT TOP 10000 * FROM productos p INNER JOIN rubros r on p.rubro_id = r.rubro_id ORDER BY producto_id  "
 
 
-            Dim aConnection As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>")
+            aConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>")
             Dim aCommand As OleDbCommand = New OleDbCommand(sqlOLEDB_, aConnection)
 
             aConnection.Open()
@@ -580,6 +585,7 @@ salir:
 
 
             aReader.Close()
+            tran.Commit()
 
             vSql = "DELETE FROM (SELECT TOP 10000 * FROM Productos order by producto_id)"
             Dim aCommand1 As OleDbCommand = New OleDbCommand(vSql, aConnection)
@@ -591,9 +597,6 @@ salir:
             Configuracion_ABM.Cursor = Cursors.Default
             MsgBox("La importacion fue efectuada correctamente", MsgBoxStyle.Information, vsistema_nombre)
 
-
-            tran.Commit()
-
         Catch ex As Exception
             Configuracion_ABM.tmail_cuerpo.Text = vSql
 
@@ -601,6 +604,7 @@ salir:
 
             Try
                 Configuracion_ABM.Cursor = Cursors.Default
+                If aConnection IsNot Nothing Then aConnection.Close()
                 tran.Rollback()
             Catch
 
@@ -618,6 +622,7 @@ salir:
 
         comm1.Connection = class_ConexionODBC.CONN
 
+        Dim aConnection As OleDbConnection = Nothing, aConnection1 As OleDbConnection = Nothing
         Dim tran As OdbcTransaction
         tran = class_ConexionODBC.CONN.BeginTransaction
 
@@ -638,7 +643,7 @@ salir:
             Dim sqlOLEDB_ As String
             'clientes
             sqlOLEDB_ = "SELECT * FROM z_clientes "
-            Dim aConnection As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>;Mode=Read")
+            aConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>;Mode=Read")
             Dim aCommand As OleDbCommand = New OleDbCommand(sqlOLEDB_, aConnection)
 
             aConnection.Open()
@@ -665,7 +670,7 @@ salir:
             aReader.Close()
             aConnection.Close()
             sqlOLEDB_ = "SELECT round(sum(monto),2) as mon, cliente_id from  clientes_movimientos group by cliente_id "
-            Dim aConnection1 As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>;Mode=Read")
+            aConnection1 = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ruta & ";Jet OLEDB:Database Password=<MDB_PASSWORD>;Mode=Read")
             Dim aCommand1 As OleDbCommand = New OleDbCommand(sqlOLEDB_, aConnection1)
 
             aConnection1.Open()
@@ -688,7 +693,8 @@ salir:
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & vSql, MsgBoxStyle.Critical, vsistema_nombre)
 
             Try
-
+                If aConnection IsNot Nothing Then aConnection.Close()
+                If aConnection1 IsNot Nothing Then aConnection1.Close()
                 tran.Rollback()
             Catch
 
