@@ -105,6 +105,7 @@ Partial Module LIBRERIAS
             CONSU.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            Throw
         End Try
     End Sub
     Sub SiguienteNumeracionTalonario(ByVal unTalonario As String)
@@ -120,6 +121,7 @@ Partial Module LIBRERIAS
             CONSU.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -217,8 +219,6 @@ Partial Module LIBRERIAS
     ''' </summary>
     Function Recupero_VENTA_ULTIMO_NUMERO(ByVal unTipo As String) As Double
 
-        ' A failing statement is skipped here instead of raised.
-        On Error Resume Next
         Dim CAMPO As String = ""
 
         ' A key not listed here leaves CAMPO empty, and the query text is then not valid SQL.
@@ -263,7 +263,7 @@ Partial Module LIBRERIAS
         Dim reader_comando As OdbcDataReader
         reader_comando = rec_comando.ExecuteReader()
 
-        If reader_comando.Read Then
+        If reader_comando.Read AndAlso Not reader_comando.IsDBNull(0) Then
             Recupero_VENTA_ULTIMO_NUMERO = reader_comando.GetString(0)
         Else
             Recupero_VENTA_ULTIMO_NUMERO = 0
@@ -608,7 +608,7 @@ Partial Module LIBRERIAS
         REC_EMPRESAS.Parameters.Add(New OdbcParameter("?", unProv))
         READER_EMPRESAS = REC_EMPRESAS.ExecuteReader()
         If READER_EMPRESAS.Read Then
-            RECUPERO_GANANCIA_PROVEEDOR = READER_EMPRESAS.GetString(0)
+            RECUPERO_GANANCIA_PROVEEDOR = Double.Parse(READER_EMPRESAS.GetString(0), System.Globalization.CultureInfo.InvariantCulture)
         Else
             RECUPERO_GANANCIA_PROVEEDOR = 0
         End If
