@@ -471,7 +471,7 @@ eh:     Return "LICENCIA NO VALIDA"
     End Sub
 
     ''' <summary>
-    ''' Unblocks enabled-NO clients whose last payment is at most seg_bloq_ctacte days old and whose
+    ''' Unblocks enabled-NO clients whose last payment is less than seg_bloq_ctacte days old and whose
     ''' cant_cta_blq is 3 or less. No balance condition applies here. Each automatic unblock adds 1
     ''' to cant_cta_blq, so a client at 3 is unblocked once more, reaches 4, and is never unblocked
     ''' automatically again.
@@ -480,7 +480,7 @@ eh:     Return "LICENCIA NO VALIDA"
         Dim cmd As New OdbcCommand
         cmd.Connection = CONN
 
-        Dim sql As String = "SELECT distinct clie_id FROM view_clientes_dias v INNER JOIN cuenta_corriente cc ON v.clie_id=cc.cliente_id where DiasUltPay <= '" & inicioCentral.seg_bloq_ctacte & "'  AND clie_hab_cta = 'NO' AND  cant_cta_blq <=3  "
+        Dim sql As String = "SELECT distinct clie_id FROM view_clientes_dias v INNER JOIN cuenta_corriente cc ON v.clie_id=cc.cliente_id where DiasUltPay < '" & inicioCentral.seg_bloq_ctacte & "'  AND clie_hab_cta = 'NO' AND  cant_cta_blq <=3  "
         Dim da As New Odbc.OdbcDataAdapter(sql, CONN_STRING)
         Dim tbl As New DataTable
         da.Fill(tbl)
