@@ -366,7 +366,7 @@ ErrorHandler:
         Dim operacion As String = ""
         ' The sale is looked up in the factura table by fact_id.
         cmd = New OdbcCommand("SELECT operacion_tp FROM factura v where fact_id= '" & CStr(unaVentaID) & "' ", class_ConexionODBC.CONN)
-        operacion = CStr(cmd.ExecuteScalar())
+        operacion = Convert.ToString(cmd.ExecuteScalar())
         Return operacion
     End Function
 
