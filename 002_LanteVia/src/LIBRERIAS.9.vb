@@ -162,7 +162,7 @@ err1:
 
     Sub LlenoCombo_TIPO_MERCADERIA(ByRef unCombo As ComboBox, ByVal unVPSID As Double)
         Dim consulta As String
-        consulta = "SELECT tipo_id, descrip FROM productos_tipo WHERE vps_id= " & vclass_login.VPS_ID & " order by descrip "
+        consulta = "SELECT tipo_id, descrip FROM productos_tipo WHERE vps_id= " & unVPSID & " order by descrip "
 
         ' The adapter opens its own connection from CONN_STRING, so it does not see uncommitted
         ' changes made on CONN.
