@@ -137,6 +137,12 @@ Module LIBRERIA_FISCAL_HASAR
             .TratarDeCancelarTodo()
         End With
     End Sub
+    Private Sub FinalizoHASAR()
+        Try
+            ImpresoraHasar.Finalizar()
+        Catch
+        End Try
+    End Sub
     Public Sub CierreZ_HASAR()
         Try
             With ImpresoraHasar
@@ -145,13 +151,14 @@ Module LIBRERIA_FISCAL_HASAR
                 .Comenzar()
                 .PrecioBase = False
                 .TratarDeCancelarTodo()
-                ' If ReporteZ throws, Finalizar is skipped and the error is only shown, not
-                ' rethrown. Callers cannot tell that the closure failed.
+                ' If ReporteZ throws, the session is ended in the Catch and the error is only
+                ' shown, not rethrown. Callers cannot tell that the closure failed.
                 .ReporteZ()
                 .Finalizar()
             End With
 
         Catch ex As Exception
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al intentar realizar el Cierre Z" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
         End Try
 
@@ -221,6 +228,7 @@ Module LIBRERIA_FISCAL_HASAR
             End With
             Return True
         Catch ex As Exception
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al imprimir la factura B" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
             Return False
         End Try
@@ -275,6 +283,7 @@ Module LIBRERIA_FISCAL_HASAR
         Catch ex As Exception
             ' The message says the invoice was processed, since the sale already exists before
             ' this function prints it.
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al imprimir la factura A" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "La factura fue procesada pero NO fue impresa.", MsgBoxStyle.Critical, "ATENCION")
             Return False
         End Try
@@ -332,6 +341,7 @@ Module LIBRERIA_FISCAL_HASAR
             End With
             Return True
         Catch ex As Exception
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al generar la nota de credito A" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "La nota de credito NO fue generada.", MsgBoxStyle.Critical, "ATENCION")
             Return False
         End Try
@@ -360,7 +370,7 @@ Module LIBRERIA_FISCAL_HASAR
             InicializoHASAR()
             With ImpresoraHasar
                 .DatosCliente(Microsoft.VisualBasic.Left(unaVenta.cliente_desc_venta, 40), unaVenta.cliente_cuit, unTipoDocumento, CategoriaIVA_Cliente(unaVenta.cliente_iva_venta), Microsoft.VisualBasic.Left(unaVenta.cliente_dir_venta, 40))
-                .DocumentoDeReferencia(1) = "0001-00000001"
+                .DocumentoDeReferencia(1) = unNroFacturaOriginal
                 If .Modelo = FiscalPrinterLib.ModelosDeImpresoras.MODELO_P320 Then
                     .AbrirDNFH(NOTA_CREDITO_B)
                 Else
@@ -395,6 +405,7 @@ Module LIBRERIA_FISCAL_HASAR
             End With
             Return True
         Catch ex As Exception
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al imprimir la factura B" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
             Return False
         End Try
@@ -438,11 +449,12 @@ Module LIBRERIA_FISCAL_HASAR
                 .CerrarComprobanteFiscal()
                 .Finalizar()
 
-                Guardo_Datos_de_Factura(unaVenta.factura_numero, unStatus, unErrorStatus, unNumeroCbte, "FACTURA B", "", "", "", inicioCentral.vWSDL_PTO_VTA, Now)
+                Guardo_Datos_de_Factura(unaVenta.factura_numero, unStatus, unErrorStatus, unNumeroCbte, "FACTURA C", "", "", "", inicioCentral.vWSDL_PTO_VTA, Now)
 
             End With
             Return True
         Catch ex As Exception
+            FinalizoHASAR()
             MsgBox("Se produjo el siguiente error al imprimir la factura B" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
             Return False
         End Try
