@@ -69,10 +69,10 @@ Public Class MODULO_OPTICA
 
         DTRImagen.Close()
         Exit Sub
-' Any error while loading the logo lands here. The reader is closed, and the picture keeps what it
+' Any error while loading the logo lands here. An open reader is closed, and the picture keeps what it
 ' already had.
 L0:
-        DTRImagen.Close()
+        If DTRImagen IsNot Nothing Then DTRImagen.Close()
 
     End Sub
 
@@ -332,6 +332,7 @@ L0:
 
             Call class_ConexionODBC.CargoEventoLogQuery("Edicion Modulo Optica", mensaje1, sSql)
             MsgBox("Los cambios fueron guardados correctamente", MsgBoxStyle.Information, vsistema_nombre)
+            Me.Close()
 
 
         Catch ex As Exception
@@ -411,6 +412,7 @@ L0:
         ' and inserts a fresh row for this fact_id.
         vExterno = True
         Existe = RegistroSQL.ExecuteReader
+        Try
 
         ' With no matching row, the fields keep whatever they held before.
         If Existe.Read() Then
@@ -457,8 +459,9 @@ L0:
             tclie_nom.Text = Convert.ToString(Existe("clie_nomyape"))
             tclie_tel.Text = Convert.ToString(Existe("clie_telefono"))
         End If
-
-        Existe.Close()
+        Finally
+            Existe.Close()
+        End Try
 
         ' The total is not read from the view, so it is recomputed from the loaded prices.
         Call CalculoTotal()
