@@ -50,6 +50,9 @@ Public Class Marcas_ABM
 
     Private Sub grilla_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grilla.CellClick
         Dim index As Integer
+        If grilla.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         index = grilla.CurrentRow.Index
         tcod.Text = grilla.Item(0, index).Value
         tdes.Text = grilla.Item(1, index).Value
@@ -128,10 +131,11 @@ Public Class Marcas_ABM
         If vedicion Then
             resp = MessageBox.Show("Esta seguro que desea eliminar el item " & tdes.Text & "?", vsistema_nombre, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
             If resp = MsgBoxResult.Yes Then
-                ExecuteTransaction(vsql)
-                Call CargoEventoLog("Eliminacion de Marcas", "Eliminacion de Marcas: " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
-                Call ActualizoGrilla()
-                Call inicializoCampos()
+                If ExecuteTransaction(vsql) Then
+                    Call CargoEventoLog("Eliminacion de Marcas", "Eliminacion de Marcas: " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
+                    Call ActualizoGrilla()
+                    Call inicializoCampos()
+                End If
             End If
         End If
     End Sub
