@@ -124,6 +124,7 @@ Public Class PRODUCTOS_CONSULTA_SUCURSALES
         Catch ex As OdbcException
             class_ConexionODBC.CargoEventoLogQuery("Conexion a BD Remota", "No se pudo conectar a BD Remota: " + inicioCentral.com_host + " - " + vLocalServer, Err.Description)
         Finally
+            DB2.Close()
         End Try
     End Sub
     Private Sub VENTANA_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
