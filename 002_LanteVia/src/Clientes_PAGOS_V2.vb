@@ -287,12 +287,10 @@ Public Class Clientes_PAGOS_V2
 
         Dim foprep As New Clientes_BUS
         foprep.ShowDialog()
-        ' This is overwritten before the zero check, so cancelling the search leaves no customer
-        ' selected.
+        ' A zero id means no customer was chosen, and the customer already shown is kept.
+        If foprep.RetornoProducto() = 0 Then Exit Sub
         vClienteID = foprep.RetornoProducto()
         vClienteDESC = foprep.RetornoClienteDESC()
-
-        If vClienteID = 0 Then Exit Sub
 
         tclie.Text = vClienteDESC
         lClieID.Text = "Cliente #" + vClienteID.ToString()

@@ -237,11 +237,13 @@ Public Class PROVEEDOR_PAGOS_V2
         'obtengo el proveedor
         Dim objbusprov As New Proveedores_BUS
         objbusprov.ShowDialog()
-        vProvID = objbusprov.RetornoProveedorID
-        vClienteDESC = objbusprov.RetornoProveedorDESC
+        Dim vNuevoProvID As Double = objbusprov.RetornoProveedorID
+        Dim vNuevoProvDESC As String = objbusprov.RetornoProveedorDESC
         ' A zero id means no supplier was chosen, and the name and balance labels are left as they
         ' were.
-        If vProvID = 0 Then Exit Sub
+        If vNuevoProvID = 0 Then Exit Sub
+        vProvID = vNuevoProvID
+        vClienteDESC = vNuevoProvDESC
         tclie.Text = vClienteDESC
         lClieID.Text = "Cliente #" & vProvID.ToString
         'obtengo el saldo
@@ -487,6 +489,7 @@ Public Class PROVEEDOR_PAGOS_V2
     End Sub
     Private Sub grilla_remitos_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles grilla_remitos.EditingControlShowing
 
+        RemoveHandler e.Control.KeyPress, AddressOf ValidarPunto
         AddHandler e.Control.KeyPress, AddressOf ValidarPunto
     End Sub
     ''' <summary>
