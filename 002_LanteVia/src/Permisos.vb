@@ -606,7 +606,7 @@ Module Permisos
     End Sub
     ''' <summary>
     ''' Not every item a role sets is reset here. The balance, credit card and ranking reports,
-    ''' ResumenDeCtaCteToolStripMenuItem, MenuModificacionMasivaProductos2, menuControlManualStock,
+    ''' ResumenDeCtaCteToolStripMenuItem,
     ''' menuEntidades and menuDeposito are left alone. A role that does not set them leaves them as
     ''' they were before this routine ran.
     ''' </summary>
@@ -652,6 +652,9 @@ Module Permisos
 
         'INOVACION
         inicioCentral.subMenuImagenProd.Enabled = False
+        inicioCentral.MenuModificacionMasivaProductos2.Enabled = False
+        inicioCentral.menuControlManualStock.Enabled = False
+        inicioCentral.ControlManualDeStockConLectoraToolStripMenuItem.Enabled = False
 
         '##########################################################################################
 
