@@ -188,15 +188,15 @@ Partial Public Class Productos_ABM
             ' Replaces this product's row for the chosen supplier, then marks it as the only
             ' primary one. The NO update must come after the insert and exclude the current
             ' supplier, or the new row would lose its SI.
-            cons.CommandText = "DELETE FROM proveedores_listas where prod_id= ? AND prov_id='" & vproveedor_id & "' "
+            cons.CommandText = "DELETE FROM proveedores_listas where prod_id= ? AND prov_id='" & vproveedor_id & "' AND vps_id = " & vclass_login.VPS_ID & " "
             AgregoParametros(cons, tcod.Text)
             cons.ExecuteNonQuery()
 
-            cons.CommandText = "INSERT INTO proveedores_listas (prov_id, prod_id, precio,primario) VALUES ('" & vproveedor_id & "',?,?,'SI')  "
+            cons.CommandText = "INSERT INTO proveedores_listas (prov_id, prod_id, precio,primario, vps_id) VALUES ('" & vproveedor_id & "',?,?,'SI', " & vclass_login.VPS_ID & ")  "
             AgregoParametros(cons, tcod.Text, Convertir(tprecos.Text))
             cons.ExecuteNonQuery()
 
-            cons.CommandText = "UPDATE proveedores_listas set primario='NO' WHERE prod_id= ? AND prov_id <>'" & vproveedor_id & "' "
+            cons.CommandText = "UPDATE proveedores_listas set primario='NO' WHERE prod_id= ? AND prov_id <>'" & vproveedor_id & "' AND vps_id = " & vclass_login.VPS_ID & " "
             AgregoParametros(cons, tcod.Text)
             cons.ExecuteNonQuery()
 
