@@ -220,16 +220,16 @@ Partial Public Class Productos_ABM
 #End Region
 #Region " 2- MODULO PRECIOS "
     Private Sub tcod_LostFocus(sender As Object, e As EventArgs) Handles tcod.LostFocus
-        ' Any error, including one raised while loading the product, ends here. The connection is
-        ' recreated and nothing is shown to the user.
+        ' Any error, including one raised while loading the product, ends here. The error is
+        ' shown to the user and the connection is recreated.
         On Error GoTo ERRORES
-        ' Existence is checked against the VPS picked in cvps, but the data is loaded with the
-        ' login's VPS_ID.
-        If Existe_Producto_en_VPS(tcod.Text, cvps.SelectedValue) = True Then
+        ' Existence is checked and the data is loaded with the login's VPS_ID.
+        If Existe_Producto_en_VPS(tcod.Text, vclass_login.VPS_ID) = True Then
             RecuperoDatosProducto(tcod.Text, vclass_login.VPS_ID)
         End If
         Exit Sub
 ERRORES:
+        MessageBox.Show("Error al recuperar el producto" & vbNewLine & Err.Description)
         CrearConexion()
 
     End Sub
