@@ -81,8 +81,9 @@ Partial Public Class Productos_ABM
 
         Dim sSQL As String
         ' Single quotes in the code are doubled so the SQL string literal stays closed.
-        sSQL = " UPDATE productos SET ver_att_desc = '" & dBase & "' " & " WHERE prod_id = '" & Replace(tcod.Text, "'", "''") & "' "
+        sSQL = " UPDATE productos SET ver_att_desc = '" & dBase & "' " & " WHERE prod_id = '" & Replace(tcod.Text, "'", "''") & "' " & " AND vps_id = " & vclass_login.VPS_ID & " "
         ExecuteTransaction(sSQL)
+        unProducto.VER_ATTRIBUTO_DESCRIP = dBase
 
     End Sub
 
@@ -141,8 +142,9 @@ Partial Public Class Productos_ABM
         dBase = IIf(cBulk_Precio_Cantidades.Checked = True, "SI", "NO")
 
         Dim sSQL As String
-        sSQL = " UPDATE productos SET bulk_cant_acu = '" & dBase & "' " & " WHERE prod_id = '" & Replace(tcod.Text, "'", "''") & "' "
+        sSQL = " UPDATE productos SET bulk_cant_acu = '" & dBase & "' " & " WHERE prod_id = '" & Replace(tcod.Text, "'", "''") & "' " & " AND vps_id = " & vclass_login.VPS_ID & " "
         ExecuteTransaction(sSQL)
+        unProducto.BULTO_CANTIDAD_ACTUMULADA = dBase
 
     End Sub
 
