@@ -63,7 +63,7 @@ Public Class Productos_BUS
             ' description).
             INSTRUCION = "SELECT prod_id as Codigo, replace(prod_descrip,';','') as Descripcion, prod_pre1 as Precio, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre4 as Precio4, prod_pre5 as Precio5, prod_stock_act as Stock, prov_razsoc as Proveedor,prod_cod_alternativo as CodAlt, t.descrip as Marca, mon_valor " & _
                         " FROM productos p INNER JOIN proveedores pp ON p.prov_id = pp.prov_id LEFT JOIN marcas t ON p.marca_id= t.id" & _
-                        " INNER JOIN cotizaciones c  ON c.mon_id = p.mon_id  " & Condiciones() & " ORDER BY prod_descrip "
+                        " INNER JOIN cotizaciones c  ON c.mon_id = p.mon_id  " & Condiciones() & " ORDER BY prod_descrip " & vcount
             Dim odbcDataAdapter1 = New Odbc.OdbcDataAdapter(INSTRUCION, class_ConexionODBC.CONN_STRING)
             AgregoParametros(odbcDataAdapter1.SelectCommand)
             Dim tabla As New DataTable
@@ -84,7 +84,10 @@ Public Class Productos_BUS
         Dim str As String
 
         str = " WHERE 1= 1  AND p.vps_id = ?   "
-        str = str & " and (prod_descrip like ? )" & " and (prod_id like ? )  "
+        For Each word As String In Split(Me.tbus.Text, " ")
+            str = str & " and (prod_descrip like ? )"
+        Next
+        str = str & " and (prod_id like ? or prod_cod_alternativo like ? )  "
         If cprov.Text <> "Todos" Then str = str & " and (prov_razsoc like ? ) "
 
         Return str
@@ -93,8 +96,11 @@ Public Class Productos_BUS
         ' The names given here are labels only. Position is what binds each value to the
         ' placeholders built by Condiciones.
         cmd.Parameters.AddWithValue("@vps_id", vclass_login.VPS_ID)
-        cmd.Parameters.AddWithValue("@prod_descrip", "%" & tbus.Text & "%")
+        For Each word As String In Split(Me.tbus.Text, " ")
+            cmd.Parameters.AddWithValue("@prod_descrip", "%" & word & "%")
+        Next
         cmd.Parameters.AddWithValue("@prod_id", "%" & Me.tcod.Text & "%")
+        cmd.Parameters.AddWithValue("@prod_cod_alternativo", "%" & Me.tcod.Text & "%")
         ' A prefix match, so "Dist" matches every supplier name that starts with "Dist".
         If cprov.Text <> "Todos" Then cmd.Parameters.AddWithValue("@prov_razsoc", cprov.Text & "%")
     End Sub
@@ -218,8 +224,8 @@ Public Class Productos_BUS
     End Sub
 
     Private Sub AbroProducto()
-        ' Role 3 can never open a product from here, whatever the state of the menu item.
-        If vclass_login.PermisosUsuario = 3 Then
+        ' A product opens from here only when the menu item is enabled for the current user.
+        If Not Me.AbrirProductoToolStripMenuItem.Enabled Then
             Exit Sub
         End If
 
@@ -290,9 +296,11 @@ Public Class Productos_BUS
         Try
             Dim myFilter As String = String.Empty
             ' When cod_busq_sec is 1, the code matches anywhere in Codigo or CodAlt. Otherwise the
-            ' code must equal one of them exactly.
+            ' code, when not empty, must equal one of them exactly.
             If inicioCentral.cod_busq_sec = 1 Then
                 myFilter = " (([Codigo] like '%" & Me.tcod.Text.Trim & "%' ) OR ([CodAlt] like '%" & Me.tcod.Text.Trim & "%' )) " & Filtro_Desc()
+            ElseIf Me.tcod.Text.Trim = "" Then
+                myFilter = " ([Codigo] like '%' ) " & Filtro_Desc()
             Else
                 myFilter = " (([Codigo] = '" & Me.tcod.Text.Trim & "' ) OR ([CodAlt] = '" & Me.tcod.Text.Trim & "' )) " & Filtro_Desc()
             End If

@@ -90,8 +90,12 @@ Public Class Productos_BUS_AT
             Dim DataAdapter As New Odbc.OdbcDataAdapter(sSqllist, CONN_STRING)
             ' ODBC binds parameters by position, not by name, so these must be added in the same
             ' order as the ? marks in Condiciones: description, code, then supplier.
-            DataAdapter.SelectCommand.Parameters.AddWithValue("@descrip", "%" & tbus.Text & "%")
+            For Each sWord In Split(tbus.Text, " ")
+                DataAdapter.SelectCommand.Parameters.AddWithValue("@descrip", "%" & sWord & "%")
+            Next
             DataAdapter.SelectCommand.Parameters.AddWithValue("@cod", "%" & tcod.Text & "%")
+            DataAdapter.SelectCommand.Parameters.AddWithValue("@codalt", "%" & tcod.Text & "%")
+            DataAdapter.SelectCommand.Parameters.AddWithValue("@sku", "%" & tcod.Text & "%")
             ' This test must match the one in Condiciones exactly. Otherwise the number of
             ' parameters differs from the number of ? marks and the query fails.
             If cprov.Text <> "Todos" Then DataAdapter.SelectCommand.Parameters.AddWithValue("@prov", cprov.Text & "%")
@@ -116,8 +120,11 @@ Public Class Productos_BUS_AT
         Dim oresult As String
         ' The ? marks are filled by position. Any new placeholder must be matched by a parameter
         ' added at the same point in EjecutoConsulta.
-        oresult = " WHERE 1= 1  AND vps_id = " & vclass_login.VPS_ID & "  " & _
-        " and (prod_descrip like ? ) and (prod_id like ? )  "
+        oresult = " WHERE 1= 1  AND vps_id = " & vclass_login.VPS_ID & "  "
+        For Each sWord In Split(tbus.Text, " ")
+            oresult = oresult & " and (prod_descrip like ? ) "
+        Next
+        oresult = oresult & " and (prod_id like ? or prod_cod_alternativo like ? or codigo_sku like ? )  "
 
         If cstock.Checked = True Then oresult = oresult & " and (prod_stock_act >0 ) "
         If cprov.Text <> "Todos" Then oresult = oresult & " and (prov_razsoc like ? ) "
