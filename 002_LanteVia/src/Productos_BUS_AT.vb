@@ -85,7 +85,7 @@ Public Class Productos_BUS_AT
             ' 1 Descripcion, 2 Precio, 7 Stock, 11 mon_valor. Reordering this list breaks them.
             sSqllist = "SELECT prod_id as Codigo, prod_descrip as Descripcion, prod_pre1 as Precio, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre4 as Precio4, prod_pre5 as Precio5, prod_stock_act as Stock, prov_razsoc as Proveedor,prod_cod_alternativo as CodAlt, marca as Marca, mon_valor, codigo_sku " & _
             " FROM view_productos  " & Condiciones() & _
-            " ORDER BY prod_descrip "
+            " ORDER BY prod_descrip " & vlimit
 
             Dim DataAdapter As New Odbc.OdbcDataAdapter(sSqllist, CONN_STRING)
             ' ODBC binds parameters by position, not by name, so these must be added in the same
@@ -196,7 +196,7 @@ Public Class Productos_BUS_AT
 
         For row = 0 To ocant_row - 1
             For col = 0 To ocant_col - 1
-                vlinea = vlinea & Me.grilla.Item(col, row).Value & ";"
+                vlinea = vlinea & CampoCsv(Me.grilla.Item(col, row).Value) & ";"
             Next col
 
             vlinea = Mid(vlinea, 1, vlinea.ToString.Length - 1)
@@ -237,7 +237,7 @@ Public Class Productos_BUS_AT
 
     Private Sub grilla_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grilla.KeyDown
         If e.KeyCode = Keys.Enter Then
-            AbroProducto()
+            grilla_DoubleClick(sender, e)
             ' This stops the grid from also moving the current cell down a row before the product
             ' opens.
             e.SuppressKeyPress = True
@@ -307,8 +307,8 @@ Public Class Productos_BUS_AT
             Dim lfiltro As String = String.Empty
 
             ' A setting of 1 matches the text anywhere in any of the three codes. Any other value
-            ' requires an exact match on one of them.
-            If inicioCentral.cod_busq_sec = 1 Then
+            ' requires an exact match on one of them once a code is typed.
+            If inicioCentral.cod_busq_sec = 1 Or tcod.Text.Trim = "" Then
                 lfiltro = " (([Codigo] like '%" & tcod.Text.Trim & _
                 "%' ) OR ([CodAlt] like '%" & tcod.Text.Trim & "%' ) " & _
                 "OR ([codigo_sku] like '%" & tcod.Text.Trim & _
@@ -422,6 +422,9 @@ Public Class Productos_BUS_AT
     Private Sub CargarImagen()
 
         On Error Resume Next
+
+        pImagenTipo.SizeMode = PictureBoxSizeMode.CenterImage
+        pImagenTipo.Image = My.Resources.Resources.imagen_no_disp
 
         Dim CMD As New System.Data.Odbc.OdbcCommand("SELECT imagen FROM productos_imagen where prod_id= ? AND vps_id = " & vclass_login.VPS_ID & " ", CONN)
         CMD.Parameters.Add(New System.Data.Odbc.OdbcParameter("@prod_id", grilla.Item(0, grilla.CurrentRow.Index).Value))
