@@ -127,8 +127,8 @@ Public Class Productos_BUS_ENTIDADES
         ' The always-true start lets every later condition begin with "and".
         vretorno = " WHERE 1= 1    "
         vretorno = vretorno & " and (prod_descrip like ? ) and (prod_id like ? )  "
-        parametros.Add(New OdbcParameter("prod_descrip", "%" & Me.tbus.Text & "%"))
-        parametros.Add(New OdbcParameter("prod_id", "%" & tcod.Text & "%"))
+        parametros.Add(New OdbcParameter("prod_descrip", "%"))
+        parametros.Add(New OdbcParameter("prod_id", "%"))
 
         If Not (Me.cdep.Text = "Todos") And Not (Me.cdep.Text = "") Then
             vretorno = vretorno & " and (vps_descrip = ? ) "
@@ -206,6 +206,7 @@ Public Class Productos_BUS_ENTIDADES
         ' written, hidden ones included. Headers use column Name, not the list names.
         Dim FilaInicialActiva As Integer = Me.grilla.Rows.Count
         Dim CantDeColumnas As Integer = Me.grilla.Columns.Count
+        If CantDeColumnas = 0 Then Exit Sub
         Dim strSql As Object
 
 
@@ -265,7 +266,7 @@ Public Class Productos_BUS_ENTIDADES
     End Sub
 
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
-        ' Double-click is also closed to role 5. AbroProducto itself turns away role 3.
+        ' Double-click is also closed to role 5. AbroProducto itself turns away roles 2 and 3 without their open flag.
         If vclass_login.PermisosUsuario = 5 Then Exit Sub
 
         AbroProducto()
@@ -274,14 +275,14 @@ Public Class Productos_BUS_ENTIDADES
 
     Private Sub grilla_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grilla.KeyDown
         If e.KeyCode = Keys.Enter Then
-            AbroProducto()
+            If vclass_login.PermisosUsuario <> 5 Then AbroProducto()
             e.SuppressKeyPress = True
         End If
     End Sub
 
 
     Private Sub AbroProducto()
-        If vclass_login.PermisosUsuario = 3 Then
+        If (vclass_login.PermisosUsuario = 3 And Not inicioCentral.seg_prodopen_ven) Or (vclass_login.PermisosUsuario = 2 And Not inicioCentral.seg_prodopen_enc) Then
             Exit Sub
         End If
 
@@ -347,11 +348,11 @@ Public Class Productos_BUS_ENTIDADES
             Dim sFiltro As String = String.Empty
 
             ' Mode 1 matches a substring of Codigo or CodAlt, so "12" finds "A123". Any other
-            ' value requires the whole code to match.
-            If inicioCentral.cod_busq_sec = 1 Then 'busqueda por substring
-                sFiltro = " (([Codigo] like '%" & Me.tcod.Text.Trim & "%' ) OR ([CodAlt] like '%" & Me.tcod.Text.Trim & "%' )) " & Filtro_Desc()
+            ' value requires the whole code to match, unless the code box is empty.
+            If inicioCentral.cod_busq_sec = 1 Or Me.tcod.Text.Trim = "" Then 'busqueda por substring
+                sFiltro = " (([Codigo] like '%" & Me.tcod.Text.Trim.Replace("'", "''") & "%' ) OR ([CodAlt] like '%" & Me.tcod.Text.Trim.Replace("'", "''") & "%' )) " & Filtro_Desc()
             Else
-                sFiltro = " (([Codigo] = '" & Me.tcod.Text.Trim & "' ) OR ([CodAlt] = '" & Me.tcod.Text.Trim & "' )) " & Filtro_Desc()
+                sFiltro = " (([Codigo] = '" & Me.tcod.Text.Trim.Replace("'", "''") & "' ) OR ([CodAlt] = '" & Me.tcod.Text.Trim.Replace("'", "''") & "' )) " & Filtro_Desc()
             End If
 
             bindingSource1.Filter = sFiltro
@@ -369,7 +370,7 @@ Public Class Productos_BUS_ENTIDADES
         ' Splits on single spaces. Every word must appear in the description in any order, so
         ' "tornillo 8mm" gives two LIKE terms. Repeated spaces give '%%' terms, which match every
         ' row.
-        cantidad_palabras = Split(tbus.Text, " ")
+        cantidad_palabras = Split(tbus.Text.Replace("'", "''"), " ")
 
         For Each palabra As String In cantidad_palabras
             If sql_retorno = "" Then
