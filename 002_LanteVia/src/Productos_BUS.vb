@@ -148,6 +148,7 @@ Public Class Productos_BUS
         ' The header row uses the column names, not the header text.
         rowCount = Me.grilla.Rows.Count
         columCount = Me.grilla.Columns.Count
+        If columCount = 0 Then Exit Sub
 
 
         Dim fecha_alta As String = Format(Now, "HHmmss").ToString
@@ -170,7 +171,7 @@ Public Class Productos_BUS
         linea = Nothing
         For i = 0 To rowCount - 1
             For j = 0 To columCount - 1
-                linea = linea & Me.grilla.Item(j, i).Value & ";"
+                linea = linea & CampoCsv(Me.grilla.Item(j, i).Value) & ";"
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
             s.WriteLine(linea)
@@ -298,11 +299,11 @@ Public Class Productos_BUS
             ' When cod_busq_sec is 1, the code matches anywhere in Codigo or CodAlt. Otherwise the
             ' code, when not empty, must equal one of them exactly.
             If inicioCentral.cod_busq_sec = 1 Then
-                myFilter = " (([Codigo] like '%" & Me.tcod.Text.Trim & "%' ) OR ([CodAlt] like '%" & Me.tcod.Text.Trim & "%' )) " & Filtro_Desc()
+                myFilter = " (([Codigo] like '%" & Me.tcod.Text.Trim.Replace("'", "''") & "%' ) OR ([CodAlt] like '%" & Me.tcod.Text.Trim.Replace("'", "''") & "%' )) " & Filtro_Desc()
             ElseIf Me.tcod.Text.Trim = "" Then
                 myFilter = " ([Codigo] like '%' ) " & Filtro_Desc()
             Else
-                myFilter = " (([Codigo] = '" & Me.tcod.Text.Trim & "' ) OR ([CodAlt] = '" & Me.tcod.Text.Trim & "' )) " & Filtro_Desc()
+                myFilter = " (([Codigo] = '" & Me.tcod.Text.Trim.Replace("'", "''") & "' ) OR ([CodAlt] = '" & Me.tcod.Text.Trim.Replace("'", "''") & "' )) " & Filtro_Desc()
             End If
 
             If cprov.Text <> "Todos" Then
@@ -324,7 +325,7 @@ Public Class Productos_BUS
     Private Function Filtro_Desc() As String
         Dim v As String = ""
         Dim words() As String
-        words = Split(Me.tbus.Text, " ")
+        words = Split(Me.tbus.Text.Replace("'", "''"), " ")
 
         For Each word As String In words
             If v = "" Then

@@ -174,6 +174,7 @@ Public Class Productos_BUS_AT
         Dim col, row
         Dim ocant_row As Integer = grilla.Rows.Count
         Dim ocant_col As Integer = grilla.Columns.Count
+        If ocant_col = 0 Then Exit Sub
         Dim vdattmp As String = Format(Now, "HHmmss").ToString
         vpath = System.IO.Path.GetTempPath & "\" & "productos_" & vdattmp & ".csv"
         ' OpenWrite does not truncate an existing file. Deleting first stops a shorter export from
@@ -309,14 +310,14 @@ Public Class Productos_BUS_AT
             ' A setting of 1 matches the text anywhere in any of the three codes. Any other value
             ' requires an exact match on one of them once a code is typed.
             If inicioCentral.cod_busq_sec = 1 Or tcod.Text.Trim = "" Then
-                lfiltro = " (([Codigo] like '%" & tcod.Text.Trim & _
-                "%' ) OR ([CodAlt] like '%" & tcod.Text.Trim & "%' ) " & _
-                "OR ([codigo_sku] like '%" & tcod.Text.Trim & _
+                lfiltro = " (([Codigo] like '%" & tcod.Text.Trim.Replace("'", "''") & _
+                "%' ) OR ([CodAlt] like '%" & tcod.Text.Trim.Replace("'", "''") & "%' ) " & _
+                "OR ([codigo_sku] like '%" & tcod.Text.Trim.Replace("'", "''") & _
                 "%' ) ) " & Filtro_Desc
             Else
-                lfiltro = " (([Codigo] = '" & tcod.Text.Trim & _
-                "' ) OR ([CodAlt] = '" & tcod.Text.Trim & "' ) " & _
-                "OR ([codigo_sku] = '" & tcod.Text.Trim & _
+                lfiltro = " (([Codigo] = '" & tcod.Text.Trim.Replace("'", "''") & _
+                "' ) OR ([CodAlt] = '" & tcod.Text.Trim.Replace("'", "''") & "' ) " & _
+                "OR ([codigo_sku] = '" & tcod.Text.Trim.Replace("'", "''") & _
                 "' ) ) " & Filtro_Desc
             End If
 
@@ -340,7 +341,7 @@ Public Class Productos_BUS_AT
         Dim lfiltro_final = ""
         ' Every space-separated word must appear in the description. For example, "tornillo 8mm"
         ' adds two LIKE clauses joined by AND.
-        Dim vsringft As String() = Split(tbus.Text, " ")
+        Dim vsringft As String() = Split(tbus.Text.Replace("'", "''"), " ")
 
         For Each sWord In vsringft
             If lfiltro_final = "" Then

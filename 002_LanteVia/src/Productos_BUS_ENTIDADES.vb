@@ -234,7 +234,7 @@ Public Class Productos_BUS_ENTIDADES
         For i = 0 To FilaInicialActiva - 1
             'EXPORTO LINEAS
             For j = 0 To CantDeColumnas - 1
-                strSql = strSql & Me.grilla.Item(j, i).Value & ";"
+                strSql = strSql & CampoCsv(Me.grilla.Item(j, i).Value) & ";"
             Next
             strSql = Mid(strSql, 1, strSql.ToString.Length - 1 * 1)
             OSTR.WriteLine(strSql)

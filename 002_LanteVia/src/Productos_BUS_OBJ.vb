@@ -179,6 +179,7 @@ Public Class Productos_BUS_OBJ
 
         vf = Me.grilla.Rows.Count()
         vc = Me.grilla.Columns.Count()
+        If vc = 0 Then : Exit Sub : End If
         'Hora Actual
         Dim vFecha_Hoy As String = Format(Now, "HHmmss").ToString()
         Dim vArchivoNombre As String = System.IO.Path.GetTempPath() & "\productos_" & vFecha_Hoy & ".csv"
@@ -206,7 +207,7 @@ Public Class Productos_BUS_OBJ
             For j = 0 To vc - 1 ' segundo for horizontal
                 ' All columns are written, hidden ones included, with their SQL aliases as
                 ' headers.
-                linea = linea & grilla.Item(j, i).Value & ";"
+                linea = linea & CampoCsv(grilla.Item(j, i).Value) & ";"
             Next
 
             linea = Mid(linea, 1, linea.ToString.Length - 1) ' le quito el ultimo punto y coma
@@ -303,14 +304,14 @@ Public Class Productos_BUS_OBJ
 
             If Me.tcodigo.Text <> "" Then
 
-                vFiltroBulto = " AND ([CodigosBultos] like '%" & Me.tcodigo.Text.Trim & "%')  "
+                vFiltroBulto = " AND ([CodigosBultos] like '%" & Me.tcodigo.Text.Trim.Replace("'", "''") & "%')  "
             End If
             ' With cod_busq_sec = 1, code, alternate code and SKU match by substring. Otherwise
             ' they must match exactly, while supplier and brand always match by substring.
             If inicioCentral.cod_busq_sec = 1 Then
-                Filtro = " ((([Codigo] like '%" & Me.tbus.Text.Trim & "%' ) OR ([CodAlt] like '%" & Me.tbus.Text.Trim & "%'  )OR ([codigo_sku] like '%" & Me.tbus.Text.Trim & "%' ) OR ([Proveedor] like '%" & Me.tbus.Text.Trim & "%' ) OR ([Marca] like '%" & Me.tbus.Text.Trim & "%' )) OR ( " & Filtro_Desc() & " ) )   " & vFiltroBulto & ""
+                Filtro = " ((([Codigo] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' ) OR ([CodAlt] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%'  )OR ([codigo_sku] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' ) OR ([Proveedor] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' ) OR ([Marca] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' )) OR ( " & Filtro_Desc() & " ) )   " & vFiltroBulto & ""
             Else
-                Filtro = " (([Codigo] = '" & Me.tbus.Text.Trim & "' ) OR ([CodAlt] = '" & Me.tbus.Text.Trim & "' )  OR ([codigo_sku] = '" & Me.tbus.Text.Trim & "' ) OR ([Proveedor] like '%" & Me.tbus.Text.Trim & "%' )OR ([Marca] like '%" & Me.tbus.Text.Trim & "%' )) OR ( " & Filtro_Desc() & " ) " & vFiltroBulto & ""
+                Filtro = " ((([Codigo] = '" & Me.tbus.Text.Trim.Replace("'", "''") & "' ) OR ([CodAlt] = '" & Me.tbus.Text.Trim.Replace("'", "''") & "' )  OR ([codigo_sku] = '" & Me.tbus.Text.Trim.Replace("'", "''") & "' ) OR ([Proveedor] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' )OR ([Marca] like '%" & Me.tbus.Text.Trim.Replace("'", "''") & "%' )) OR ( " & Filtro_Desc() & " )) " & vFiltroBulto & ""
             End If
             ' Filtering runs only over rows already loaded; typing never queries the database
             ' again.
@@ -327,7 +328,7 @@ Public Class Productos_BUS_OBJ
     ''' </summary>
     Private Function Filtro_Desc() As String
         Dim vFiltro As String = ""
-        Dim vp() As String = Split(Me.tbus.Text, " ")
+        Dim vp() As String = Split(Me.tbus.Text.Replace("'", "''"), " ")
         Dim vPa As String
         For Each vPa In vp
             If vFiltro = "" Then
@@ -366,6 +367,7 @@ Public Class Productos_BUS_OBJ
     End Sub
 
     Private Sub SeleccionarProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeleccionarProductoToolStripMenuItem.Click
+        If grilla.RowCount = 0 Then : Exit Sub : End If
         Select Case vLlamado_por
             Case "Compras"
                 ' Each caller gets the product code plus prod_id_att from column 12.
