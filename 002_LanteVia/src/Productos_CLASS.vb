@@ -10,8 +10,8 @@ Public Class Productos_CLASS
 #Region "DECLARACION DE VARIABLES"
 
     ''' <summary>
-    ''' The code as given by the caller, kept apart from tcod, the prod_id actually found. Sales and
-    ''' supplier queries use this one.
+    ''' The code as given by the caller, kept apart from tcod, the prod_id actually found. The sales
+    ''' query uses this one.
     ''' </summary>
     Dim CODIGO As String
     Dim tcod As String
@@ -404,10 +404,12 @@ Public Class Productos_CLASS
         End If
         dr.Close()
         Exit Sub
-' On any error the constructor stops, rebuilds the connection through CrearConexion and returns
-' without rethrowing. The caller gets a partly filled or empty object.
+' On any error the constructor stops, rebuilds the connection through CrearConexion and rethrows
+' the error to the caller.
 L0:
+        Dim exCarga As Exception = Err.GetException()
         Call CrearConexion()
+        Throw exCarga
     End Sub
 
     Private Sub AgregoParametros(ByVal cmd As OdbcCommand, ByVal ParamArray valores() As Object)
@@ -496,13 +498,13 @@ L0:
         "FROM compras_det c INNER JOIN productos p ON c.prod_id = p.prod_id " & _
         "INNER JOIN compras cc ON cc.compra_id = c.compra_id " & _
         "INNER JOIN proveedores pp ON cc.prov_id = pp.prov_id " & _
-        "where c.prod_id = ? AND p.vps_id = ? order by costo asc, fecha desc limit 1 "
+        "where c.prod_id = ? AND p.vps_id = ? order by costo asc, compra_fecha desc limit 1 "
 
 
         cmd = New OdbcCommand(strsql, CONN)
-        ' Filters on CODIGO, the code as passed in, and on vclass_login.VPS_ID, not on the deposit
+        ' Filters on tcod, the prod_id found, and on vclass_login.VPS_ID, not on the deposit
         ' used to load the object.
-        AgregoParametros(cmd, CODIGO, vclass_login.VPS_ID)
+        AgregoParametros(cmd, tcod, vclass_login.VPS_ID)
         ProveedorMejorPrecio_str = "No hay datos disponibles"
 
 
@@ -533,11 +535,11 @@ L0:
         "FROM compras_det c INNER JOIN productos p ON c.prod_id = p.prod_id " & _
         "INNER JOIN compras cc ON cc.compra_id = c.compra_id " & _
         "INNER JOIN proveedores pp ON cc.prov_id = pp.prov_id " & _
-        "where c.prod_id = ? AND p.vps_id = ? order by costo desc, fecha desc limit 1 "
+        "where c.prod_id = ? AND p.vps_id = ? order by costo desc, compra_fecha desc limit 1 "
 
 
         cmd = New OdbcCommand(strsql, CONN)
-        AgregoParametros(cmd, CODIGO, vclass_login.VPS_ID)
+        AgregoParametros(cmd, tcod, vclass_login.VPS_ID)
         ProveedorPeorPrecio_str = "No hay datos disponibles"
 
 
@@ -572,7 +574,7 @@ L0:
 
 
         cmd = New OdbcCommand(strsql, CONN)
-        AgregoParametros(cmd, CODIGO, vclass_login.VPS_ID)
+        AgregoParametros(cmd, tcod, vclass_login.VPS_ID)
         ProveedorUltimoPrecio_str = "No hay datos disponibles"
 
 
@@ -1663,10 +1665,12 @@ L0:
         End If
         dr.Close()
         Exit Sub
-' Errors are swallowed here as in the constructor. The caller's transaction is not rolled back by
+' Errors are raised to the caller here as in the constructor. The caller's transaction is not rolled back by
 ' this sub.
 L0:
-        Call CrearConexion()
+        Dim exCarga As Exception = Err.GetException()
+        If tran Is Nothing Then Call CrearConexion()
+        Throw exCarga
 
     End Sub
 
@@ -1763,7 +1767,9 @@ L0:
         dr.Close()
         Exit Sub
 L0:
-        Call CrearConexion()
+        Dim exCarga As Exception = Err.GetException()
+        If tran Is Nothing Then Call CrearConexion()
+        Throw exCarga
 
     End Sub
 
@@ -2019,8 +2025,8 @@ L0:
         BUSCO_PRECIO_BULTO_CANTIDAD_ACUMULADA = 0
         Dim cmd As OdbcCommand
 
-        cmd = New OdbcCommand("SELECT prod_pre FROM productos_bulto p  WHERE prod_id = ? AND vps_id= ?  AND prod_cantbul <=  '" & unaCantidad & "' order by prod_cantbul desc limit 1 ", CONN)
-        AgregoParametros(cmd, tcod, vclass_login.VPS_ID)
+        cmd = New OdbcCommand("SELECT prod_pre FROM productos_bulto p  WHERE prod_id = ? AND vps_id= ?  AND prod_cantbul <=  ? order by prod_cantbul desc limit 1 ", CONN)
+        AgregoParametros(cmd, tcod, vclass_login.VPS_ID, unaCantidad)
         BUSCO_PRECIO_BULTO_CANTIDAD_ACUMULADA = cmd.ExecuteScalar
 
     End Function
