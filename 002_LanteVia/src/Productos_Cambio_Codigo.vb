@@ -89,9 +89,10 @@ Public Class PRODUCTOS_CAMBIO_CODIGO
             CargoParametros(myCmd, tcod.Text, vCodigoOriginal)
             myCmd.ExecuteNonQuery()
 
-            ' This table and the next have no vps_id filter, so rows with the old code are renamed
-            ' for every vps_id.
-            myCmd.CommandText = "UPDATE productos_matprim set prod_id= ? where prod_id = ?  "
+            ' Filtered by vps_id, so only rows of the current vps_id are renamed. The next table
+            ' has no vps_id column.
+            myCmd.CommandText = "UPDATE productos_matprim set prod_id= ? where prod_id = ? " & _
+                                "AND vps_id =  " & vclass_login.VPS_ID & " "
             CargoParametros(myCmd, tcod.Text, vCodigoOriginal)
             myCmd.ExecuteNonQuery()
 
