@@ -48,7 +48,7 @@ Public Class Productos_DET_REMOTO
                                 "3306")
 
         Dim Com_pik_web As OdbcCommand
-        Dim DR_pik_web As OdbcDataReader
+        Dim DR_pik_web As OdbcDataReader = Nothing
         Dim strS_pik_web As String
         '-----------------------------------------------
         strS_pik_web = "SELECT * FROM products p INNER JOIN  products_description pd ON p.products_id=pd.products_id where p.products_id= ? "
@@ -57,6 +57,7 @@ Public Class Productos_DET_REMOTO
         ' A Nothing code is sent as an empty string, so the query matches no row and every field
         ' keeps its empty default.
         Com_pik_web.Parameters.Add(New OdbcParameter("products_id", If(unCodigo, "")))
+        Try
         DR_pik_web = Com_pik_web.ExecuteReader
 
         '-------------------------------
@@ -73,8 +74,10 @@ Public Class Productos_DET_REMOTO
 
         End If
 
-        DR_pik_web.Close()
-        CerrarConexion_Remota()
+        Finally
+            If DR_pik_web IsNot Nothing Then DR_pik_web.Close()
+            CerrarConexion_Remota()
+        End Try
 
 
     End Sub
