@@ -190,12 +190,12 @@ Public Class Productos_EXPORT
       For y = 0 To f - 1
          For i = 0 To c - 1
             ' A non-breaking space before these values makes a spreadsheet read them as text, not
-            ' numbers. Index 0 is Codigo in both layouts. Index 12 is CodAlt in Parcial but marca
-            ' in Total.
-            If i = 0 Or i = 12 Then
-               linea = linea & ChrW(160) & grilla.Item(i, y).Value.ToString & ";"
+            ' numbers. Index 0 is Codigo in both layouts. CodAlt is found by name, as its index
+            ' differs between Parcial and Total.
+            If i = 0 Or grilla.Columns.Item(i).Name = "CodAlt" Then
+               linea = linea & CampoCsv(ChrW(160) & grilla.Item(i, y).Value.ToString) & ";"
             Else
-               linea = linea + grilla.Item(i, y).Value.ToString() + ";"
+               linea = linea + CampoCsv(grilla.Item(i, y).Value.ToString()) + ";"
             End If
          Next
          linea = Mid(linea, 1, linea.ToString.Length - 1)
