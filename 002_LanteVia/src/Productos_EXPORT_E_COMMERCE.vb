@@ -202,6 +202,7 @@ Public Class Productos_EXPORT_E_COMMERCE
         Dim filas, columnas As Integer
         filas = grilla.Rows.Count
         columnas = grilla.Columns.Count
+        If columnas = 0 Then Exit Sub
 
         Dim linea As Object
         Dim archTemp As String
@@ -223,6 +224,7 @@ Public Class Productos_EXPORT_E_COMMERCE
         fs = System.IO.File.OpenWrite(archTemp)
         ' Encoding.UTF8 writes a byte order mark at the start of the file.
         file = New System.IO.StreamWriter(fs, System.Text.Encoding.UTF8)
+        Try
 
         linea = ""
 
@@ -242,10 +244,10 @@ Public Class Productos_EXPORT_E_COMMERCE
                 If j = 0 Then
                     ' Only the first column of data rows gets a leading apostrophe; the header
                     ' line does not.
-                    linea = linea + "'" + grilla.Item(j, i).Value.ToString + ";"
+                    linea = linea + CampoCsv("'" + grilla.Item(j, i).Value.ToString) + ";"
                 Else
-                    ' Values go out unquoted; DBNull becomes an empty field.
-                    linea = linea + grilla.Item(j, i).Value.ToString + ";"
+                    ' Values containing ";" go out quoted; DBNull becomes an empty field.
+                    linea = linea + CampoCsv(grilla.Item(j, i).Value.ToString) + ";"
                 End If
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
@@ -253,7 +255,9 @@ Public Class Productos_EXPORT_E_COMMERCE
             linea = Nothing
         Next
 
-        file.Close()
+        Finally
+            file.Close()
+        End Try
 
         'Abrir el archivo
         Try
@@ -295,6 +299,7 @@ Public Class Productos_EXPORT_E_COMMERCE
 
 
     Private Sub AbroProducto()
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Dim vform As New Productos_ABM
         vform.Show()
         ' Column 0 is Codigo in both queries.
