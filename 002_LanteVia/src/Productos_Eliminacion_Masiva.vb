@@ -228,6 +228,9 @@ Public Class Productos_ELIMINACION_MASIVA
         ' Every row still in the grid is deleted, not the original query result, so rows removed
         ' with the context menu are spared. Each product goes through five statements that all
         ' share one command and one parameter set.
+        Dim transaccion As OdbcTransaction = cmd.Connection.BeginTransaction()
+        cmd.Transaction = transaccion
+        Try
         For i = 0 To Me.grilla.Rows.Count - 1
             ' Cleared on each row so only this row's two values are bound.
             cmd.Parameters.Clear()
@@ -252,6 +255,12 @@ Public Class Productos_ELIMINACION_MASIVA
             cmd.CommandText = "DELETE FROM productos_hist where prod_id = ? AND vps_id = ? "
             cmd.ExecuteNonQuery()
         Next
+            transaccion.Commit()
+        Catch ex As Exception
+            transaccion.Rollback()
+            MessageBox.Show("Error al eliminar los productos" & vbCrLf & ex.Message, vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
         Dim evento_log As String
         ' This records the filter controls as they read now, which may differ from the filters
         ' used for the listed rows if they were edited after the search.
