@@ -444,6 +444,7 @@ Public Class Productos_GESTION_ETIQUETAS
         stream = System.IO.File.OpenWrite(filename)
         ' Encoding.UTF8 makes the StreamWriter write a byte order mark at the start of the file.
         Dim sw As New System.IO.StreamWriter(stream, System.Text.Encoding.UTF8)
+        Try
         Dim tempstr As Object = ""
         For j = 0 To columnas - 1
             tempstr = tempstr & grilla.Columns(j).Name & ";"
@@ -468,7 +469,9 @@ Public Class Productos_GESTION_ETIQUETAS
             sw.WriteLine(tempstr)
             tempstr = Nothing
         Next
-        sw.Close()
+        Finally
+            sw.Close()
+        End Try
         Try
             ' This opens the file with whatever program Windows has associated with .csv.
             Process.Start(filename)
