@@ -139,7 +139,7 @@ Partial Public Class Productos_ABM
             ' The image is always stored as JPEG, whatever format the source file had.
             pImagenTipo.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
             cmd.Parameters.Add("", OdbcType.VarChar).Value = tcod.Text
-            cmd.Parameters.Add("", OdbcType.VarBinary).Value = ms.GetBuffer
+            cmd.Parameters.Add("", OdbcType.VarBinary).Value = ms.ToArray
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")

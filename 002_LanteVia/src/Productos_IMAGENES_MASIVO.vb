@@ -193,7 +193,7 @@ Public Class Productos_IMAGENES_MASIVO
 
     Private Sub grilla_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grilla.KeyDown
         If e.KeyCode = Keys.Enter Then
-            AbroProducto()
+            If grilla.CurrentRow IsNot Nothing Then AbroProducto()
             ' Suppressing the key stops the grid from also moving to the next row on Enter.
             e.SuppressKeyPress = True
         End If
@@ -348,7 +348,7 @@ Public Class Productos_IMAGENES_MASIVO
             ' differ from the file size checked when it was chosen.
             pImagenTipo.Image.Save(stream, System.Drawing.Imaging.ImageFormat.Jpeg)
             vCmd.Parameters.Add("prod_id", OdbcType.VarChar).Value = unCodigo
-            vCmd.Parameters.Add("", OdbcType.VarBinary).Value = stream.GetBuffer()
+            vCmd.Parameters.Add("", OdbcType.VarBinary).Value = stream.ToArray()
             vCmd.Parameters.Add("vps_id", OdbcType.VarChar).Value = vclass_login.VPS_ID
             vCmd.ExecuteNonQuery()
 
@@ -377,7 +377,9 @@ Public Class Productos_IMAGENES_MASIVO
                 MsgBox("Error, la imagen no debe superar los 100k", MsgBoxStyle.Critical, vsistema_nombre)
             Else
                 ' Image.FromFile keeps the file open for as long as the image is in use.
+                Dim anterior As Image = pImagenTipo.Image
                 pImagenTipo.Image = Image.FromFile(archivo)
+                If anterior IsNot Nothing Then anterior.Dispose()
             End If
 
         End If

@@ -649,7 +649,7 @@ Public Class Productos_IMPORT
         Try
             Dim memo As New IO.MemoryStream()
             pImagenTipo.Image.Save(memo, System.Drawing.Imaging.ImageFormat.Jpeg)
-            mycommand2.Parameters.Add("", OdbcType.VarBinary).Value = memo.GetBuffer()
+            mycommand2.Parameters.Add("", OdbcType.VarBinary).Value = memo.ToArray()
             mycommand2.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Importacion de Imagen: " & unCodigo & vbCrLf & "Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
