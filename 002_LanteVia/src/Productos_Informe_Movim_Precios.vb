@@ -165,9 +165,9 @@ Public Class Productos_Informe_Movim_Precios
                 If col = 0 Or col = 12 Then
                     ' The code is prefixed with a non-breaking space so the spreadsheet keeps it
                     ' as text.
-                    linea = linea & ChrW(160) & grilla.Item(col, fila).Value.ToString & ";"
+                    linea = linea & CampoCsv(ChrW(160) & grilla.Item(col, fila).Value.ToString) & ";"
                 Else
-                    linea = linea + grilla.Item(col, fila).Value.ToString + ";"
+                    linea = linea + CampoCsv(grilla.Item(col, fila).Value.ToString) + ";"
                 End If
             Next
             linea = Mid(linea, 1, linea.ToString.Length - 1)
