@@ -96,6 +96,7 @@ Public Class Productos_LIST_BARRAS
         Dim nombrecolumnas As Object
         cantidadFilas = grilla.Rows.Count
         cantidadColumnas = grilla.Columns.Count
+        If cantidadColumnas = 0 Then Exit Sub
         Dim varhora As String
         varhora = Format(Now(), "HHmmss").ToString
         ' Named by time of day, e.g. 14:05:09 gives productos_140509.csv, so two exports in the
@@ -104,6 +105,7 @@ Public Class Productos_LIST_BARRAS
         File.Delete(nombrearchivo)
         Dim str As Stream = File.OpenWrite(nombrearchivo)
         Dim sw As New StreamWriter(str, System.Text.Encoding.UTF8)
+        Try
         nombrecolumnas = ""
         For columnas = 0 To cantidadColumnas - 1
             nombrecolumnas = nombrecolumnas & grilla.Columns.Item(columnas).Name & ";"
@@ -120,7 +122,9 @@ Public Class Productos_LIST_BARRAS
             sw.WriteLine(nombrecolumnas)
             nombrecolumnas = Nothing
         Next
-        sw.Close()
+        Finally
+            sw.Close()
+        End Try
 
         Try
             System.Diagnostics.Process.Start(nombrearchivo)
