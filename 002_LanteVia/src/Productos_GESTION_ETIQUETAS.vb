@@ -459,9 +459,9 @@ Public Class Productos_GESTION_ETIQUETAS
                     ' The first field of every data row gets a leading non-breaking space
                     ' (U+00A0), so the cell text is not a bare number.
                     tempstr = tempstr & ("" & ChrW(160))
-                    tempstr = tempstr & CStr(grilla.Item(j, i).Value) & ";"
+                    tempstr = tempstr & Convert.ToString(grilla.Item(j, i).Value) & ";"
                 Else
-                    tempstr = tempstr & CStr(grilla.Item(j, i).Value) & ";"
+                    tempstr = tempstr & CampoCsv(grilla.Item(j, i).Value) & ";"
                 End If
 
             Next

@@ -154,6 +154,7 @@ Public Class Productos_LIST_PRECIOS
 
         totfilas = grilla.Rows.Count
         totcol = grilla.Columns.Count
+        If totcol = 0 Then Exit Sub
 
         nombrearchivo = System.IO.Path.GetTempPath + "\productos_pre_" + hora + ".csv"
         File.Delete(nombrearchivo)
@@ -162,6 +163,7 @@ Public Class Productos_LIST_PRECIOS
         archivo_out = File.OpenWrite(nombrearchivo)
 
         Dim sw As New StreamWriter(archivo_out, System.Text.Encoding.UTF8)
+        Try
 
         filavacia = ""
 
@@ -179,9 +181,9 @@ Public Class Productos_LIST_PRECIOS
                 If j = 0 Then
                     ' A leading non-breaking space keeps the spreadsheet from reading the code as
                     ' a number, which would drop leading zeros such as 00123.
-                    filavacia = filavacia & Chr(160) & CStr(Me.grilla.Item(j, i).Value) & ";"
+                    filavacia = filavacia & Chr(160) & Convert.ToString(Me.grilla.Item(j, i).Value) & ";"
                 Else
-                    filavacia = filavacia & CStr(Me.grilla.Item(j, i).Value) & ";"
+                    filavacia = filavacia & CampoCsv(Me.grilla.Item(j, i).Value) & ";"
                 End If
             Next
             filavacia = Mid(filavacia, 1, filavacia.ToString.Length - 1)
@@ -189,8 +191,10 @@ Public Class Productos_LIST_PRECIOS
             filavacia = Nothing
         Next
 
+        Finally
         ' Closing flushes the writer and its stream before another program opens the file.
         sw.Close()
+        End Try
 
         Try
             Process.Start(nombrearchivo)
