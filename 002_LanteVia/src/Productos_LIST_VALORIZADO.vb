@@ -83,8 +83,8 @@ Public Class Productos_LIST_VALORIZADO
             grilla.Item(4, grilla.RowCount - 1).Value = SumoColumna(4)
             TamanioColumnas()
 
-            ' The count includes the totals row, so 10 products show 11.
-            lcant.Text = "Cantidad en Seleccion: " & grilla.Rows.Count.ToString
+            ' The totals row is left out of the count.
+            lcant.Text = "Cantidad en Seleccion: " & (grilla.Rows.Count - 1).ToString
 
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & vbCrLf & ex.Message)
@@ -144,8 +144,8 @@ Public Class Productos_LIST_VALORIZADO
         filas = grilla.Rows.Count
         cant_cols = grilla.Columns.Count
 
-        ' The name has seconds resolution, so two exports in the same second use the same file.
-        nombre = Format(Now, "HHmmss").ToString()
+        ' The name has milliseconds resolution, so each export uses its own file.
+        nombre = Format(Now, "HHmmssfff").ToString()
         rutaArchivo = Path.GetTempPath & "\export_" & nombre & ".csv"
 
         ' OpenWrite does not truncate, so the old file is deleted first. Otherwise an earlier,
@@ -160,7 +160,7 @@ Public Class Productos_LIST_VALORIZADO
             Fila = Fila & grilla.Columns.Item(indice).Name & ";"
         Next
         ' Drops the trailing ';' after the last column.
-        Fila = Mid(Fila, 1, Fila.ToString.Length - 1)
+        Fila = Mid(Fila, 1, Math.Max(Fila.ToString.Length - 1, 0))
         sw.WriteLine(Fila)
         ' Nothing concatenates as an empty string, which resets the line for the next row.
         Fila = Nothing
@@ -209,6 +209,7 @@ Public Class Productos_LIST_VALORIZADO
     End Sub
 
     Private Sub AbroProducto()
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Dim PM As New Productos_ABM
         PM.Show()
         ' Column 0 holds the product code. On the totals row it is "0".
