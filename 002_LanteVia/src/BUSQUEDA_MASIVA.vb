@@ -434,6 +434,7 @@ Public Class BUSQUEDA_MASIVA
         Dim cant As Integer
         Dim t As New Ventas_Cant_Man
         t.ShowDialog()
+        If t.vHuboError Then t.Dispose() : Exit Sub
         ' The quantity is read after the dialog closes and before it is disposed.
         cant = t.RetornoCantidad()
         t.Dispose()

@@ -367,6 +367,7 @@ Public Class CONF_PROD_BUS_ACTUALIZAR
         Dim vImp As Integer
         Dim pDialog As New Ventas_Cant_Man
         pDialog.ShowDialog()
+        If pDialog.vHuboError Then pDialog.Dispose() : Exit Sub
         ' The quantity entered in the dialog is the number of labels to queue.
         vImp = pDialog.RetornoCantidad
         pDialog.Dispose()

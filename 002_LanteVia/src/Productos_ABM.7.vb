@@ -78,6 +78,7 @@ Partial Public Class Productos_ABM
 
         Dim cantidad As New Ventas_Cant_Man
         cantidad.ShowDialog()
+        If cantidad.vHuboError Then cantidad.Dispose() : Exit Sub
         cant = cantidad.RetornoCantidad
         cantidad.Dispose()
 

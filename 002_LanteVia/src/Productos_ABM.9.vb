@@ -241,6 +241,7 @@ Partial Public Class Productos_ABM
         Dim VImpresiones As Integer
         Dim unform As New Ventas_Cant_Man
         unform.ShowDialog()
+        If unform.vHuboError Then unform.Dispose() : Exit Sub
         VImpresiones = unform.RetornoCantidad
         unform.Dispose()
 

@@ -281,6 +281,7 @@ Public Class Productos_ALQ_BUS_OBJ
         If grilla.RowCount = 0 Then Exit Sub
         Dim frm = New Ventas_Cant_Man()
         frm.ShowDialog()
+        If frm.vHuboError Then frm.Dispose() : Exit Sub
         ' Read only after the dialog closes. The form is disposed right after.
         vcant = frm.RetornoCantidad()
         frm.Dispose()

@@ -373,6 +373,7 @@ Public Class Productos_BUS
         Dim vcant As Integer
         Dim dvcant As New Ventas_Cant_Man
         dvcant.ShowDialog()
+        If dvcant.vHuboError Then dvcant.Dispose() : Exit Sub
         ' The quantity is read after the dialog closes and before Dispose.
         vcant = dvcant.RetornoCantidad
         dvcant.Dispose()

@@ -385,6 +385,7 @@ Public Class Productos_BUS_AT
         Dim vcant As Integer
         Dim vCant_form As New Ventas_Cant_Man
         vCant_form.ShowDialog()
+        If vCant_form.vHuboError Then vCant_form.Dispose() : Exit Sub
         ' The quantity is read after the dialog closes but before Dispose releases the form.
         vcant = vCant_form.RetornoCantidad
         vCant_form.Dispose()

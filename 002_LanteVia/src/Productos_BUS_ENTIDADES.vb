@@ -415,6 +415,7 @@ Public Class Productos_BUS_ENTIDADES
         Dim obj As Ventas_Cant_Man
         obj = New Ventas_Cant_Man
         obj.ShowDialog()
+        If obj.vHuboError Then obj.Dispose() : Exit Sub
         cant = CInt(obj.RetornoCantidad)
         obj.Dispose()
 

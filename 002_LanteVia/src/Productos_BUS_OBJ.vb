@@ -357,6 +357,7 @@ Public Class Productos_BUS_OBJ
         If grilla.RowCount = 0 Then : Exit Sub : End If
         Dim mCant As New Ventas_Cant_Man
         mCant.ShowDialog()
+        If mCant.vHuboError Then mCant.Dispose() : Exit Sub
         Dim vCantidad As Integer = mCant.RetornoCantidad
         mCant.Dispose()
         Dim vPrecio As Double = Recupero_PRECIO_PRODUCTO(Me.grilla(0, Me.grilla.CurrentRow.Index).Value)

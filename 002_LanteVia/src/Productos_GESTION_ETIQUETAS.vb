@@ -368,6 +368,7 @@ Public Class Productos_GESTION_ETIQUETAS
         Dim nform As New Ventas_Cant_Man
         Dim cant As Integer
         nform.ShowDialog()
+        If nform.vHuboError Then nform.Dispose() : Exit Sub
         cant = nform.RetornoCantidad
         nform.Dispose()
         Dim precio As Double = Recupero_PRECIO_PRODUCTO(grilla(0, grilla.CurrentRow.Index).Value)

@@ -170,7 +170,11 @@ Public Class Productos_MATPRIM_BUS
         Dim cantidad As Integer
         Dim frm As New Ventas_Cant_Man
         frm.ShowDialog()
-        ' The quantity is read whatever way the dialog was closed.
+        ' The quantity is read only when the dialog was confirmed (it never sets DialogResult).
+        If frm.vHuboError Then
+            frm.Dispose()
+            Exit Sub
+        End If
         cantidad = frm.RetornoCantidad
         frm.Dispose()
 

@@ -342,6 +342,7 @@ Public Class Productos_MULTISELECT
 
         Ventas_Cant_Man = New Ventas_Cant_Man
         Ventas_Cant_Man.ShowDialog()
+        If Ventas_Cant_Man.vHuboError Then Ventas_Cant_Man.Dispose() : Exit Sub
 
         unaCantidad = Ventas_Cant_Man.RetornoCantidad
         Ventas_Cant_Man.Dispose()
