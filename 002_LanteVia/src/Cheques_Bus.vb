@@ -268,21 +268,6 @@ Public Class Cheques_Bus
         Filtro_Desc = unfiltro
     End Function
 
-    Private Function EscapoLike(ByVal texto As String) As String
-        Dim sb As New System.Text.StringBuilder()
-        For Each ch As Char In texto
-            Select Case ch
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(ch).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(ch)
-            End Select
-        Next
-        Return sb.ToString()
-    End Function
-
     Private Sub AbrirProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirProductoToolStripMenuItem.Click
         If grilla.RowCount = 0 Then
             Exit Sub

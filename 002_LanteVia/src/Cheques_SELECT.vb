@@ -198,7 +198,7 @@ Public Class Cheques_SELECT
             ' A row is shown if the whole text appears in Banco, ChequeNro or Destino, or if every
             ' typed word appears in Banco. For example, "Banco Nacion" matches "Nacion Banco
             ' Central".
-            strFiltro = " (([Banco] like '%" & EscaparLike(tbus.Text.Trim) & "%' ) OR ([ChequeNro] like '%" & EscaparLike(tbus.Text.Trim) & "%' ) OR ([Destino] like '%" & EscaparLike(tbus.Text.Trim) & "%' )) OR ( " & Filtro_Desc() & " )"
+            strFiltro = " (([Banco] like '%" & EscapoLike(tbus.Text.Trim) & "%' ) OR ([ChequeNro] like '%" & EscapoLike(tbus.Text.Trim) & "%' ) OR ([Destino] like '%" & EscapoLike(tbus.Text.Trim) & "%' )) OR ( " & Filtro_Desc() & " )"
 
 
             bindingSource1.Filter = strFiltro
@@ -222,29 +222,14 @@ Public Class Cheques_SELECT
         ' matches every Banco.
         For Each vrecorrido In sdesc
             If vsal = "" Then
-                vsal = "  ([Banco] LIKE '%" & EscaparLike(vrecorrido) & "%'  ) "
+                vsal = "  ([Banco] LIKE '%" & EscapoLike(vrecorrido) & "%'  ) "
             Else
-                vsal = vsal & " AND ([Banco] LIKE '%" & EscaparLike(vrecorrido) & "%'   ) "
+                vsal = vsal & " AND ([Banco] LIKE '%" & EscapoLike(vrecorrido) & "%'   ) "
             End If
         Next
 
         Filtro_Desc = vsal
 
-    End Function
-
-    Private Function EscaparLike(ByVal valor As String) As String
-        Dim sb As New System.Text.StringBuilder()
-        For Each c As Char In valor
-            Select Case c
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(c).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(c)
-            End Select
-        Next
-        Return sb.ToString()
     End Function
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -314,4 +314,23 @@ Partial Module LIBRERIAS
         Return texto
     End Function
 
+    ''' <summary>
+    ''' Text for a LIKE in a DataView RowFilter: the wildcard and bracket characters are enclosed in
+    ''' brackets and a quote is doubled, so that they are matched as typed.
+    ''' </summary>
+    Public Function EscapoLike(ByVal texto As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each ch As Char In texto
+            Select Case ch
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(ch).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
+
 End Module

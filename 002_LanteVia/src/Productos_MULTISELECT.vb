@@ -271,7 +271,8 @@ Public Class Productos_MULTISELECT
     Private Sub Aplicar_Filtro()
         Try
             Dim Filtro As String = String.Empty
-            Filtro = "([Descripcion] like '%" + tbus.Text + "%' ) OR ([Codigo] like '" + tbus.Text + "%' ) OR ([Proveedor] like '" + tbus.Text + "%' ) "
+            Dim vtexto As String = EscapoLike(TextoBusqueda())
+            Filtro = "([Descripcion] like '%" + vtexto + "%' ) OR ([Codigo] like '" + vtexto + "%' ) OR ([Proveedor] like '" + vtexto + "%' ) "
             bindingSource1.Filter = Filtro
 
             lcant.Text = "Cantidad en Seleccion: " + grilla.Rows.Count.ToString
