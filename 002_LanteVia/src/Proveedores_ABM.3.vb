@@ -80,8 +80,8 @@ Partial Public Class Proveedores_ABM
 
             Case 3
                 ACTUALIZO_GRILLA_HISTORICO_COMPRAS()
-                If grilla_ctacte.RowCount > 0 Then
-                    grilla_ctacte.Enabled = True
+                If grilla_compras.RowCount > 0 Then
+                    grilla_compras.Enabled = True
                 End If
             Case 4
                 ACTUALIZO_GRILLA_CUENTA_CORRIENTE()
@@ -484,7 +484,7 @@ Partial Public Class Proveedores_ABM
             End If
 
             bindingSource1.Filter = w_filter
-            lcant.Text = "Cantidad en Seleccion: " & grilla_compras.Rows.Count.ToString
+            lcant.Text = "Cantidad en Seleccion: " & bindingSource1.Count.ToString
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
         Finally
