@@ -321,7 +321,7 @@ Public Class Proveedores_COMPRAS
 
     Private Sub menuSalir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuSalir.Click
         Me.Close()
-        Me.Dispose()
+        If Not Me.Visible Then Me.Dispose()
     End Sub
 
     ' - Completar celda solo con nros y permite , (coma)
@@ -330,7 +330,7 @@ Public Class Proveedores_COMPRAS
         ' The filter applies only to columns whose header text matches one of these three strings,
         ' so renaming a header turns it off for that column. A dot or a comma both become a comma,
         ' the decimal separator the totals expect.
-        If grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Precio Prov." Or grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Var" Or grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Cant" Then
+        If grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Precio Prov." Or grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Imp" Or grilla.Columns(grilla.CurrentCellAddress.X).HeaderText = "Cant" Then
             If e.KeyChar = "." Or e.KeyChar = "," Then
                 e.KeyChar = ","c
             ElseIf Not Char.IsNumber(e.KeyChar) And e.KeyChar <> vbBack And e.KeyChar <> "-" Then
@@ -383,6 +383,7 @@ Public Class Proveedores_COMPRAS
 
     Private Sub DGLineas_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) _
     Handles grilla.EditingControlShowing
+        RemoveHandler e.Control.KeyPress, AddressOf ValidarPunto
         AddHandler e.Control.KeyPress, AddressOf ValidarPunto
     End Sub
 
@@ -780,8 +781,8 @@ Public Class Proveedores_COMPRAS
         Dim seleccionInicioCelda As Integer = grilla.CurrentCell.ColumnIndex
 
         For Each unrow In grilla.Rows
-            ' Val gives 0 for an empty cell, so blank totals add nothing.
-            suma = suma + Val(unrow.Cells(unaCol).Value)
+            ' Non-numeric cells, such as empty ones, add nothing.
+            If IsNumeric(unrow.Cells(unaCol).Value) Then suma = suma + CDbl(unrow.Cells(unaCol).Value)
         Next
         Return (Math.Round(suma, inicioCentral.sys_cant_dec))
     End Function
@@ -918,7 +919,7 @@ Public Class Proveedores_COMPRAS
     Private Sub EjecutoBusqueda(ByVal unPed_ID As Integer)
         Dim Consulta As String
         Dim Cmd As OdbcCommand
-        Dim dr As OdbcDataReader
+        Dim dr As OdbcDataReader = Nothing
         Dim CheckColumn As New DataGridViewCheckBoxColumn()
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -936,7 +937,7 @@ Public Class Proveedores_COMPRAS
 
             grilla.Columns.Add("Codigo", "Codigo")
             grilla.Columns.Add("Producto", "Producto")
-            grilla.Columns.Add("Precio", "Precio")
+            grilla.Columns.Add("Precio", "Precio Prov.")
             grilla.Columns.Add("Var", "Imp")
             grilla.Columns.Add("PrecioCo", "P.Costo")
             grilla.Columns.Add("Cant", "Cant")
@@ -985,6 +986,7 @@ Public Class Proveedores_COMPRAS
             menuGuardar.Enabled = True
 
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, ex.Source)
             Me.Cursor = Cursors.Default
         End Try
@@ -1110,8 +1112,8 @@ Public Class Proveedores_COMPRAS
             If Not IsNumeric(grilla.Item(vvar, unRenglon).Value) Then Exit Sub
 
             Dim unPrecio, unVariacion, unPrecioCosto, unSubTotal As Double
-            ' The quantity is held as Integer here, while CalculoTotal uses Double.
-            Dim unaCantidad As Integer
+            ' The quantity is held as Double here, as in CalculoTotal.
+            Dim unaCantidad As Double
             Dim unaOP As String
 
             unPrecio = grilla.Item(vprecio, unRenglon).Value
@@ -1309,7 +1311,7 @@ Public Class Proveedores_COMPRAS
 
 
         ' Credit and debit notes cannot carry a cash advance, so the field is locked at 0.
-        If ctipo.Text = "NCA" Or ctipo.Text = "NCB" Or ctipo.Text = "NDA" Or ctipo.Text = "NDB" Then
+        If ctipo.Text = "NCA" Or ctipo.Text = "NCB" Or ctipo.Text = "NCR" Or ctipo.Text = "NDA" Or ctipo.Text = "NDB" Then
             tpag.Enabled = False
             tpag.Text = "0"
         Else
