@@ -197,7 +197,7 @@ Public Class Proveedores_COMPRAS_LIST
                 ' This runs after the history insert and before compras_det is deleted, because
                 ' both the SET and the WHERE read the purchase's detail rows.
                 cmd.CommandText = "UPDATE productos set prod_stock_act=" & _
-                        "prod_stock_act- (select prod_cant from compras_det c where c.prod_id= productos.prod_id and compra_id='" & compra_id & "' ) " & _
+                        "prod_stock_act- (select sum(prod_cant) from compras_det c where c.prod_id= productos.prod_id and compra_id='" & compra_id & "' ) " & _
                         "where prod_id in (select prod_id from compras_det where compra_id='" & compra_id & "')  "
                 cmd.ExecuteNonQuery()
 
@@ -259,6 +259,11 @@ Public Class Proveedores_COMPRAS_LIST
         Dim cActualizar As String
         While rs.Read()
 
+            Dim stockAnterior As Double
+            Dim stockNuevo As Double
+
+            stockAnterior = Stock_Producto(rs("prod_id"), 0, tran)
+
             cActualizar = "UPDATE productos SET prod_stock_act = prod_stock_act- ? " & _
                           " WHERE prod_id = ? "
             cmd2.CommandText = (cActualizar)
@@ -269,10 +274,6 @@ Public Class Proveedores_COMPRAS_LIST
             cmd2.Parameters.Clear()
 
             'AGREGO EVENTO AL HIST
-            Dim stockAnterior As Double
-            Dim stockNuevo As Double
-
-            stockAnterior = Stock_Producto(rs("prod_id"), 0, tran)
             stockNuevo = stockAnterior - rs("prod_cant")
 
             msg = "Eliminacion de Compra Nro " & unaCompra.ToString

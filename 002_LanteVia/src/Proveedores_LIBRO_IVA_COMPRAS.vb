@@ -233,7 +233,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
                 comm.ExecuteNonQuery()
 
                 'Se actualizo el stock de todos los productos
-                comm.CommandText = "UPDATE productos set prod_stock_act=prod_stock_act- (select prod_cant from compras_det c where c.prod_id= productos.prod_id and compra_id='" & nrocompra & "' ) " & _
+                comm.CommandText = "UPDATE productos set prod_stock_act=prod_stock_act- (select sum(prod_cant) from compras_det c where c.prod_id= productos.prod_id and compra_id='" & nrocompra & "' ) " & _
                                     "where prod_id in (select prod_id from compras_det where compra_id='" & nrocompra & "')  "
 
                 comm.ExecuteNonQuery()
