@@ -102,7 +102,7 @@ Module Proveedores_Cta_Cte_MODULO
         sqlText = "SELECT c.compra_id " &
                   " FROM compras c INNER JOIN cuenta_corriente_prov cc ON c.compra_id=cc.compra_id" &
                   " WHERE c.prov_id = '" & unProv & "' " &
-                  " and (c.compra_monto_fact - f_pagos_proveedor(c.prov_id,c.compra_id)) >0 order by c.compra_id asc limit 1"
+                  " and (c.compra_monto_fact - f_pagos_proveedor(c.prov_id,c.compra_id)) >0 and operacion ='DEUDA' order by c.compra_id asc limit 1"
 
         unCmd = New OdbcCommand(sqlText, class_ConexionODBC.CONN)
         unDr = unCmd.ExecuteReader
