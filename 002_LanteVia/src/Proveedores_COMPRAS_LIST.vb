@@ -299,6 +299,7 @@ Public Class Proveedores_COMPRAS_LIST
     Private Sub VerResumenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerResumenToolStripMenuItem.Click
 
         Dim unaCompra As Double
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         unaCompra = grilla.Item(0, grilla.CurrentRow.Index).Value
 
         CrystalReport.AbroReporte_COMPRA_PROVEEDOR(unaCompra)

@@ -203,6 +203,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
         Dim mensaje As MsgBoxResult
         Dim Laconsulta As String
 
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Dim nrocompra As Double = grilla.Item(0, grilla.CurrentRow.Index).Value
         Laconsulta = "DELETE FROM compras where compra_id = '" & nrocompra & "' "
         Dim ComentCH As String = "Eliminacion de Compra a Proveedor"
@@ -250,7 +251,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
                 comm.ExecuteNonQuery()
 
                 tran.Commit()
-                ComenBD = "Eliminacion de Compra: " & nrocompra & " | Proveedor: " & grilla.Item(2, grilla.CurrentRow.Index).Value.ToString & " | Importe: " & grilla.Item(15, grilla.CurrentRow.Index).Value.ToString & "  | Factura: " & grilla.Item(4, grilla.CurrentRow.Index).Value.ToString & "  | Tipo: " & grilla.Item(5, grilla.CurrentRow.Index).Value.ToString
+                ComenBD = "Eliminacion de Compra: " & nrocompra & " | Proveedor: " & grilla.Item(2, grilla.CurrentRow.Index).Value.ToString & " | Importe: " & grilla.Item(16, grilla.CurrentRow.Index).Value.ToString & "  | Factura: " & grilla.Item(4, grilla.CurrentRow.Index).Value.ToString & "  | Tipo: " & grilla.Item(5, grilla.CurrentRow.Index).Value.ToString
 
                 'Debo generar el Log del sistema
                 class_ConexionODBC.CargoEventoLogQuery(ComentCH, ComenBD, Laconsulta)
@@ -278,13 +279,13 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
         Dim rd As OdbcDataReader = comm.ExecuteReader
         CommActualizaStock.Transaction = tran
         While rd.Read()
+            Dim UnStockAnterior As Double = Stock_Producto(rd.Item("prod_id"), 0, tran)
+            Dim UnStockNuevo As Double = UnStockAnterior - rd.Item("prod_cant")
             coment = "UPDATE productos SET prod_stock_act = prod_stock_act- '" & rd.Item("prod_cant") & "' " + _
                                                              "WHERE prod_id = '" + rd.Item("prod_id") + "' "
             CommActualizaStock.CommandText = coment
             CommActualizaStock.ExecuteNonQuery()
 
-            Dim UnStockAnterior As Double = Stock_Producto(rd.Item("prod_id"), 0, tran)
-            Dim UnStockNuevo As Double = UnStockAnterior - rd.Item("prod_cant")
             vFORMA_CAMBIO = "Eliminacion de Compra Nro " & unaCompra.ToString
             coment = "INSERT INTO productos_hist (prod_id,forma_act,stock_ant, stock_nue,usuario,host, vps_id) " + _
                                                       "VALUES ('" + rd.Item("prod_id") + "','" + vFORMA_CAMBIO + "', '" & Convertir(UnStockAnterior) & "', '" & Convertir(UnStockNuevo) & _
@@ -297,6 +298,7 @@ Public Class Proveedores_LIBRO_IVA_COMPRAS
     End Sub
 
     Private Sub VerResumenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerResumenToolStripMenuItem.Click
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         Dim nrocompra As Double = grilla.Item(0, grilla.CurrentRow.Index).Value
         CrystalReport.AbroReporte_COMPRA_PROVEEDOR(nrocompra)
         CrystalReport.Show()
