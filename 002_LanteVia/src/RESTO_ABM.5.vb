@@ -195,19 +195,14 @@ Partial Public Class RESTO_ABM
                             "','" & Convertir(vventa.total_costo) & _
                             "','" & Convertir(vventa.total_iva_venta) & _
                             "','" & Convertir(vventa.intereses_porc) & _
-                            "','" & vventa.forma_de_pago & _
-                            "','" & vventa.forma_de_pago_det & _
-                            "',0,'" & vventa.entrega_forma_venta & _
-                            "','" & vventa.estado_de_venta & _
+                            "', ?, ?, 0, ?, '" & vventa.estado_de_venta & _
                             "','" & vclass_login.NombreUsuario & _
                             "','" & vclass_login.HostUsuario & _
                             "','" & Convertir(vventa.abona_ctacte_monto) & _
                             "','" & vventa.venta_tipo & _
-                            "','" & vventa.Vendedor & _
-                            "','" & fac_nro & _
+                            "', ?, '" & fac_nro & _
                             "','" & TIENECTACTE & _
-                            "','" & vventa.Observacion & _
-                            "', " & VFECHA_CADUCA & _
+                            "', ?, " & VFECHA_CADUCA & _
                             ", '" & inicioCentral.sys_negocio & _
                             "', '" & mesa_id & _
                             "', '" & vlista_precio & _
@@ -215,18 +210,31 @@ Partial Public Class RESTO_ABM
 
 
             cmd.CommandText = VSql_sinseña
+            cmd.Parameters.Add(TextoParametro(vventa.forma_de_pago))
+            cmd.Parameters.Add(TextoParametro(vventa.forma_de_pago_det))
+            cmd.Parameters.Add(TextoParametro(vventa.entrega_forma_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.Vendedor))
+            cmd.Parameters.Add(TextoParametro(vventa.Observacion))
             cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
             vventa.factura_numero = LIBRERIAS.LastInsertID(transaccion)
 
             VSql_Insert = "INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape, clie_direccion, clie_telefono,clie_localidad,clie_iva,clie_cuit, clie_tipo_doc,clie_transport,clie_telefono2) " & _
-                          " VALUES('" & vventa.factura_numero & "', '" & vventa.cliente_id_venta & "', '" & vventa.cliente_desc_venta & _
-                          "', '" & vventa.cliente_dir_venta & "', '" & vventa.cliente_tel_venta & "','" & vventa.cliente_loc_venta & "','" & vventa.cliente_iva_venta & "','" & vventa.cliente_cuit & _
-                          "','" & vventa.cliente_tipo_doc & "','" & vventa.Transporte & _
-                          "','" & vventa.cliente_tel_venta2 & "')"
+                          " VALUES('" & vventa.factura_numero & "', '" & vventa.cliente_id_venta & "', ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
 
             cmd.CommandText = VSql_Insert
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_desc_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_dir_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_tel_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_loc_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_iva_venta))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_cuit))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_tipo_doc))
+            cmd.Parameters.Add(TextoParametro(vventa.Transporte))
+            cmd.Parameters.Add(TextoParametro(vventa.cliente_tel_venta2))
             cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
 
             VDESC_TIPO_MOV = "Alta de " & Me.lventa.Text & " Estado: " & vventa.estado_de_venta & " Mesa: " & vMESA_ACTUAL_DESC
 
