@@ -208,6 +208,7 @@ Partial Public Class RESTO_ABM
             'RESUELVO PANTALLA
             ActualizoDatosEnPantalla()
         Catch ex As Exception
+            reader.Close()
             MessageBox.Show("Se produjo el siguiente error:" & vbNewLine & ex.Message, vsistema_nombre)
         End Try
     End Sub
@@ -236,7 +237,7 @@ Partial Public Class RESTO_ABM
                 mk_l_numero = mk_l_numero + (CInt(mk_p_nro.Substring(9, 1)) * 2)
                 mk_l_numero = mk_l_numero + (CInt(mk_p_nro.Substring(vcol_codatrib, 1)) * 1)
             Else
-                mk_retorno = False
+                Return False
             End If
             ' The number passes only when the weighted sum is a multiple of 11; for example, a sum
             ' of 132 gives exactly 12 and passes, while 130 gives 11.82 and fails.
@@ -426,6 +427,7 @@ Partial Public Class RESTO_ABM
         cmd.Parameters.Add("prod_cant", CStr(vcant_vend_nuevo))
         cmd.Parameters.Add("prod_preciou", Convertir(precio_con_desc))
         cmd.Parameters.Add("prod_preciou_sin_iva", Convertir(grilla.Item(6, fila).Value))
+        ivac = grilla.Item(5, fila).Value
         cmd.Parameters.Add("prod_iva_xcant", Convertir(ivac))
         cmd.Parameters.Add("total", Convertir(vventa.total_venta()))
         cmd.Parameters.Add("det_id", Convert.ToString(grilla.Item(9, grilla.CurrentRow.Index).Value))

@@ -333,6 +333,7 @@ Partial Public Class RESTO_ABM
             COLOR_A_MESA_SEGUN_ESTADO()
 
         Catch ex As Exception
+            lector.Close()
             MessageBox.Show("Se produjo el siguiente error:" & vbCrLf & ex.Message, vsistema_nombre)
         End Try
 
