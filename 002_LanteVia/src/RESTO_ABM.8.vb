@@ -132,7 +132,7 @@ Partial Public Class RESTO_ABM
             ' Tax is computed on the unit price, then multiplied by the quantity. If
             ' CalculoIVA_Producto returns 21 for a price of 121 and tcan is 2, the row stores 42
             ' as tax by quantity and 100 as the unit price without tax.
-            vIVA_xcant = (CalculoIVA_Producto(vProd.precio_utilizado, CDbl(vProd.iva_valor_producto))) * CInt(tcan.Text)
+            vIVA_xcant = (CalculoIVA_Producto(vProd.precio_utilizado, CDbl(vProd.iva_valor_producto))) * CDbl(tcan.Text)
             vSinIVA = vProd.precio_utilizado - (CalculoIVA_Producto(vProd.precio_utilizado, CDbl(vProd.iva_valor_producto)))
 
             'Insertar Producto en la Mesa
@@ -142,7 +142,7 @@ Partial Public Class RESTO_ABM
             comm.CommandText = vSQL
             ' Parameters are positional, so this order must match the 21 columns listed in the
             ' INSERT exactly.
-            AgregoParametros(comm, vProd.codigo_producto, vProd.descrip_producto, tcan.Text, Convertir(CStr(vProd.precio_utilizado)), Convertir(CStr(vSinIVA)), Convertir(CStr(vIVA_xcant)), Convertir(vProd.precosto_producto), vProd.proveedor_id_producto, lmesa.Text, CStr(vCliente_id), lformapago.Text, vventa.forma_de_pago_det, lventa.Text, lentrega.Text, vclass_login.DatosUsuario, menuListaPrecios.Text, vventa.descuentos_porc, vventa.intereses_porc, vProd.iva_valor_producto, vProd.codigo_attributo_producto, vventa.Transporte)
+            AgregoParametros(comm, vProd.codigo_producto, vProd.descrip_producto, Convertir(tcan.Text), Convertir(CStr(vProd.precio_utilizado)), Convertir(CStr(vSinIVA)), Convertir(CStr(vIVA_xcant)), Convertir(vProd.precosto_producto), vProd.proveedor_id_producto, lmesa.Text, CStr(vCliente_id), lformapago.Text, vventa.forma_de_pago_det, lventa.Text, lentrega.Text, vclass_login.DatosUsuario, menuListaPrecios.Text, vventa.descuentos_porc, vventa.intereses_porc, vProd.iva_valor_producto, vProd.codigo_attributo_producto, vventa.Transporte)
             comm.ExecuteNonQuery()
 
             ' The new row id is read inside the same transaction, before Commit.

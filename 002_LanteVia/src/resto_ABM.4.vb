@@ -56,7 +56,7 @@ Partial Public Class RESTO_ABM
                 vPrecio = Producto_PRECIO_SEGUN_LISTA(grilla(0, unaFila).Value, vlista_precio)
                 vIVA = Producto_IVA(grilla(0, unaFila).Value)
                 grilla(3, unaFila).Value = Math.Round(vPrecio, inicioCentral.sys_cant_dec)
-                grilla(4, unaFila).Value = Math.Round(vPrecio * CInt(grilla(2, unaFila).Value), inicioCentral.sys_cant_dec)
+                grilla(4, unaFila).Value = Math.Round(vPrecio * CDbl(grilla(2, unaFila).Value), inicioCentral.sys_cant_dec)
                 grilla(5, unaFila).Value = CalculoIVA_Producto(grilla(4, unaFila).Value, vIVA)
                 ' Net unit price: the list price minus the VAT on one unit.
                 grilla(6, unaFila).Value = vPrecio - CalculoIVA_Producto(grilla(3, unaFila).Value, vIVA)
@@ -100,9 +100,9 @@ Partial Public Class RESTO_ABM
         grilla(0, unArt).Value = unProd.codigo_producto
         grilla(1, unArt).Value = unProd.descrip_producto
         ' A new row has an empty quantity cell, so this starts from 0 plus tcan.
-        grilla(2, unArt).Value = CInt(grilla(2, unArt).Value) + CInt(tcan.Text)
+        grilla(2, unArt).Value = CDbl(grilla(2, unArt).Value) + CDbl(tcan.Text)
         grilla(3, unArt).Value = Math.Round(unProd.precio_utilizado, inicioCentral.sys_cant_dec)
-        grilla(4, unArt).Value = Math.Round(unProd.precio_utilizado * CInt(grilla(2, unArt).Value), inicioCentral.sys_cant_dec)
+        grilla(4, unArt).Value = Math.Round(unProd.precio_utilizado * CDbl(grilla(2, unArt).Value), inicioCentral.sys_cant_dec)
         grilla(5, unArt).Value = LIBRERIAS.CalculoIVA_Producto(grilla(4, unArt).Value, unProd.iva_valor_producto)
         ' Column 6 holds the unit price without VAT.
         grilla(6, unArt).Value = unProd.precio_utilizado - LIBRERIAS.CalculoIVA_Producto(grilla(3, unArt).Value, unProd.iva_valor_producto)
