@@ -283,6 +283,7 @@ Public Class RRHH_PAGOS
             grilla_fpago.Rows.Remove(grilla_fpago.CurrentRow)
         End If
         vImporteFormasPago = SumoColumna(3, grilla_fpago)
+        lTotalFormasPago.Text = "TOTAL $ " & vImporteFormasPago.ToString
         Calculo_Total_Pagos()
 
     End Sub
@@ -300,6 +301,11 @@ Public Class RRHH_PAGOS
 
         If tconcepto.Text = "" Then
             MsgBox("ERROR, concepto NO puede ser vacio", MsgBoxStyle.Critical, vsistema_nombre)
+            Exit Sub
+        End If
+
+        If vLegID = 0 Then
+            MsgBox("Seleccione un Empleado", MsgBoxStyle.Critical, vsistema_nombre)
             Exit Sub
         End If
 
