@@ -92,8 +92,14 @@ Public Class RRHH_REPORTE
         End If
         ' OpenWrite does not truncate, so the old file is deleted first; otherwise a shorter
         ' export would keep trailing bytes from the last one.
-        File.Delete(fic)
-        Dim archi As Stream = File.OpenWrite(fic)
+        Dim archi As Stream = Nothing
+        Try
+            File.Delete(fic)
+            archi = File.OpenWrite(fic)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ex.Source)
+            Exit Sub
+        End Try
 
         Dim strwriter As New StreamWriter(archi, Encoding.UTF8)
 
