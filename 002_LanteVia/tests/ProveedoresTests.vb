@@ -114,6 +114,7 @@ Public Class ProveedoresTests
                  lista.boton_Resumen_diario.PerformClick()
                  Dim texto = LanteVia.My.MyProject.Forms.CrystalReport.CrystalReportViewer1.Text
                  Assert.StartsWith("rep_prov_ped_resumen.rpt", texto)
+                 Assert.Contains("#0: Resumen de Pedido del dia ", texto)
                  Assert.Contains(producto, texto)
                  LanteVia.My.MyProject.Forms.CrystalReport.Close()
                  lista.Close()
