@@ -504,7 +504,7 @@ Public Class GestionTests
         Assert.Equal(2, historial.Length)
         Assert.Contains(historial, Function(h) h.Contains("Modifica Cliente: " & Marca & " Uno B"))
         Assert.Contains(historial, Function(h) h.StartsWith("Alta de Orden de Servicio - Importe1500,5 | Tecnico: TECNICO PRUEBA"))
-        Assert.StartsWith("SERVICIOS_IMPR.rpt", impreso)
+        Assert.StartsWith("SERVICIOS_IMPR.rpt" & vbCrLf & "#0: ", impreso)
         Assert.Contains("Celular X1", impreso)
         Valor("DELETE FROM servicios_hist WHERE hist_id IN (?, ?)", ordenes(0), ordenes(1))
         Valor("DELETE FROM servicios WHERE clie_razsoc LIKE ?", Marca & "%")
