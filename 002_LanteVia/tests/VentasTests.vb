@@ -566,6 +566,8 @@ Public Class VentasTests
                      f.tcod.Text = "VT-AZUCAR"
                      Tecla(f, ChrW(13))
                      Assert.Equal("VT-AZUCAR 2|VT-YERBA 1", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM mesas_temp WHERE mesa_id = ?", mesa))
+                     f.imprimirDetalle.PerformClick()
+                     Assert.StartsWith("imp_REMITO_RESTO_80cm_logo.rpt" & vbCrLf & "#0: ", ReportDocument.LastPrinted)
 
                      f.bCobrar.PerformClick()
                      f.bcerrar.PerformClick()
