@@ -100,6 +100,17 @@ Public Class FiscalTests
         FacturaYCierreZ("SAM4S", "sam4s", 1)
     End Sub
 
+    ''' <summary>A FACTURA C printed on the 1st generation Hasar is stored as a FACTURA C.</summary>
+    <Fact>
+    Public Sub Hasar_primera_generacion_guarda_la_factura_C()
+        ConImpresoraFiscal("MODELO_P320",
+            Sub()
+                Dim v = Venta()
+                GENERACION_DE_FACTURA("FACTURA C", v, Grilla(), Now, "", "0001")
+                Assert.Equal("FACTURA C", CStr(Valor("SELECT fact_tipo FROM factura WHERE fact_id = ?", v.factura_numero)))
+            End Sub)
+    End Sub
+
     ''' <summary>The 2nd generation Hasar gets a sale's discount as a discount, not as a surcharge.</summary>
     <Fact>
     Public Sub Hasar_segunda_generacion_resta_el_descuento()
