@@ -28,6 +28,25 @@ Public Class LoginTests
              End Sub)
     End Sub
 
+    ''' <summary>A purchasing manager (profile 4) after the administrator: no manual stock control, no second mass modification.</summary>
+    <Fact>
+    Public Sub El_encargado_de_compras_no_hereda_menus_del_administrador()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Try
+                     vclass_login.PermisosUsuario = "4"
+                     Permisos_Perfiles()
+                     Assert.True(Central.ProductosMenu.Enabled)
+                     Assert.False(Central.MenuModificacionMasivaProductos2.Enabled)
+                     Assert.False(Central.menuControlManualStock.Enabled)
+                     Assert.False(Central.ControlManualDeStockConLectoraToolStripMenuItem.Enabled)
+                 Finally
+                     vclass_login.PermisosUsuario = "1"
+                     Permisos_Perfiles()
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub Una_clave_equivocada_o_un_usuario_vacio_no_ingresan()
         EnUI(Sub()
