@@ -66,6 +66,8 @@ Public Class ProductosTests
         EnUI(Sub()
                  IngresoAdministrador()
                  Valor("INSERT INTO atributos (att_desc, vps_id, orden, tipo_id) VALUES ('TALLE', 1, 'Atributo 1', 0)")
+                 ' The same code in depot 2, with its own primary supplier.
+                 Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, vps_id) VALUES (999, ?, 80, 'SI', 2)", codigo)
                  Abrir("AltaDeProductoToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_ABM)()
                  f.tcod.Text = codigo
@@ -115,6 +117,7 @@ Public Class ProductosTests
         Assert.Equal("0>10|10>7|0>4|0>2|4>6", CStr(Valor("SELECT group_concat(concat(stock_ant, '>', stock_nue) ORDER BY id SEPARATOR '|') FROM productos_hist WHERE prod_id = ?", codigo)))
         Assert.Equal(700.0, CDbl(Valor("SELECT prod_pre FROM productos_bulto WHERE prod_id = ? AND prod_cantbul = 6", codigo)))
         Assert.Equal("TALLE M|TALLE L", CStr(Valor("SELECT group_concat(concat(att1, ' ', att1_desc) ORDER BY id SEPARATOR '|') FROM productos_att WHERE prod_id = ?", codigo)))
+        Assert.Equal("1 SI|2 SI", CStr(Valor("SELECT group_concat(concat(vps_id, ' ', primario) ORDER BY vps_id SEPARATOR '|') FROM proveedores_listas WHERE prod_id = ?", codigo)))
     End Sub
     <Fact> Public Sub La_imagen_del_producto_pide_un_producto_y_se_guarda_y_se_vuelve_a_ver()
         Dim codigo = "IMG" & Now.ToString("HHmmssfff")
@@ -208,6 +211,7 @@ Public Class ProductosTests
                  Producto(codigo & "X", 10, 3)
                  Valor("INSERT INTO productos_hist (prod_id, forma_act, stock_ant, stock_nue, vps_id) VALUES (?, 'Alta', 0, 3, 1)", codigo)
                  Valor("INSERT INTO proveedores_listas (prov_id, prod_id, precio, primario, vps_id) VALUES (1, ?, 100, 'SI', 1)", codigo)
+                 Valor("INSERT INTO productos_matprim (prod_id, matprim_id, prod_descrip, cant, vps_id) VALUES (?, 'MP', 'MATERIA', 1, 2)", codigo)
                  Abrir("AltaDeProductoToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_ABM)()
                  f.RecuperoDatosProducto(codigo, 1)
@@ -226,6 +230,8 @@ Public Class ProductosTests
              End Sub)
         Assert.Equal(0, CInt(Valor("SELECT count(*) FROM productos WHERE prod_id = ?", codigo)))
         Assert.Equal({1, 1, 1}, {"productos", "productos_hist", "proveedores_listas"}.Select(Function(t) CInt(Valor("SELECT count(*) FROM " & t & " WHERE prod_id = ?", codigo & "N"))))
+        ' Depot 2's raw-material row keeps the old code.
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_matprim WHERE prod_id = ? AND vps_id = 2", codigo)))
     End Sub
 
     <Fact> Public Sub La_modificacion_masiva_rechaza_un_valor_no_numerico_y_guarda_stock_critico_y_nombres_con_coma()
