@@ -169,6 +169,26 @@ Public Class VentasTests
     End Sub
 
     <Fact>
+    Public Sub Una_cantidad_fraccionada_toma_el_precio_de_su_escala_acumulada()
+        EnUI(Sub()
+                 Dim f = Ventas()
+                 Valor("DELETE FROM productos_bulto WHERE prod_id = 'VT-QUESO'")
+                 Valor("DELETE FROM productos WHERE prod_id = 'VT-QUESO'")
+                 Valor("INSERT INTO productos (prod_id, prod_descrip, prod_precio_manual, es_servicio, prod_pre1, prod_precos, iva_id, prov_id, rubro_id, marca_id, prod_habilitado, vps_id, bulk_cant_acu, prod_stock_act) " &
+                       "VALUES ('VT-QUESO', 'Queso VT', 'NO', 0, 1000, 600, 1, 1, 1, 1, 'SI', 1, 'SI', 50)")
+                 Valor("INSERT INTO productos_bulto (prod_bulto_id, prod_id, prod_descr, prod_cantbul, prod_pre, vps_id) VALUES ('VT-QUESO-MEDIO', 'VT-QUESO', 'Medio kilo', 0.5, 900, 1)")
+                 Responder(Of Ventas_Cant_Man)(Sub(d)
+                                                   d.tcant.Text = "0,5"
+                                                   d.menuAplicar.PerformClick()
+                                               End Sub)
+                 f.bCantManual.PerformClick()
+                 Codigo(f, "VT-QUESO")
+                 Assert.Equal(900.0, CDbl(f.grilla.Item(3, 0).Value))
+                 f.Dispose()
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Un_pedido_imprime_su_remito()
         EnUI(Sub()
                  Dim f = Ventas()
