@@ -643,6 +643,7 @@ Public Class ProductosTests
                  Dim abm = Abierto(Of Productos_ABM)()
                  Evento(abm, "OnKeyDown", New KeyEventArgs(Keys.F1))
                  Dim b = Abierto(Of Productos_BUS)()
+                 b.ctodos.Checked = True
                  b.tbus.Text = codigo
                  filas = b.grilla.RowCount
                  ResponderMensaje()
