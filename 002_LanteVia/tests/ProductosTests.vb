@@ -305,6 +305,8 @@ Public Class ProductosTests
                  IngresoAdministrador()
                  Producto(codigo & "A", 150, 5)
                  Producto(codigo & "B", 80, 0)
+                 Valor("UPDATE productos SET prod_cod_alternativo = '007' WHERE prod_id = ?", codigo & "A")
+                 Valor("UPDATE productos SET prod_descrip = ? WHERE prod_id = ?", "PRUEBA; " & codigo & "B", codigo & "B")
                  Abrir("ListadoDeProductosToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_EXPORT)()
                  f.tbus.Text = codigo
@@ -322,6 +324,8 @@ Public Class ProductosTests
         Assert.Equal(3, lineas.Length)
         Assert.StartsWith("Codigo;Producto;Costo;Precio1", lineas(0))
         Assert.StartsWith(ChrW(160) & codigo & "A;PRUEBA " & codigo & "A  ;100;150;", lineas(1))
+        Assert.Equal(ChrW(160) & "007", lineas(1).Split(";"c)(13))
+        Assert.StartsWith(ChrW(160) & codigo & "B;""PRUEBA; " & codigo & "B", lineas(2))
     End Sub
 
     <Fact> Public Sub La_exportacion_web_y_mercadolibre_arma_sus_columnas_y_el_archivo()
