@@ -338,6 +338,7 @@ Public Class ProductosTests
                  Valor("UPDATE productos SET prod_pre3 = 40 WHERE prod_id = ?", codigo & "A")
                  Abrir("menuExportarProductos_ML_WEB_Click")
                  Dim f = Abierto(Of Productos_EXPORT_E_COMMERCE)()
+                 f.menuExportar.PerformClick()
                  f.tbus.Text = codigo
                  f.Reporte1ToolStripMenuItem.PerformClick()
                  columnas.Add(f.grilla.ColumnCount)
