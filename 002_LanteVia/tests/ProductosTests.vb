@@ -411,6 +411,7 @@ Public Class ProductosTests
                  Producto(codigo & "B", 80, 0)
                  Abrir("ListasDePreciosToolStripMenuItem_Click")
                  Dim f = Abierto(Of Productos_LIST_PRECIOS)()
+                 f.menuExportar.PerformClick()
                  f.tbus.Text = codigo
                  f.cstock.Text = "Con Stock"
                  f.menuRequerir.PerformClick()
