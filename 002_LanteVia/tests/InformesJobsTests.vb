@@ -275,6 +275,7 @@ Public Class InformesJobsTests
                     f.tbus.Text = "InfJobs Stock"
                     Clic(f, "menuRequerir")
                     Assert.Equal({"IJ-S2", "IJ-S1", "0"}, Columna(Grilla(f), "Codigo"))
+                    Assert.Equal("Cantidad en Seleccion: 2", Control(f, "lcant").Text)
                     Assert.Equal({"100", "500", "600"}, Columna(Grilla(f), "SValPrecio"))
                     Assert.Equal({"60", "300", "360"}, Columna(Grilla(f), "SValCosto"))
                     Assert.Equal("0;TOTAL;;600;360", Exporto(f)(3))
