@@ -139,6 +139,8 @@ Public Class CuentasTests
                  Responder(Of Clientes_PAGOS_V2)(Sub(p) p.BeginInvoke(Sub()
                      p.bAgregoRemito.PerformClick()
                      p.menuGuardar.PerformClick()
+                     p.timpEfe.Text = "100"
+                     p.menuGuardar.PerformClick()
                      p.bcliente.PerformClick()
                      p.bAgregoRemito.PerformClick()
                      p.bAgregoRemito.PerformClick()
@@ -148,6 +150,7 @@ Public Class CuentasTests
                      p.menuGuardar.PerformClick()
                      p.Close()
                  End Sub))
+                 ResponderMensaje()
                  ResponderMensaje()
                  ResponderMensaje()
                  Responder(Of Clientes_BUS)(Sub(b)
@@ -171,7 +174,7 @@ Public Class CuentasTests
                  ResponderMensaje(DialogResult.Yes)
                  ResponderMensaje()
                  Abrir("menuPagosCtaCte_Click")
-                 Assert.Equal({"Seleccione un Cliente", "ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero"}, Mensajes.Take(2).ToArray())
+                 Assert.Equal({"Seleccione un Cliente", "ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero", "Seleccione un Cliente"}, Mensajes.Take(3).ToArray())
              End Sub)
         Assert.Equal("1200|EFECTIVO 500,TRANSFERENCIA BANCARIA 700", Valor("SELECT concat(c.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM cuenta_corriente c INNER JOIN cuenta_corriente_clie_fp f ON f.ccid = c.id WHERE cliente_id = ? AND operacion = 'PAGO' GROUP BY c.id", clie))
         Assert.Equal({0.0, 300.0}, {CDbl(Valor("SELECT 1000 - f_pagos_cliente(?, ?)", clie, r1)), CDbl(Valor("SELECT 500 - f_pagos_cliente(?, ?)", clie, r2))})
@@ -254,7 +257,14 @@ Public Class CuentasTests
                  f.menuNuevo.PerformClick()
                  Assert.Equal({"DEUDA 300", "PAGO 200"}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("operacion").Value & " " & r.Cells("Importe").Value).OrderBy(Function(x) x).ToArray())
 
-                 f.ImprimirResumenDeCuentaToolStripMenuItem.PerformClick()
+                 ' With the customers of each entity kept apart, the summary is limited to this one.
+                 Dim publicos = Central.vClientesPublicos
+                 Central.vClientesPublicos = "NO"
+                 Try
+                     f.ImprimirResumenDeCuentaToolStripMenuItem.PerformClick()
+                 Finally
+                     Central.vClientesPublicos = publicos
+                 End Try
                  ' Balance at the start of the period and at its end.
                  Assert.Matches("\t-1000\t-900\t[^\t]*\t" & clie & "\r?\n", Informe())
                  CierroInforme()
@@ -277,7 +287,7 @@ Public Class CuentasTests
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim c1 = Cliente(nombre & " A")
-                 Valor("UPDATE clientes SET clie_cuit = '20-12345678-6', clie_cat = 'Sin Especificar' WHERE clie_id = ?", c1)
+                 Valor("UPDATE clientes SET clie_cuit = '20-12345678-6', clie_cat = 'Sin Especificar', clie_direccion = 'Calle 1; Piso 2' WHERE clie_id = ?", c1)
                  Remito(c1, 120)
                  Valor("UPDATE clientes SET clie_cat = 'Mayorista' WHERE clie_id = ?", Cliente(nombre & " B"))
                  Abrir("ListadoDeClientesParaExportarToolStripMenuItem_Click")
@@ -290,7 +300,7 @@ Public Class CuentasTests
                  f.menuExportar.PerformClick()
                  Dim filas = UltimoCsv("clie_export")
                  Assert.StartsWith("Nro;RazonSocial;Direccion", filas(0).TrimStart(ChrW(&HFEFF)))
-                 Assert.Matches("^" & c1 & ";" & nombre & " A;.*;20123456786;.*;-120$", filas(1))
+                 Assert.Matches("^" & c1 & ";" & nombre & " A;""Calle 1; Piso 2"";.*;20123456786;.*;-120$", filas(1))
                  f.Close()
              End Sub)
     End Sub

@@ -122,8 +122,11 @@ Public Class GestionTests
                      ed.cestado.Text = "Cobrado"
                      ResponderMensaje()
                      Clic(ed, "botonGUARDAR")
-                     ed.Close()
                      textos.AddRange(Mensajes)
+                     ' Nuevo leaves no cheque loaded, so Eliminar then deletes none.
+                     Clic(ed, "menuNuevo")
+                     ResponderMensaje(DialogResult.Yes)
+                     Clic(ed, "menuEliminar")
                  Finally
                      Clic(f, "menuSalir")
                  End Try
@@ -155,6 +158,9 @@ Public Class GestionTests
                      Dim nros = Function() g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value & "")).Where(Function(x) x.StartsWith(Marca) OrElse x = "").ToArray()
                      filas = nros()
                      total = g(4, g.RowCount - 1).Value
+                     Assert.Equal("Cantidad en Seleccion: " & (g.RowCount - 1), f.lcant.Text)
+                     ' A pasted quote is filtered like any other character.
+                     f.tbus.Text = "O'Brien"
                      ' Typing in the filter narrows the rows shown (the TOTAL row too); the state goes to the query.
                      f.tbus.Text = Marca
                      f.cestado.Text = "A Cobrar"
