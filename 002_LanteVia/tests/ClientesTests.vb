@@ -140,6 +140,11 @@ Public Class ClientesTests
                  Disparo(f.timpMax, "OnKeyPress", tecla)
                  Assert.Equal(","c, tecla.KeyChar)
 
+                 ' Salir with unsaved changes, answered No, keeps the form and what was typed.
+                 ResponderMensaje(DialogResult.No)
+                 f.menuSalir.PerformClick()
+                 Assert.False(f.IsDisposed)
+
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  Assert.Equal("La operación fue realizada correctamente", Mensajes.Last())
