@@ -398,6 +398,7 @@ Public Class CuentasTests
                  Responder(Of PROVEEDOR_PAGOS_V2)(Sub(p) p.BeginInvoke(Sub()
                      p.bAgregoRemito.PerformClick()
                      p.bProveedor.PerformClick()
+                     p.bProveedor.PerformClick()
                      p.menuGuardar.PerformClick()
                      p.bAgregoRemito.PerformClick()
                      p.bAgregoRemito.PerformClick()
@@ -411,6 +412,11 @@ Public Class CuentasTests
                  Responder(Of Proveedores_BUS)(Sub(b)
                                                    b.tbus.Text = nombre
                                                    Disparo(b.grilla, "OnDoubleClick", EventArgs.Empty)
+                                               End Sub)
+                 ' Searched again and closed with nothing found: the chosen supplier stays.
+                 Responder(Of Proveedores_BUS)(Sub(b)
+                                                   b.tbus.Text = nombre & " X"
+                                                   b.Close()
                                                End Sub)
                  ResponderMensaje()
                  For Each c In {c1, c2}
@@ -555,6 +561,32 @@ Public Class CuentasTests
              End Sub)
     End Sub
     <Fact>
+    Public Sub La_compra_de_un_pedido_suma_sus_decimales_y_la_cantidad_fraccionada_y_no_se_cierra_sin_confirmar()
+        Dim nombre = Unico("Proveedor Decimales")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p = Producto(prov, 2.5, 0, 3)
+                 Dim ped = Ejecuto("INSERT INTO pedidos (prov_id, ped_fecha, ped_cant_items, ped_monto) VALUES (?, NOW(), 1, 7.5)", prov)
+                 Valor("INSERT INTO pedidos_det (ped_id, prod_id, prod_descrip, prod_costo, prod_stock_act, prod_stock_ped, prov_primario, prod_total_costo) VALUES (?, ?, ?, 2.5, 0, 3, 'SI', 7.5)", ped, p, "PRUEBA " & p)
+                 Abrir("ComprasToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_COMPRAS
+                 f.tbus.Text = ped.ToString
+                 f.menuBuscar.PerformClick()
+                 Assert.Equal("Total $7,5", f.ltotal.Text)
+                 f.grilla.CurrentCell = f.grilla.Item(5, 0)
+                 f.grilla.Item(5, 0).Value = "1,5"
+                 f.timp.Text = "0"
+                 f.AplicarImpuestos.PerformClick()
+                 Assert.Equal("Total $3,75", f.ltotal.Text)
+                 ResponderMensaje(DialogResult.No)
+                 f.menuSalir.PerformClick()
+                 Assert.False(f.IsDisposed)
+                 ResponderMensaje(DialogResult.Yes)
+                 f.menuSalir.PerformClick()
+             End Sub)
+    End Sub
+    <Fact>
     Public Sub El_listado_de_compras_filtra_por_proveedor_y_factura_exporta_y_muestra_la_compra()
         Dim nombre = Unico("Proveedor Listado")
         EnUI(Sub()
@@ -604,6 +636,9 @@ Public Class CuentasTests
                  Assert.Contains(nombre, Informe())
                  CierroInforme()
 
+                 ' A second product on two lines of the same purchase.
+                 Dim p2 = Producto(prov, 5, 3, 0)
+                 Valor("INSERT INTO compras_det (compra_id, prod_id, prod_cant) VALUES (?, ?, 1), (?, ?, 2)", c1, p2, c1, p2)
                  ElijoFila(f.grilla, 0, c1)
                  ResponderMensaje(DialogResult.Yes)
                  Clave()
@@ -612,6 +647,7 @@ Public Class CuentasTests
                  Assert.Equal("La operación fue realizada correctamente", Mensajes.Last())
                  Assert.Equal(2, f.grilla.RowCount)
                  Assert.Equal(30.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = ?", p)))
+                 Assert.Equal(0.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = ?", p2)))
                  Assert.Equal("Eliminacion Compra Nro: " & c1 & "|-10", Valor("SELECT concat(forma_act, '|', stock_nue - stock_ant) FROM productos_hist WHERE prod_id = ?", p))
 
                  Valor("UPDATE compras SET fecha_periodo = ? WHERE compra_id = ?", Today.AddMonths(-1), c2)
