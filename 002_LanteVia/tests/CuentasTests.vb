@@ -131,6 +131,7 @@ Public Class CuentasTests
     Public Sub El_pago_de_cuenta_corriente_reparte_el_total_entre_los_remitos_elegidos()
         Dim nombre = Unico("Cliente Pago")
         Dim clie, r1, r2 As Integer
+        Dim acumulado As String = Nothing
         EnUI(Sub()
                  IngresoAdministrador()
                  clie = Cliente(nombre)
@@ -161,6 +162,7 @@ Public Class CuentasTests
                  For Each r In {r1, r2}
                      Dim remito = r
                      Responder(Of BUSCAR_REMITO)(Sub(b)
+                                                     If acumulado Is Nothing Then acumulado = String.Join(" ", b.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(x) CDbl(x.Cells("Acumulado").Value)))
                                                      ElijoFila(b.grilla, 0, remito)
                                                      b.AgregarRemitoACompactacionToolStripMenuItem.PerformClick()
                                                  End Sub)
@@ -174,6 +176,8 @@ Public Class CuentasTests
                  ResponderMensaje(DialogResult.Yes)
                  ResponderMensaje()
                  Abrir("menuPagosCtaCte_Click")
+                 ' The newest remito is listed first, and the running debt adds up in that order.
+                 Assert.Equal("500 1500", acumulado)
                  Assert.Equal({"Seleccione un Cliente", "ERROR, no ha ingresado ningun pago. El monto total en pagos debe ser mayor a cero", "Seleccione un Cliente"}, Mensajes.Take(3).ToArray())
              End Sub)
         Assert.Equal("1200|EFECTIVO 500,TRANSFERENCIA BANCARIA 700", Valor("SELECT concat(c.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM cuenta_corriente c INNER JOIN cuenta_corriente_clie_fp f ON f.ccid = c.id WHERE cliente_id = ? AND operacion = 'PAGO' GROUP BY c.id", clie))
