@@ -454,7 +454,16 @@ Public Class ConfiguracionTests
         Dim antes = campos()
         Dim vistos As New List(Of String)
         Dim publicado = ""
+        ' A PNG cover whose JPEG is larger than the save stream's first buffers.
+        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), "portada_" & Now.ToString("HHmmssfff") & ".png")
+        Using b As New Drawing.Bitmap(400, 400), g = Drawing.Graphics.FromImage(b)
+            g.FillRectangle(New Drawing.Drawing2D.HatchBrush(Drawing.Drawing2D.HatchStyle.Percent50, Drawing.Color.Black, Drawing.Color.White), 0, 0, 400, 400)
+            b.Save(imagen, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim portada = Valor("SELECT imagen_portada FROM conf_com WHERE ent_id = 1")
         Trabajo(Of Configuracion_WEB)("ConfiguracionesPlataformaWEBToolStripMenuItem_Click", Sub(f)
+            ElijoArchivo(imagen)
+            f.bCambiarImagenPortada.PerformClick()
             Dim originales = {f.tmensppal.Text, f.ths1.Text, f.tmail.Text, f.cwhasapp.Text, f.twhasappnro.Text}
             f.tmensppal.Text = "OFERTAS DE LA SEMANA"
             f.ths1.Text = "Lunes a Viernes 9 a 18"
@@ -476,8 +485,12 @@ Public Class ConfiguracionTests
             f.menuSalir.PerformClick()
             vistos.Add(f.Visible.ToString())
         End Sub)
+        Dim guardada = CType(Valor("SELECT imagen_portada FROM conf_com WHERE ent_id = 1"), Byte())
+        Valor("UPDATE conf_com SET imagen_portada = ? WHERE ent_id = 1", portada)
         Assert.Equal({"OFERTAS DE LA SEMANA|Lunes a Viernes 9 a 18|contacto@comercio.example|SI|1155556666", "OFERTAS DE LA SEMANA", "False"}, vistos.ToArray())
         Assert.Equal(antes, campos())
+        ' Only the JPEG itself is stored, ending at its end-of-image marker.
+        Assert.Equal(New Byte() {&HFF, &HD9}, guardada.Skip(guardada.Length - 2).ToArray())
         Assert.Contains("method=actualizacionPortada", publicado)
         Assert.Contains("OFERTAS", publicado)
         Assert.Contains("1155556666", publicado)
