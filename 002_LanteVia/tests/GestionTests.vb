@@ -628,6 +628,7 @@ Public Class GestionTests
         Assert.Equal("ALQUILER 12000 3000 2000 " & Today.AddDays(2).ToString("yyyy-MM-dd") & " " & Today.AddDays(4).ToString("yyyy-MM-dd"),
                      Valor("SELECT concat_ws(' ', fact_tipo, fact_total, alq_garantia, alq_senia, date(fecha_retiro), date(fecha_devolucion)) FROM factura WHERE fact_id = ?", fact))
         Assert.Equal("GESALQ-A 5000 Con cinturon|GESALQ-B 7000 ", Valor("SELECT group_concat(concat_ws(' ', prod_id, prod_preciou, serv_obs) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("Sin Especificar Sin Especificar|Sin Especificar Sin Especificar", Valor("SELECT group_concat(concat_ws(' ', rubro, marca) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
         Assert.Equal("SEÑADO SEÑADO", Valor("SELECT group_concat(prod_estado SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESALQ-A', 'GESALQ-B')"))
         Assert.StartsWith("imp_ALQUILER_DUP_v2.rpt", impreso)
         Assert.Equal("imp_ALQUILER_v2.rpt", File.ReadAllLines(pdf)(0))
