@@ -589,10 +589,15 @@ Public Class VentasTests
                      f.imprimirDetalle.PerformClick()
                      Assert.StartsWith("imp_REMITO_RESTO_80cm_logo.rpt" & vbCrLf & "#0: ", ReportDocument.LastPrinted)
 
+                     Responder(Of Ventas_GESTION_OBS)(Sub(o)
+                                                          o.tobs.Text = "Sin sal, la pide O'Brien"
+                                                          o.menuAplicar.PerformClick()
+                                                      End Sub)
+                     f.menuObservaciones.PerformClick()
                      f.bCobrar.PerformClick()
                      f.bcerrar.PerformClick()
                      Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura WHERE mesa_id = ?", mesa))
-                     Assert.Equal("2000|EFECTIVO", Columna("concat_ws('|', fact_total, fact_fpago)", fact))
+                     Assert.Equal("2000|EFECTIVO|Sin sal, la pide O'Brien", Columna("concat_ws('|', fact_total, fact_fpago, fact_obs)", fact))
                      Assert.Equal(2L, CLng(Valor("SELECT count(*) FROM factura_detalle WHERE fact_id = ?", fact)))
                      Assert.Equal(0L, CLng(Valor("SELECT count(*) FROM mesas_temp WHERE mesa_id = ?", mesa)))
                  Finally
