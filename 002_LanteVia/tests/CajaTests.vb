@@ -242,6 +242,10 @@ Public Class CajaTests
                  resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO1", 1))
                  resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO2", 1))
                  Assert.Equal(1300.0, CDbl(Valor("SELECT sum(prod_preciou * prod_cant) FROM mesas_temp WHERE mesa_id = ?", mesa)))
+                 ' One and a half more: the stored tax is the unit's tax times 1.5.
+                 resto.tcan.Text = "1,5"
+                 resto.ENVIO_PRODUCTO_A_TABLA_MESA_TEMP(New Productos_CLASS("RESTO2", 1))
+                 Assert.Equal("1.5 1.5", Valor("SELECT concat(prod_cant, ' ', round(prod_iva_xcant / (prod_preciou - prod_preciou_sin_iva), 1)) FROM mesas_temp WHERE mesa_id = ? AND prod_cant <> 1", mesa))
 
                  Responder(Of RESTO_FORMA_PAGO)(Sub(f) f.BeginInvoke(Sub()
                                                                         f.cfpago.Text = "TARJETA DE CREDITO"
