@@ -818,6 +818,9 @@ Public Class CuentasTests
                  leg = Ejecuto("INSERT INTO legajos (leg_numero, leg_nomyap, leg_dni, leg_puesto, leg_hab) VALUES (?, ?, '1', 'EMPLEADO', 'SI')", legajo, nombre)
                  Responder(Of RRHH_PAGOS)(Sub(p) p.BeginInvoke(Sub()
                      p.bAgregoFormaPago.PerformClick()
+                     p.timpEfe.Text = "200"
+                     p.tconcepto.Text = "HORAS EXTRA"
+                     p.menuGuardar.PerformClick()
                      p.bProveedor.PerformClick()
                      p.bAgregoFormaPago.PerformClick()
                      p.timpEfe.Text = "200"
@@ -828,6 +831,7 @@ Public Class CuentasTests
                      p.menuGuardar.PerformClick()
                      p.Close()
                  End Sub))
+                 ResponderMensaje()
                  ResponderMensaje()
                  Responder(Of RRHH_BUS)(Sub(b)
                                             b.tbus.Text = nombre
@@ -842,7 +846,7 @@ Public Class CuentasTests
                  ResponderMensaje(DialogResult.Yes)
                  ResponderMensaje()
                  Abrir("CargaDePagosToolStripMenuItem_Click")
-                 Assert.Equal({"Seleccione un Empleado", "ERROR, concepto NO puede ser vacio"}, Mensajes.Take(2).ToArray())
+                 Assert.Equal({"Seleccione un Empleado", "Seleccione un Empleado", "ERROR, concepto NO puede ser vacio"}, Mensajes.Take(3).ToArray())
                  Assert.Contains(nombre, Informe())
                  CierroInforme()
                  Assert.Equal("500|EFECTIVO 200,TRANSFERENCIA BANCARIA 300", Valor("SELECT concat(p.monto, '|', group_concat(forma_pago, ' ', importe ORDER BY forma_pago)) FROM legajos_pagos p INNER JOIN legajos_pagos_fp f ON f.lpid = p.lpid WHERE leg_id = ? GROUP BY p.lpid", leg))
