@@ -246,7 +246,7 @@ Public Class Productos_EXPORT_E_COMMERCE
                     ' line does not.
                     linea = linea + CampoCsv("'" + grilla.Item(j, i).Value.ToString) + ";"
                 Else
-                    ' Values containing ";" go out quoted; DBNull becomes an empty field.
+                    ' CampoCsv quotes a value that needs it; DBNull becomes an empty field.
                     linea = linea + CampoCsv(grilla.Item(j, i).Value.ToString) + ";"
                 End If
             Next

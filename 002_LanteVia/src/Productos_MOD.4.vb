@@ -50,7 +50,7 @@ Partial Public Class Productos_MOD
 
         For mFila = 0 To fCantidadFilas - 1
             For mColu = 0 To fCantidadColum - 1
-                ' Values are joined with ';' and are not quoted.
+                ' Values are joined with ';', each through CampoCsv.
                 stringRecibidos = stringRecibidos & CampoCsv(grilla.Item(mColu, mFila).Value) & ";"
             Next
             stringRecibidos = Mid(stringRecibidos, 1, stringRecibidos.ToString.Length - 1)
