@@ -11,6 +11,7 @@ mkdir -p TestResults
 passed=0; failed=0
 for dll in 001_NumericBox/tests/bin/Debug/net48/NumericBox.Tests.dll 002_LanteVia/tests/bin/Debug/net48/LanteVia.Tests.dll; do
     name=$(basename "$dll" .dll)
+    rm -f "TestResults/$name.xml"
     (cd "$(dirname "$dll")" && timeout 3000 xvfb-run -a mono "$RUNNER" "$(basename "$dll")" -noshadow -noappdomain -xml "$OLDPWD/TestResults/$name.xml")
     if [ -f "TestResults/$name.xml" ]; then
         read p f < <(python3 -c "import sys,xml.etree.ElementTree as E; a=E.parse(sys.argv[1]).getroot().find('assembly'); print(int(a.get('passed')), int(a.get('failed'))+int(a.get('errors') or 0))" "TestResults/$name.xml")

@@ -134,6 +134,13 @@ link_backups() {
     done
 }
 
+# The program's file dialogs open on the Desktop (GetFolderPath(SpecialFolder.Desktop)), which every Windows
+# account has; Mono shows an error instead of the dialog's folder when it is missing. It is made for the user who runs setup.sh.
+make_desktop() {
+    local user=${SUDO_USER:-$(id -un)}
+    install -d -o "$user" "$(getent passwd "$user" | cut -d: -f6)/Desktop"
+}
+
 start_mariadb
 create_database "$DB" 002_LanteVia/db/schema.sql
 write_dsn "$DSN" "$DB"
@@ -146,3 +153,4 @@ write_dsn sccprof "$REMOTE_DB"
 start_web_platform
 start_mail_sink
 link_backups
+make_desktop
