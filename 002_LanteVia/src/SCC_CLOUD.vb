@@ -128,16 +128,16 @@ Public Class SCC_CLOUD
         GeneroDataTable()
         AbrirConexionRemota()
         comm.Connection = vConn
-        ' All remote deletes and inserts of this run share one transaction, so an exception inside
-        ' the loop rolls back every row sent so far.
-        trans = vConn.BeginTransaction
-        ' The server time is read once, so every product sent in this run gets the same
-        ' fecha_ult_act on the remote side.
-        fecha_ult_act = Fecha_Servidor()
 
 
         Try
-
+            ' All remote deletes and inserts of this run share one transaction, so an exception inside
+            ' the loop rolls back every row sent so far. A failed open makes BeginTransaction throw,
+            ' and the Catch below shows and logs it.
+            trans = vConn.BeginTransaction
+            ' The server time is read once, so every product sent in this run gets the same
+            ' fecha_ult_act on the remote side.
+            fecha_ult_act = Fecha_Servidor()
 
             comm.Transaction = trans
             ' The count is taken here because vDataTable is cleared before the event log entry is
@@ -156,10 +156,9 @@ Public Class SCC_CLOUD
                 comm.Parameters.Clear()
 
 
-                ' This statement lists 52 columns but has only 51 markers. The fecha_alta column
-                ' takes the expression fecha_alta and is not bound. ODBC binds "?" by position
-                ' only, so the AgregarParametro calls below must follow the marker order, skipping
-                ' from usar_rentabilidad straight to talle_id. Adding a column needs its marker
+                ' This statement lists 52 columns with 52 markers. ODBC binds "?" by position
+                ' only, so the parameters below must follow the marker order, with fecha_alta
+                ' bound between usar_rentabilidad and talle_id. Adding a column needs its marker
                 ' and its call at the same position.
                 comm.CommandText = "INSERT INTO productos (prod_id, prod_descrip , prod_precos, iva_id ,prod_pre1,prod_pre2,prod_pre3, prod_alerta_on, tiene_subprod, prod_oferta, costo_prov, tp1, tp2, tp3, " & _
                                                       "                                             prod_rent1, prod_rent2, prod_rent3, prod_stock_act, prod_stock_cri, prod_stock_ped, rubro_id, marca_id, prod_balanza, tipo_id, cant_ponderada, " & _
@@ -171,7 +170,7 @@ Public Class SCC_CLOUD
                                                       "                                             ?, ?, ?, ?, ?, ?, ?, ?, " & _
                                                       "                                             ?,  ?, ?, " & _
                                                       "                                             ?, ?, ?, " & _
-                                                      "                                             ?,?, ?, ?, ?, fecha_alta, " & _
+                                                      "                                             ?,?, ?, ?, ?, ?, " & _
                                                       "                                             ?,?, ?, ?,?, ?,  ?,  ?, " & _
                                                       "                                             ?,?, ?,?, ?," & _
                                                       "?,?,?, ? ,?)"
@@ -208,6 +207,7 @@ Public Class SCC_CLOUD
                 AgregarParametro(comm, row("prod_alerta"))
                 AgregarParametro(comm, row("prod_precio_manual"))
                 AgregarParametro(comm, row("usar_rentabilidad"))
+                comm.Parameters.Add(New OdbcParameter("p" & comm.Parameters.Count.ToString, row("fecha_alta")))
                 AgregarParametro(comm, row("talle_id"))
                 AgregarParametro(comm, row("color_id"))
                 AgregarParametro(comm, row("envio_web"))
@@ -236,13 +236,13 @@ Public Class SCC_CLOUD
 
             vDataTable.Clear()
 
+            trans.Commit()
+
             ' Set_fecha_ult_act catches its own errors and shows them, so a failure there does not
-            ' reach the Catch below or stop the commit.
+            ' reach the Catch below.
             Set_fecha_ult_act()
             CargoEventoLog("Envio de Productos a SCC Cloud", "Se enviaron  " & recordCount.ToString & " items | " &
                           inicioCentral.com_host & " - " & inicioCentral.com_host_db)
-
-            trans.Commit()
 
         Catch ex As Exception
             MsgBox(Err.Description)
@@ -255,7 +255,7 @@ Public Class SCC_CLOUD
             End Try
 
         Finally
-
+            CerrarConexionRemota()
         End Try
     End Sub
 
@@ -334,9 +334,12 @@ Public Class SCC_CLOUD
 
         ' The adapter opens and closes its own connection from this string. vConn is only used to
         ' build it and is closed right after.
-        Dim vDataAdapter As New System.Data.Odbc.OdbcDataAdapter(vsqlString, vConnString)
-        vDataAdapter.Fill(vDataTable)
-        CerrarConexionRemota()
+        Try
+            Dim vDataAdapter As New System.Data.Odbc.OdbcDataAdapter(vsqlString, vConnString)
+            vDataAdapter.Fill(vDataTable)
+        Finally
+            CerrarConexionRemota()
+        End Try
     End Sub
 
 
@@ -357,14 +360,12 @@ Public Class SCC_CLOUD
         End If
         ' Recovered rows come from the remote database, but the deletes and inserts below run on
         ' the local connection CONN.
-        GeneroDataTableRecuperados()
-
         fecha_ult_act = Fecha_Servidor()
 
         comm.Connection = CONN
 
         Try
-
+            GeneroDataTableRecuperados()
 
             recordCount = vDataTable.Rows.Count
 
@@ -378,7 +379,7 @@ Public Class SCC_CLOUD
 
 
                 ' This must stay the same as the statement in Enviar_Productos_SCC_Cloud: 52
-                ' columns, 51 markers, with fecha_alta unbound. The AgregarParametro calls below
+                ' columns, 52 markers, with fecha_alta bound in place. The parameters below
                 ' follow the marker order.
                 comm.CommandText = "INSERT INTO productos (prod_id, prod_descrip , prod_precos, iva_id ,prod_pre1,prod_pre2,prod_pre3, prod_alerta_on, tiene_subprod, prod_oferta, costo_prov, tp1, tp2, tp3, " & _
                                                       "                                             prod_rent1, prod_rent2, prod_rent3, prod_stock_act, prod_stock_cri, prod_stock_ped, rubro_id, marca_id, prod_balanza, tipo_id, cant_ponderada, " & _
@@ -390,7 +391,7 @@ Public Class SCC_CLOUD
                                                       "                                             ?, ?, ?, ?, ?, ?, ?, ?, " & _
                                                       "                                             ?,  ?, ?, " & _
                                                       "                                             ?, ?, ?, " & _
-                                                      "                                             ?,?, ?, ?, ?, fecha_alta, " & _
+                                                      "                                             ?,?, ?, ?, ?, ?, " & _
                                                       "                                             ?,?, ?, ?,?, ?,  ?,  ?, " & _
                                                       "                                             ?,?, ?,?, ?," & _
                                                       "?,?,?, ? ,?)"
@@ -427,6 +428,7 @@ Public Class SCC_CLOUD
                 AgregarParametro(comm, row("prod_alerta"))
                 AgregarParametro(comm, row("prod_precio_manual"))
                 AgregarParametro(comm, row("usar_rentabilidad"))
+                comm.Parameters.Add(New OdbcParameter("p" & comm.Parameters.Count.ToString, row("fecha_alta")))
                 AgregarParametro(comm, row("talle_id"))
                 AgregarParametro(comm, row("color_id"))
                 AgregarParametro(comm, row("envio_web"))
