@@ -333,4 +333,12 @@ Partial Module LIBRERIAS
         Return sb.ToString()
     End Function
 
+    ''' <summary>
+    ''' Text for a quoted literal of a MySQL statement: backslashes and single quotes are doubled, so
+    ''' that the value stays inside its quotes. Nothing and DBNull give an empty text.
+    ''' </summary>
+    Public Function SqlTexto(ByVal valor As Object) As String
+        Return Convert.ToString(valor).Replace("\", "\\").Replace("'", "''")
+    End Function
+
 End Module

@@ -14,6 +14,7 @@ Public Class SERVICIOS_ABM
     Dim vModifi_estado As Boolean = False
     Dim vModifi_tecnico As Boolean = False
     Dim vModifi_equipo As Boolean = False
+    Dim vModifi_cliente As Boolean = False
     Dim vtitulo As String = "SERVICIOS"
     Dim vlog As String = "Servicios"
     Dim vsaldo As Double = 0
@@ -97,6 +98,7 @@ Public Class SERVICIOS_ABM
         vModifi_estado = False
         vModifi_tecnico = False
         vModifi_equipo = False
+        vModifi_cliente = False
 
         vedicion = False
         vedicion_data = False
@@ -157,37 +159,37 @@ Public Class SERVICIOS_ABM
             query = "INSERT INTO servicios(clie_razsoc,clie_dni,clie_tel,clie_mail,serv_fing,serv_equipo," _
                      & "serv_sn,serv_falla,serv_garantia,serv_humedad,serv_tecnico,serv_estado," _
                      & "serv_reparacion,serv_importe,serv_fretiro,ent_id, user_alta,fecha_alta, codigo_patron) " _
-                     & " VALUES ('" & tclie.Text & "', '" & tdni.Text _
-                     & "', '" & ttel.Text & "', '" & tmail.Text & "', '" & Format(tfecing.Value, "yyyy-MM-dd HH:mm:ss") & "', '" & tcel.Text _
-                     & "', '" & tsn.Text & "', '" & tfalla.Text & "','" & vgarantia & "','" & vhumedad & "' ,'" & ctecnico.Text _
-                     & "','" & cestado.Text & "','" & tdetalle_rep.Text & "','" & Convertir(timporte.Text) & "'," & vfecha_retiro _
+                     & " VALUES ('" & SqlTexto(tclie.Text) & "', '" & SqlTexto(tdni.Text) _
+                     & "', '" & SqlTexto(ttel.Text) & "', '" & SqlTexto(tmail.Text) & "', '" & Format(tfecing.Value, "yyyy-MM-dd HH:mm:ss") & "', '" & SqlTexto(tcel.Text) _
+                     & "', '" & SqlTexto(tsn.Text) & "', '" & SqlTexto(tfalla.Text) & "','" & vgarantia & "','" & vhumedad & "' ,'" & SqlTexto(ctecnico.Text) _
+                     & "','" & SqlTexto(cestado.Text) & "','" & SqlTexto(tdetalle_rep.Text) & "','" & Convertir(timporte.Text) & "'," & vfecha_retiro _
                      & "," & vclass_login.ent_id & ",'" & vclass_login.NombreUsuario & "', '" & Format(Now(), "yyyy-MM-dd HH:mm:ss") _
-                     & "', '" & tpatron.Text & "')"
-            log = "Alta de SERVICIO: " & tnroorden.Text & " | Equipo: " & tcel.Text & " | SN:" & tsn.Text & " | Cliente: " & tclie.Text & " | CodPatron: " & tpatron.Text
+                     & "', '" & SqlTexto(tpatron.Text) & "')"
             ExecuteTransaction(query)
             tnroorden.Text = LastInsertID()
+            log = "Alta de SERVICIO: " & tnroorden.Text & " | Equipo: " & tcel.Text & " | SN:" & tsn.Text & " | Cliente: " & tclie.Text & " | CodPatron: " & tpatron.Text
 
             'cargo el evento de alta e historial
             vmodifi_hist = "Alta de Orden de Servicio - Importe" & timporte.Text & " | Tecnico: " & ctecnico.Text & " | Equipo: " & tcel.Text & " | Cliente: " & tclie.Text
             query_his = "INSERT INTO servicios_hist ( hist_id, detalle, usuario, host, vps_id) " _
-                    & " VALUES ('" & tnroorden.Text & "', '" & vmodifi_hist & "', '" & vclass_login.NombreUsuario & "', '" & vclass_login.HostUsuario _
+                    & " VALUES ('" & tnroorden.Text & "', '" & SqlTexto(vmodifi_hist) & "', '" & vclass_login.NombreUsuario & "', '" & vclass_login.HostUsuario _
                      & "' , " & vclass_login.VPS_ID & " ) "
             ExecuteSimple(query_his)
         Else
-            query = " UPDATE servicios SET clie_razsoc = '" & tclie.Text & "',clie_dni='" & tdni.Text _
-           & "',clie_tel= '" & ttel.Text & "',clie_mail='" & tmail.Text & "',serv_fing='" & Format(tfecing.Value, "yyyy-MM-dd HH:mm:ss") _
-           & "',serv_equipo='" & tcel.Text _
-           & "',serv_sn='" & tsn.Text & "',serv_falla= '" & tfalla.Text _
+            query = " UPDATE servicios SET clie_razsoc = '" & SqlTexto(tclie.Text) & "',clie_dni='" & SqlTexto(tdni.Text) _
+           & "',clie_tel= '" & SqlTexto(ttel.Text) & "',clie_mail='" & SqlTexto(tmail.Text) & "',serv_fing='" & Format(tfecing.Value, "yyyy-MM-dd HH:mm:ss") _
+           & "',serv_equipo='" & SqlTexto(tcel.Text) _
+           & "',serv_sn='" & SqlTexto(tsn.Text) & "',serv_falla= '" & SqlTexto(tfalla.Text) _
            & "',serv_garantia= '" & vgarantia _
-           & "',  serv_humedad='" & vhumedad & "',serv_tecnico='" & ctecnico.Text _
-           & "',serv_estado='" & cestado.Text & "',serv_reparacion='" & tdetalle_rep.Text _
+           & "',  serv_humedad='" & vhumedad & "',serv_tecnico='" & SqlTexto(ctecnico.Text) _
+           & "',serv_estado='" & SqlTexto(cestado.Text) & "',serv_reparacion='" & SqlTexto(tdetalle_rep.Text) _
            & "',serv_importe='" & Convertir(timporte.Text) _
-           & "',serv_fretiro=" & vfecha_retiro & ", codigo_patron= '" & tpatron.Text & "' WHERE serv_id = " & tnroorden.Text & " "
+           & "',serv_fretiro=" & vfecha_retiro & ", codigo_patron= '" & SqlTexto(tpatron.Text) & "' WHERE serv_id = " & tnroorden.Text & " "
             log = "Modificacion de SERVICIO: " & tnroorden.Text & " | Equipo: " & tcel.Text & " | SN:" & tsn.Text & " | Cliente: " & tclie.Text & " | CodPatron: " & tpatron.Text
             ExecuteTransaction(query)
             If vModifi_desc <> "" Then
                 query_his = "INSERT INTO servicios_hist ( hist_id, detalle, usuario, host, vps_id) " _
-                    & " VALUES ('" & tnroorden.Text & "', '" & vModifi_desc & "', '" & vclass_login.NombreUsuario & "', '" & vclass_login.HostUsuario _
+                    & " VALUES ('" & tnroorden.Text & "', '" & SqlTexto(vModifi_desc) & "', '" & vclass_login.NombreUsuario & "', '" & vclass_login.HostUsuario _
                      & "' , " & vclass_login.VPS_ID & " ) "
                 ExecuteSimple(query_his)
             End If
@@ -210,11 +212,12 @@ Public Class SERVICIOS_ABM
         vModifi_estado = False
         vModifi_tecnico = False
         vModifi_equipo = False
+        vModifi_cliente = False
     End Sub
 
     Private Sub traz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tclie.TextChanged
         vedicion_data = True
-        vModifi_desc = vModifi_desc & " Modifica Cliente: " & tclie.Text
+        vModifi_cliente = True
     End Sub
     Private Sub tipo_prov_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctecnico.TextChanged
         vedicion_data = True
@@ -343,6 +346,11 @@ Public Class SERVICIOS_ABM
         lector.Close()
         bimprimir.Enabled = True
         vModifi_desc = ""
+        vModifi_precio = False
+        vModifi_estado = False
+        vModifi_tecnico = False
+        vModifi_equipo = False
+        vModifi_cliente = False
 
     End Function
 
@@ -353,21 +361,24 @@ Public Class SERVICIOS_ABM
     End Sub
 
     Private Sub ctecnico_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctecnico.SelectedIndexChanged
-        vModifi_tecnico = False
+        vModifi_tecnico = True
     End Sub
 
     Private Sub cestado_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cestado.SelectedIndexChanged
-        vModifi_estado = False
+        vModifi_estado = True
     End Sub
 
     Private Sub timporte_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timporte.TextChanged
-        vModifi_precio = False
+        vModifi_precio = True
     End Sub
 
     Private Sub tcel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tcel.TextChanged
-        vModifi_equipo = False
+        vModifi_equipo = True
     End Sub
     Private Sub valido_modificaciones()
+        If vModifi_cliente = True Then
+            vModifi_desc = vModifi_desc & " Modifica Cliente: " & tclie.Text
+        End If
         If vModifi_equipo = True Then
             vModifi_desc = vModifi_desc & " Modifica Equipo: " & tcel.Text
         End If

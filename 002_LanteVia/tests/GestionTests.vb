@@ -508,7 +508,7 @@ Public Class GestionTests
         Assert.Equal(Marca & " Uno B REPARADO Cambio de bateria 1500.5 TECNICO PRUEBA|" & Marca & " Dos INGRESO  0 ",
                      Valor("SELECT group_concat(concat_ws(' ', clie_razsoc, serv_estado, serv_reparacion, serv_importe, serv_tecnico) ORDER BY serv_id SEPARATOR '|') FROM servicios WHERE serv_id IN (?, ?)", ordenes(0), ordenes(1)))
         Assert.Equal(2, historial.Length)
-        Assert.Contains(historial, Function(h) h.Contains("Modifica Cliente: " & Marca & " Uno B"))
+        Assert.Contains(historial, Function(h) h.Contains("Modifica Cliente: " & Marca & " Uno B") And h.Contains("Modifica Estado: REPARADO"))
         Assert.Contains(historial, Function(h) h.StartsWith("Alta de Orden de Servicio - Importe1500,5 | Tecnico: TECNICO PRUEBA"))
         Assert.StartsWith("SERVICIOS_IMPR.rpt" & vbCrLf & "#0: ", impreso)
         Assert.Contains("Celular X1", impreso)
