@@ -22,7 +22,6 @@ Public Class SERVICIOS_LIST
             Dim tabla As New DataTable()
             Dim fila As DataRow = tabla.NewRow()
             adp.Fill(tabla)
-            tabla.Rows.Add(fila)
             grilla.DataSource = tabla
             ' Widths are set by column position, so reordering the SELECT list changes which
             ' column gets which width.

@@ -553,9 +553,9 @@ Public Class GestionTests
                                   End Try
                               End Sub)
              End Sub)
-        Assert.Equal({Marca & " A REPARADO", Marca & " B INGRESO", " "}, lista)
-        Assert.Equal({Marca & " A REPARADO", " "}, reparados)
-        Assert.Equal(3, csv.Length)
+        Assert.Equal({Marca & " A REPARADO", Marca & " B INGRESO"}, lista)
+        Assert.Equal({Marca & " A REPARADO"}, reparados)
+        Assert.Equal(2, csv.Length)
         Assert.StartsWith("ServID;Cliente;DNI;", csv(0))
         Assert.Contains("Listado de Ventas", listado)
         Assert.Contains(Marca & " A", listado)
