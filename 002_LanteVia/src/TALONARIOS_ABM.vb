@@ -106,7 +106,7 @@ Public Class TALONARIOS_ABM
         tcod.Text = ""
 
         vedicion = False
-        tdes.Enabled = True
+        tcod.Enabled = True
     End Sub
 
     Private Function validar() As Boolean
