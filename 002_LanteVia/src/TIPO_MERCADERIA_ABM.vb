@@ -120,10 +120,11 @@ Public Class TIPO_MERCADERIA_ABM
         If vedicion = True Then
             respuesta = MessageBox.Show("Esta seguro que desea eliminar el Tipo de Mercaderia " & tdes.Text & "?", vsistema_nombre, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
             If respuesta = MsgBoxResult.Yes Then
-                class_ConexionODBC.ExecuteTransaction(vsql)
-                class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
-                ActualizoGrilla()
-                inicializoCampos()
+                If class_ConexionODBC.ExecuteTransaction(vsql) Then
+                    class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
+                    ActualizoGrilla()
+                    inicializoCampos()
+                End If
             End If
         End If
     End Sub
