@@ -265,6 +265,11 @@ Partial Public Class RESTO_ABM
 
     End Sub
     Private Sub MovimientosCaja()
+        ' F6 and the menu item both come here, so the closed-register rule of the main menu applies to both.
+        If inicioCentral.caja_estado = "CERRADA" And inicioCentral.sys_control_caja <> "NO" Then
+            MsgBox("No se puede procesar el movimiento de caja, inicie caja para continuar." & vbCrLf & vbCrLf & "La caja no fue abierta." & vbCrLf & vbCrLf & "Por directivas del administrador, se debe iniciar la caja, puede configurarlo desde el menu de Configuracion de Sistema" & vbCrLf & vbCrLf & "Para abrir la caja haga click sobre el menu Gestion / Apertura de Caja", vbCritical, vsistema_nombre)
+            Exit Sub
+        End If
         Dim frm As New Ventas_MOVIM_CAJA
         frm.ShowDialog()
         frm.Dispose()

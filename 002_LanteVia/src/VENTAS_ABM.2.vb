@@ -216,7 +216,7 @@ BaseBloqueo:
             EntregaDomicilio()
         End If
         If e.KeyCode = Keys.F6 Then
-            MovimientosCaja()
+            Boton_MOVIMIENTO_CAJA_Click(sender, EventArgs.Empty)
         End If
         If e.KeyCode = Keys.F7 Then
             Configuracion_de_Modos("Devolucion")
