@@ -11,9 +11,9 @@ Partial Public Class VENTAS_ABM
     '### CARGA DE PRODUCTOS *******************************************************************
     '##########################################################################################
     Private Sub CAPTURO_PRESION_TECLAS_EN_FORMULARIO(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Any error in this handler jumps to L0, including CDbl on a non-numeric quantity. L0 only
-        ' reopens the connection, so the rest of the keystroke handling is skipped with no
-        ' message.
+        ' Any error in this handler jumps to L0, including CDbl on a non-numeric quantity. L0 drops
+        ' a new grid row left without a price, reopens the connection and shows the error, so the
+        ' rest of the keystroke handling is skipped.
         On Error GoTo L0
         Dim lProducto As Productos_CLASS
         Dim wProd_busco As New Productos_BUS_OBJ
@@ -87,7 +87,10 @@ Partial Public Class VENTAS_ABM
 
         Exit Sub
 L0:
+        If grilla.RowCount > 0 AndAlso grilla.Item(3, grilla.RowCount - 1).Value Is Nothing Then grilla.Rows.RemoveAt(grilla.RowCount - 1)
         CrearConexion()
+        MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf _
+               & Err.Description, MsgBoxStyle.Critical, vsistema_nombre)
         Exit Sub
     End Sub
 
@@ -187,9 +190,9 @@ L0:
         Dim lstock_critico As Double = 0
         ' A critical level of 0 turns the alert off for that product.
         If unProd.stock_critico_producto = 0 Then Exit Sub
-        ' For example, stock 20, 5 already in the grid and 1 typed gives 16, and the alert shows
-        ' when the critical level is 16 or more.
-        lstock_critico = CDbl(unProd.stock_actual_producto) - SumoColumna_Producto(2, unProd.codigo_producto) + CDbl(tcan.Text)
+        ' For example, stock 20, 5 already in the grid and 1 typed gives 14, and the alert shows
+        ' when the critical level is 14 or more.
+        lstock_critico = CDbl(unProd.stock_actual_producto) - SumoColumna_Producto(2, unProd.codigo_producto) - CDbl(tcan.Text)
         If CDbl(unProd.stock_critico_producto) >= lstock_critico Then
             NotStockCrit.Icon = SystemIcons.Exclamation
 
@@ -216,6 +219,7 @@ L0:
             ' Total and IVA are recomputed for the reduced quantity from the stored unit price.
             grilla.Item(4, unaFila).Value = Math.Round(grilla.Item(3, unaFila).Value * CDbl(grilla.Item(2, unaFila).Value), inicioCentral.sys_cant_dec)
             grilla.Item(5, unaFila).Value = CalculoIVA_Producto(grilla.Item(4, unaFila).Value, grilla.Item(vcol_ivapro, unaFila).Value)
+            grilla.Item(vcol_importeconIVA, unaFila).Value = (grilla.Item(3, unaFila).Value - grilla.Item(vcol_impint, unaFila).Value) * grilla.Item(2, unaFila).Value
         Else
             grilla.Rows.Remove(grilla.Rows(unaFila))
         End If
@@ -254,7 +258,8 @@ L0:
                 ' Changing the list clears every row's manual discount.
                 grilla.Item(vcol_descuento, a).Value = "0"
 
-                dbl_ImpInt = grilla.Item(vcol_impint, a).Value
+                dbl_ImpInt = precio_unitario * (New Productos_CLASS(grilla.Item(0, a).Value, vclass_login.VPS_ID, 0)).impuesto_interno_producto / 100
+                grilla.Item(vcol_impint, a).Value = dbl_ImpInt
                 grilla.Item(vcol_importeconIVA, a).Value = (grilla.Item(3, a).Value - dbl_ImpInt) * grilla.Item(2, a).Value
             Next a
 
