@@ -90,16 +90,16 @@ Partial Public Class VENTAS_ABM
                "','" & Convertir(CStr(vventa.total_iva_venta())) & _
                "','" & Convertir(vventa.intereses_porc) & _
                "','" & vventa.forma_de_pago & _
-               "','" & vventa.forma_de_pago_det & _
+               "','" & SqlTexto(vventa.forma_de_pago_det) & _
                "',0,'" & vventa.entrega_forma_venta & _
                "','" & vventa.estado_de_venta & _
                "','" & vclass_login.NombreUsuario & "','" & vclass_login.HostUsuario & _
                "','" & Convertir(vventa.abona_ctacte_monto) & _
-               "','" & vventa.venta_tipo & "','" & vventa.Vendedor & _
+               "','" & vventa.venta_tipo & "','" & SqlTexto(vventa.Vendedor) & _
                "','" & CStr(vtalon_REMITO) & "','" & cta_cte & _
-               "','" & vventa.Observacion & _
-               "','SI' , " & vfechavence & ", '" & My.Forms.inicioCentral.sys_negocio & "','" & (vventa.POSTNET) & _
-               "', '" & (vventa.tarjeta) & "','" & Convertir(CStr(vventa.combinado_efectivo)) & "','" & Convertir(CStr(vventa.combinado_tarjeta)) & _
+               "','" & SqlTexto(vventa.Observacion) & _
+               "','SI' , " & vfechavence & ", '" & My.Forms.inicioCentral.sys_negocio & "','" & SqlTexto(vventa.POSTNET) & _
+               "', '" & SqlTexto(vventa.tarjeta) & "','" & Convertir(CStr(vventa.combinado_efectivo)) & "','" & Convertir(CStr(vventa.combinado_tarjeta)) & _
                "', '" & Convertir(CStr(vventa.venta_IVA0)) & "', '" & Convertir(CStr(vventa.venta_IVA10)) & "', '" & Convertir(CStr(vventa.venta_IVA21)) & _
                "', '" & Convertir(CStr(vventa.venta_IVA27)) & "' ,  " & _
                fecha_presup & " , '" & xpto_venta & "','" & (vlista_precio) & _
@@ -118,18 +118,18 @@ Partial Public Class VENTAS_ABM
            "(fact_id, clie_id, clie_nomyape, clie_direccion, clie_telefono,clie_localidad,clie_iva,clie_cuit, clie_tipo_doc,clie_transport,clie_telefono2, clie_mail, clie_cp, clie_cat) " & _
            " VALUES('" & vventa.factura_numero & _
            "', '" & vventa.cliente_id_venta & _
-           "', '" & vventa.cliente_desc_venta & _
-           "', '" & vventa.cliente_dir_venta & _
-           "', '" & vventa.cliente_tel_venta & _
-           "','" & vventa.cliente_loc_venta & _
-           "','" & vventa.cliente_iva_venta & _
-           "','" & vventa.cliente_cuit & _
-           "','" & vventa.cliente_tipo_doc & _
-           "','" & vventa.Transporte & _
-           "','" & vventa.cliente_tel_venta2 & _
-           "','" & vventa.cliente_MAIL & _
-           "','" & vventa.cliente_CP & _
-           "', '" & vventa.cliente_categoria & _
+           "', '" & SqlTexto(vventa.cliente_desc_venta) & _
+           "', '" & SqlTexto(vventa.cliente_dir_venta) & _
+           "', '" & SqlTexto(vventa.cliente_tel_venta) & _
+           "','" & SqlTexto(vventa.cliente_loc_venta) & _
+           "','" & SqlTexto(vventa.cliente_iva_venta) & _
+           "','" & SqlTexto(vventa.cliente_cuit) & _
+           "','" & SqlTexto(vventa.cliente_tipo_doc) & _
+           "','" & SqlTexto(vventa.Transporte) & _
+           "','" & SqlTexto(vventa.cliente_tel_venta2) & _
+           "','" & SqlTexto(vventa.cliente_MAIL) & _
+           "','" & SqlTexto(vventa.cliente_CP) & _
+           "', '" & SqlTexto(vventa.cliente_categoria) & _
            "' )"
 
             CMD.CommandText = sql2
@@ -172,32 +172,32 @@ Partial Public Class VENTAS_ABM
                       "rubro, marca, proveedor, vps_desc, unidad, prod_prov_id, subrubro, prod_impint,prod_att_id, att1, att1_desc, att2, att2_desc, descuento, cant_ponderada_unit, vps_id)  " & _
                       " " & _
                       "VALUES( '" & vventa.factura_numero & _
-                      "'   ,'" + tran_nro + _
-                      "','" + grilla.Item(1, i1).Value + _
+                      "'   ,'" + SqlTexto(tran_nro) + _
+                      "','" + SqlTexto(grilla.Item(1, i1).Value) + _
                       "', '" & Convertir(CStr(grilla.Item(2, i1).Value)) & _
                       "', '" & Convertir(CStr(grilla.Item(3, i1).Value)) & _
                       "', '" & Convertir(CStr(grilla.Item(6, i1).Value)) & _
                       "' ,'" & Convertir(CStr(grilla.Item(5, i1).Value)) & _
                       "','" & Convertir(CStr(grilla.Item(7, i1).Value)) & _
                       "', '" & Convertir(CStr(grilla.Item(vcol_ivapro, i1).Value)) & _
-                      "' ,'" + grilla.Item(vcol_stipo, i1).Value + _
-                      "','" + grilla.Item(vcol_smodelo, i1).Value + _
-                      "','" + grilla.Item(vcol_sserie, i1).Value + _
-                      "','" + grilla.Item(vcol_sobs, i1).Value + _
-                      "','" + grilla.Item(16, i1).Value + _
-                      "', '" + ventitms.rubro_desc_producto + _
-                      "', '" + ventitms.marca_desc_producto + _
-                      "',  '" + ventitms.proveedor_desc_producto + _
-                      "', '" + vclass_login.VPS_DESC + _
-                      "', '" + ventitms.unidad + _
+                      "' ,'" + SqlTexto(grilla.Item(vcol_stipo, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_smodelo, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_sserie, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_sobs, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(16, i1).Value) + _
+                      "', '" + SqlTexto(ventitms.rubro_desc_producto) + _
+                      "', '" + SqlTexto(ventitms.marca_desc_producto) + _
+                      "',  '" + SqlTexto(ventitms.proveedor_desc_producto) + _
+                      "', '" + SqlTexto(vclass_login.VPS_DESC) + _
+                      "', '" + SqlTexto(ventitms.unidad) + _
                       "', '" & ventitms.proveedor_id_producto & _
-                      "', '" + ventitms.subrubro_desc_producto + _
+                      "', '" + SqlTexto(ventitms.subrubro_desc_producto) + _
                       "', '" & Convertir(CStr(grilla.Item(vcol_impint, i1).Value)) & _
                       "', '" & Convertir(CStr(grilla.Item(vcol_codatrib, i1).Value)) & _
-                      "','" + grilla.Item(vcol_att1, i1).Value + _
-                      "','" + grilla.Item(vcol_att1_desc, i1).Value + _
-                      "','" + grilla.Item(vcol_att2, i1).Value + _
-                      "','" + grilla.Item(vcol_att2_desc, i1).Value + _
+                      "','" + SqlTexto(grilla.Item(vcol_att1, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_att1_desc, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_att2, i1).Value) + _
+                      "','" + SqlTexto(grilla.Item(vcol_att2_desc, i1).Value) + _
                       "','" & Convertir(CStr(grilla.Item(vcol_descuento, i1).Value)) & _
                       "','" & Convertir(CStr(grilla.Item(vcol_cantponderada, i1).Value)) & _
                       "','" & vclass_login.VPS_ID & "' ) "

@@ -470,12 +470,15 @@ Public Class VentasTests
                  Assert.Equal(1650.0, CDbl(Columna("fact_total", fact)))
                  Assert.Equal("1100|550", Valor("SELECT group_concat(prod_preciou ORDER BY prod_preciou DESC SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
 
-                 ' The edited sale writes its lines again, each under its product's supplier.
+                 ' The edited sale writes its lines again, each under its product's supplier, and its
+                 ' customer's name, here with an apostrophe.
+                 Valor("UPDATE clientes SET clie_nombres = ? WHERE clie_nombres = ?", nombre & " D'Angelo", nombre)
                  g.MenuEditarVenta.PerformClick()
                  Dim v = LanteVia.My.MyProject.Forms.VENTAS_ABM
                  v.bcerrar.PerformClick()
                  v.Dispose()
                  Assert.Equal("Proveedor General|Proveedor General", Valor(proveedores, fact))
+                 Assert.Equal(nombre & " D'Angelo", Columna("clie_nomyape", fact))
                  g.Close()
              End Sub)
     End Sub
