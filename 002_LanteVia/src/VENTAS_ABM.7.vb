@@ -127,8 +127,8 @@ Partial Public Class VENTAS_ABM
             tcod.Focus()
             Exit Sub
         End If
-        ' Once ModificoDatosClientes has run, the category is "Resp. Inscripto", so this check
-        ' passes on the next attempt.
+        ' Once ModificoDatosClientes has run, the category is the one returned by the dialog,
+        ' and this check applies to it on the next attempt.
         If lventa.Text = "FACTURA A" And vventa.cliente_iva_venta <> "Resp. Inscripto" And vventa.cliente_iva_venta <> "Monotributo" Then
             MsgBox("Error, la categoria IVA del cliente no corresponde con Factura A." & vbNewLine & vbNewLine & _
                    "Ingrese un cliente válido.", MsgBoxStyle.Critical, vsistema_nombre)
@@ -224,8 +224,8 @@ Partial Public Class VENTAS_ABM
         vventa.cliente_cuit = vOK.Cuit
         lclie_dir.Text = vOK.Direccion
         lclie_cuit.Text = vOK.Cuit
-        ' The tax category is set to "Resp. Inscripto" whatever the dialog returned.
-        vventa.cliente_iva_venta = "Resp. Inscripto"
+        ' The tax category is taken from the dialog.
+        vventa.cliente_iva_venta = vOK.TipoIVA
         vOK.Dispose()
     End Sub
     Private Sub VerificoEstadoVenta()
