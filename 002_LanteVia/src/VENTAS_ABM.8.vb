@@ -138,6 +138,8 @@ Partial Public Class VENTAS_ABM
             Call ActualizoDatosEnPantalla()
         Catch ex As Exception
             MessageBox.Show("Se produjo el siguiente error:" & vbCrLf & ex.Message, vsistema_nombre)
+        Finally
+            If Not vdr.IsClosed Then vdr.Close()
         End Try
     End Sub
     Private Function mkf_validacuit(ByVal mk_p_nro As String) As Boolean
@@ -294,6 +296,7 @@ MyErrLbl:
     Private Sub EditarPrecioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditarPrecioToolStripMenuItem.Click
         ' Column 16 chooses the editor: "SI" opens a technical-service line, "OP" an optical
         ' prescription, and "" or "NO" an ordinary product. Any other value opens nothing.
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         If grilla.Item(16, grilla.CurrentRow.Index).Value = "SI" Then
             Call ModificoPrecioManualEnGrilla_SERVICIO()
         End If
@@ -305,6 +308,7 @@ MyErrLbl:
         End If
     End Sub
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         If grilla.Item(16, grilla.CurrentRow.Index).Value = "SI" Then
             Call ModificoPrecioManualEnGrilla_SERVICIO()
         End If
