@@ -66,8 +66,8 @@ Partial Public Class VENTAS_ABM
     End Function
 
     Private Function ControloStockGrilla() As Boolean
-        Dim vStockActual As Integer
-        Dim vStockPedido As Integer
+        Dim vStockActual As Double
+        Dim vStockPedido As Double
         vStockActual = 0
         vStockPedido = 0
         ControloStockGrilla = True
@@ -143,7 +143,7 @@ Partial Public Class VENTAS_ABM
                 ' The line total is rounded after multiplying by the quantity in column 2, not per
                 ' unit.
                 grilla.Item(4, fila_grilla).Value = Math.Round(vSinIVA * grilla.Item(2, fila_grilla).Value, inicioCentral.sys_cant_dec) ' MONTO con IVA
-                grilla.Item(5, fila_grilla).Value = vConIVA 'iva
+                grilla.Item(5, fila_grilla).Value = vConIVA * grilla.Item(2, fila_grilla).Value 'iva
                 ' The net is the VAT-inclusive price minus its VAT, which gives back the price
                 ' without VAT.
                 grilla.Item(6, fila_grilla).Value = vSinIVA - vConIVA 'neto
@@ -312,9 +312,9 @@ Partial Public Class VENTAS_ABM
 
             Dim extension As String = Path.GetExtension(SLibro)
 
-            ' The extension match is case-sensitive. ".XLS" falls to Case Else, and the exception
-            ' is caught below.
-            Select Case extension
+            ' The extension is compared in lower case, so ".XLS" is accepted. Other extensions fall
+            ' to Case Else, and the exception is caught below.
+            Select Case extension.ToLowerInvariant()
 
                 Case ".xls"
                     ' HDR=YES treats the first row as headers. IMEX=1 reads mixed-type columns as
