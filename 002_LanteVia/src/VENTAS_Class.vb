@@ -164,10 +164,11 @@ Public Class VENTAS_Class
         venta_cmd = New OdbcCommand(unaSQL, CONN_PROCESO)
         venta_cmd.Transaction = tran
         venta_dr = venta_cmd.ExecuteReader
+        Try
         If venta_dr.Read Then
             venta_numero = unaVenta_id
             venta_fecha = Convert.ToDateTime(venta_dr("fact_fecha"))
-            venta_fecha_presup = Convert.ToDateTime(venta_dr("fec_presup"))
+            venta_fecha_presup = Convert.ToString(venta_dr("fec_presup"))
             venta_vendedor = Convert.ToString(venta_dr("fact_vendedor"))
             venta_host = vclass_login.HostUsuario
             venta_total = Convert.ToDouble(venta_dr("fact_total"))
@@ -204,11 +205,13 @@ Public Class VENTAS_Class
             venta_combinado_efe = Convert.ToDouble(venta_dr("combinado_efe"))
             venta_combinado_tar = Convert.ToDouble(venta_dr("combinado_tar"))
             venta_devol_stock = Convert.ToString(venta_dr("devol_stock"))
-            vListaPrecioUtilizada = Convert.ToDouble(venta_dr("lista_precio"))
+            vListaPrecioUtilizada = Convert.ToDouble(IIf(venta_dr("lista_precio") = "", 1, venta_dr("lista_precio")))
             venta_imp_int = Convert.ToDouble(venta_dr("imp_int_tot"))
 
         End If
-        venta_dr.Close()
+        Finally
+            venta_dr.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Resets only the customer fields; totals and payment stay as they are. Unlike inicializo, it
@@ -243,9 +246,8 @@ Public Class VENTAS_Class
         Dim vCant_Det As Double
         vCant_Det = 0
         Dim vHistoria As String = ""
-        ' This flag is the one last set by buscarUnaVenta or Devolvio_Stock. This method writes
-        ' 'SI' only to the factura row, not to the field, so a later call on the same instance
-        ' still sees the old value unless the sale is reloaded.
+        ' This flag is the one last set by buscarUnaVenta, Devolvio_Stock or a committed run of
+        ' this method, which writes 'SI' both to the factura row and to the field.
         If venta_devol_stock = "SI" Then Exit Sub
         str_sql_det = "SELECT * from factura_detalle WHERE fact_id = '" & venta_numero & "' "
         ' The detail rows are read through CONN_STRING, outside the transaction opened below,
@@ -292,6 +294,7 @@ Public Class VENTAS_Class
             comando_sql_detalle.CommandText = "UPDATE factura SET devol_stock='SI' where fact_id  ='" & venta_numero & "' "
             comando_sql_detalle.ExecuteNonQuery()
             tran.Commit()
+            venta_devol_stock = "SI"
             dt.Clear()
             dt.Dispose()
         Catch ex As Exception
@@ -548,7 +551,7 @@ Public Class VENTAS_Class
     Function total_iva_venta_CALC() As Double
         Dim vIncDesc As Double
         vIncDesc = intereses_porc - descuentos_porc
-        Return Porcentaje(total_iva_venta(), vIncDesc)
+        Return total_iva_venta()
     End Function
     ''' <summary>
     ''' Get returns the adjusted amount, but Set stores the raw base in alicuota21. Writing back a
@@ -1097,7 +1100,8 @@ Public Class VENTAS_Class
         Dim vSql As String
         vSql = "SELECT cae FROM factura f where fact_id= '" & venta_numero & "' "
         Dim venta_CAE_cmd As New OdbcCommand(vSql, CONN)
-        vCAE_Nro = venta_CAE_cmd.ExecuteScalar
+        Dim vCAE_Obj As Object = venta_CAE_cmd.ExecuteScalar
+        If Not IsDBNull(vCAE_Obj) Then vCAE_Nro = vCAE_Obj
         Return vCAE_Nro
     End Function
     Public Property abona_con() As Double

@@ -121,6 +121,8 @@ Public Class FiscalTests
                 Dim factura = Diario("hasar2g", Sub() GENERACION_DE_FACTURA("FACTURA B", v, Grilla(), Now, "", "0001"))
                 Assert.Contains(factura, Function(l) l.Contains("AJUSTE Descuento") And l.EndsWith("| -18.15"))
                 Assert.Contains("| total 163.35", factura.Last(Function(l) l.Contains("CIERRA Nro ")))
+                ' 163.35 holds 28.35 of VAT at 21%: the discount is taken off once.
+                Assert.Equal(28.35, CDbl(Valor("SELECT fiscal_iva FROM factura WHERE fact_id = ?", v.factura_numero)), 2)
             End Sub)
     End Sub
 End Class
