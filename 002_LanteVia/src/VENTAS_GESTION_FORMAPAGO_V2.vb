@@ -173,10 +173,11 @@ Public Class VENTAS_GESTION_FORMAPAGO_V2
 
 
     ''' <summary>
-    ''' Only closes the form. The chosen values stay in the controls, where the Retorno_ functions
+    ''' Closes the form, once a card brand is chosen for credit card payments. The chosen values stay in the controls, where the Retorno_ functions
     ''' read them.
     ''' </summary>
     Private Sub menuAplicar_Click(sender As System.Object, e As System.EventArgs) Handles menuAplicar.Click
+        If cfpago.Text = "TARJETA DE CREDITO" AndAlso Not ValidoTarjetaCredito() Then Exit Sub
         Me.Close()
     End Sub
 
