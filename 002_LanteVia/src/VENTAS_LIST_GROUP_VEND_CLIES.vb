@@ -278,7 +278,7 @@ Public Class VENTAS_LIST_GROUP_VEND_CLIES
     End Sub
 
     Private Sub VerResumenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerResumenToolStripMenuItem.Click
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse grilla.Columns.Count <= 6 Then
             Exit Sub
         End If
 
@@ -293,7 +293,7 @@ Public Class VENTAS_LIST_GROUP_VEND_CLIES
     End Sub
 
     Private Sub ImprimirPedidoXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirPedidoXToolStripMenuItem.Click
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse grilla.Columns.Count <= 6 Then
             Exit Sub
         End If
 
@@ -304,7 +304,7 @@ Public Class VENTAS_LIST_GROUP_VEND_CLIES
     End Sub
 
     Private Sub VerGestionDeVentaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles VerGestionDeVentaToolStripMenuItem.Click
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse grilla.Columns.Count <= 6 Then
             Exit Sub
         End If
 
