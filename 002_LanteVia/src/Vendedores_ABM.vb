@@ -139,10 +139,11 @@ Public Class Vendedores_ABM
             If vedicion = True Then
                 vresult = MessageBox.Show("Esta seguro que desea eliminar el item " & tdes.Text & "?", vsistema_nombre, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
                 If vresult = MsgBoxResult.Yes Then
-                    ExecuteTransaction(vsql)
-                    class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text)
-                    Call ActualizoGrilla()
-                    Call inicializoCampos()
+                    If ExecuteTransaction(vsql) = True Then
+                        class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text)
+                        Call ActualizoGrilla()
+                        Call inicializoCampos()
+                    End If
 
                 End If
             End If
@@ -214,6 +215,9 @@ Public Class Vendedores_ABM
     End Sub
 
     Private Sub LiquidacionDeComisionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LiquidacionDeComisionesToolStripMenuItem.Click
+        If grilla.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         Ventas_LIQUIDACION.ltitulo.Text = "LIQUIDACION DE COMISIONES: " + grilla.Item(1, grilla.CurrentRow.Index).Value + "  " + grilla.Item(2, grilla.CurrentRow.Index).Value + "%"
         Ventas_LIQUIDACION.unVendedor = grilla.Item(1, grilla.CurrentRow.Index).Value
 
@@ -225,6 +229,9 @@ Public Class Vendedores_ABM
     End Sub
 
     Private Sub LiquidacionesAnterioresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LiquidacionesAnterioresToolStripMenuItem.Click
+        If grilla.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         Ventas_LIQUIDACION_ANTERIOR.unVendedor = grilla.Item(1, grilla.CurrentRow.Index).Value
 
         Ventas_LIQUIDACION_ANTERIOR.ShowDialog()
