@@ -73,8 +73,8 @@ Public Class GASTOS_INFORME_AGRUPADO
             Me.TamanioColumnas()
 
 
-            ' The count includes the TOTAL row, so 4 categories show 5.
-            Me.lcant.Text = "Cantidad de Registros: " & Me.grilla.RowCount.ToString()
+            ' The TOTAL row is not counted, so 4 categories show 4.
+            Me.lcant.Text = "Cantidad de Registros: " & (Me.grilla.RowCount - 1).ToString()
 
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" + vbCrLf + ex.Message)

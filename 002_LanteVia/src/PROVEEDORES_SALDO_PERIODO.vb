@@ -64,8 +64,8 @@ Public Class PROVEEDORES_SALDO_PERIODO
             grilla.Item(4, grilla.RowCount - 1).Value = SumoColumna(4)
 
             TamanioColumnas()
-            ' The count includes the TOTAL row.
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            ' The TOTAL row is not counted.
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
 
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & vbNewLine & ex.Message)

@@ -95,8 +95,8 @@ Public Class VENTAS_LIST_GROUP_VEND_CLIES
             grilla.Item(2, grilla.RowCount - 1).Value = SumoColumna(2)
 
             TamanioColumnas()
-            ' This count includes the TOTAL row.
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            ' The TOTAL row is not counted.
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & vbCrLf & ex.Message)
         End Try

@@ -32,8 +32,8 @@ Public Class Ventas_GANANCIA_PROVEEDOR
             grilla.Item(2, grilla.RowCount - 1).Value = SumoColumna(2)
             grilla.Item(3, grilla.RowCount - 1).Value = SumoColumna(3)
             TamanioColumnas()
-            ' The count includes the TOTAL row, so it is the number of suppliers plus one.
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            ' The TOTAL row is not counted, so it is the number of suppliers.
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
 
         Catch ex As Exception
 

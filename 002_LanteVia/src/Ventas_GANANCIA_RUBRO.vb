@@ -40,7 +40,7 @@ Public Class Ventas_GANANCIA_RUBRO
             grilla.Item(4, grilla.RowCount - 1).Value = SumoColumna(4)
 
             TamanioColumnas()
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & Chr(13) & Chr(10) & ex.Message)
         End Try

@@ -106,7 +106,7 @@ Public Class Ventas_LIBRO_IVA
             grilla.Item(14, grilla.RowCount - 1).Value = SumoColumna(14)
 
             Call TamanioColumnas()
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
 
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & Chr(13) & Chr(10) & ex.Message)

@@ -85,8 +85,8 @@ Public Class Ventas_LIST_DET
             grilla(9, grilla.RowCount - 1).Value = SumoColumna(9)
             grilla(10, grilla.RowCount - 1).Value = SumoColumna(10)
             TamanioColumnas()
-            ' The count includes the total row.
-            lcant.Text = "Cantidad de Registros: " & grilla.RowCount.ToString
+            ' The total row is not counted.
+            lcant.Text = "Cantidad de Registros: " & (grilla.RowCount - 1).ToString
         Catch ex As Exception
             MessageBox.Show("Error al abrir la base de datos" & Chr(13) & Chr(10) & ex.Message)
         End Try
