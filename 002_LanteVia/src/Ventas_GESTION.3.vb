@@ -197,8 +197,12 @@ Partial Public Class Ventas_GESTION
         BuscoNroVenta = encontrado
 
         Exit Function
-' On any error the connection is recreated and the function returns False.
+' On any error the sale is cleared, the error is shown, the connection is recreated and the
+' function returns False.
 errores:
+        vVenta_id = 0
+        vEdicion = False
+        MsgBox("Se produjo el siguiente error: " & vbNewLine & vbNewLine & Err.Description, vbCritical + vbOKOnly, vsistema_nombre)
         CrearConexion()
 
     End Function

@@ -19,7 +19,7 @@ Public Class ClientesTests
 
     ''' <summary>A remito of one item; on the account (DEUDA) unless it was paid in cash.</summary>
     Private Shared Function Remito(ByVal clie As Integer, ByVal total As Double, Optional ByVal aCuenta As Boolean = True) As Integer
-        Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_fpago, fact_estado, fact_tipo) VALUES (1, NOW(), ?, ?, ?, 'Confirmado', 'Remito')",
+        Dim fact = Ejecuto("INSERT INTO factura (ent_id, fact_fecha, fact_total, fact_subtotal, fact_fpago, fact_estado, fact_tipo, fact_talonario) VALUES (1, NOW(), ?, ?, ?, 'Confirmado', 'Remito', 1)",
                            total, total, If(aCuenta, "CUENTA CORRIENTE", "EFECTIVO"))
         Valor("INSERT INTO factura_cliente (fact_id, clie_id, clie_nomyape) VALUES (?, ?, 'Cliente ABM')", fact, clie)
         Valor("INSERT INTO factura_detalle (fact_id, prod_id, prod_desc, prod_cant, prod_preciou) VALUES (?, '1', 'Yerba 1kg', 1, ?)", fact, total)

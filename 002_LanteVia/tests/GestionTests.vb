@@ -684,6 +684,7 @@ Public Class GestionTests
                  Receta(fact, "2004-03-09", "Dr. Uno")
                  Dim g = LanteVia.My.MyProject.Forms.Ventas_GESTION
                  g.Show()
+                 g.tipobus.Text = "INT"
                  g.SeleccionoVentaRemotamente(fact)
                  Try
                      AbroModal(Of MODULO_OPTICA)(g.menuFichaOpticaEDIT, Sub(f)
