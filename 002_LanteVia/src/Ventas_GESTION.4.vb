@@ -228,7 +228,7 @@ Partial Public Class Ventas_GESTION
         ' An empty return means the dialog closed without a choice, and nothing is saved.
         If nvoStat <> "" Then
             ' vEstado is updated before the save. GuardoCambioEstado sets it back to lest.Text if
-            ' the stock check fails.
+            ' the stock check or the save fails.
             vEstado = nvoStat
             GuardoCambioEstado(vEstado)
         End If
@@ -379,6 +379,7 @@ Partial Public Class Ventas_GESTION
             CargoEventoLog("Cambio de Estado", "Venta Nro:" & vVenta_id.ToString & " | Estado: " & unNuevoEstado)
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            vEstado = lest.Text
             ' Rollback errors are swallowed, for example when the failure came after Commit, so
             ' only the first error message is shown.
             Try
@@ -432,7 +433,7 @@ Partial Public Class Ventas_GESTION
         ' Both spellings of the credit-note subtype are matched here.
         If lsubtipo.Text = "NOTA CREDITO A" Or lsubtipo.Text = "NOTA CREDITO B" Or
            lsubtipo.Text = "Nota de Credito B" Or lsubtipo.Text = "Nota de Credito A" Or lsubtipo.Text = "Nota de Credito R" Or
-           lsubtipo.Text = "NOTA CREDITO R" Then
+           lsubtipo.Text = "NOTA CREDITO C" Or lsubtipo.Text = "NOTA CREDITO R" Then
             MsgBox("La venta actual ya posee una " & lsubtipo.Text & " generada.", MsgBoxStyle.Exclamation, vsistema_nombre)
             Exit Sub
         End If
@@ -534,7 +535,7 @@ Partial Public Class Ventas_GESTION
             Exit Sub
         End If
 
-        If lsubtipo.Text = "NOTA CREDITO A" Or lsubtipo.Text = "NOTA CREDITO B" Or lsubtipo.Text = "NOTA CREDITO R" Then
+        If lsubtipo.Text = "NOTA CREDITO A" Or lsubtipo.Text = "NOTA CREDITO B" Or lsubtipo.Text = "NOTA CREDITO C" Or lsubtipo.Text = "NOTA CREDITO R" Then
             MsgBox("ATENCION, No es posible modificar una NC Imputada a la Cta Cte ", MsgBoxStyle.Exclamation, vsistema_nombre)
             Exit Sub
         End If
