@@ -153,8 +153,6 @@ Partial Public Class Ventas_GESTION
             comm1.Connection = CONN
             comm1.Transaction = MITRANS
 
-            vCliente_id = unCliente.codigo_cliente
-
             ' This rewrites the customer copy stored with this sale in factura_cliente. Other
             ' sales that use the same customer are not touched.
             comm1.CommandText = "Update factura_cliente set clie_id = ?, clie_nomyape=?, clie_direccion=?, " & _
@@ -191,14 +189,15 @@ Partial Public Class Ventas_GESTION
                 comm1.ExecuteNonQuery()
             End If
 
+            ' The customer fields below take the new values only after this commit runs.
+            MITRANS.Commit()
+
             'Actualizo las variables! para el cliente
+            vCliente_id = unCliente.codigo_cliente
             vClien_IVA = unCliente.cliente_iva
             vClien_Direccion = unCliente.direccion_cliente
             vClien_CUIT = unCliente.cliente_cuit
             vClien_name = unCliente.nombre_cliente
-
-            ' The customer fields above already hold the new values before this commit runs.
-            MITRANS.Commit()
 
             lraz.Text = "Razon Social: " & unCliente.nombre_cliente
 
@@ -279,10 +278,6 @@ Partial Public Class Ventas_GESTION
         If Not (nuevaFormaPago = vFormaPago) Or Not (nuevaFormaPagoDetalle = vFormaPagoDET) Or
             Not (nuevaFormaPagoTarjeta = vFormaPagoTAR) Or Not (nuevaFormaPagoPostnet = vFormaPagoPOSTNET) Then
             'HAY UN CAMBIO EN LA FORMA DE PAGO
-            vFormaPago = nuevaFormaPago
-            vFormaPagoDET = nuevaFormaPagoDetalle
-            vFormaPagoPOSTNET = nuevaFormaPagoPostnet
-            vFormaPagoTAR = nuevaFormaPagoTarjeta
             'Guardo los cambios en la Forma de pago
             GuardoCambioFPAGO(nuevaFormaPago, nuevaFormaPagoDetalle, nuevaFormaPagoTarjeta, nuevaFormaPagoPostnet)
         End If
@@ -337,6 +332,8 @@ Partial Public Class Ventas_GESTION
 
             MITRANS.Commit()
 
+            AsignoFormaPago(unaFormaPago, vFormaPagoDET, vFormaPagoTAR, vFormaPagoPOSTNET)
+
             ' MuestroMensajesPantalla rebuilds lpag from the fields right after this, so this text
             ' is replaced.
             lpag.Text = "Forma de Pago " & unaFormaPago
@@ -360,6 +357,13 @@ Partial Public Class Ventas_GESTION
 
         End Try
 
+    End Sub
+
+    Private Sub AsignoFormaPago(ByVal unaForma As String, ByVal unDetalle As String, ByVal unaTarjeta As String, ByVal unPostnet As String)
+        vFormaPago = unaForma
+        vFormaPagoDET = unDetalle
+        vFormaPagoPOSTNET = unPostnet
+        vFormaPagoTAR = unaTarjeta
     End Sub
 
 
@@ -624,7 +628,7 @@ Partial Public Class Ventas_GESTION
         End If
 
         '4) Verifico si fue con recete de OPTICA
-        If vFact_OPTICA = "SI" Then l_mensajes.Text = l_mensajes.Text & "PEDIDO CON RECETA"
+        If vFact_OPTICA = "SI" Then l_mensajes.Text = l_mensajes.Text & If(l_mensajes.Text = "", "", If(l_mensajes.Text.EndsWith("-"), " ", " - ")) & "PEDIDO CON RECETA"
 
         'Si tiene CAE Visualizo
         If Len(vCAE) > 3 Then
