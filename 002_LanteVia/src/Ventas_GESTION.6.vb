@@ -38,6 +38,7 @@ Partial Public Class Ventas_GESTION
         ' is written.
         If CDate(Me.vFactFechaCaduca) <= Now Then
             Me.vFactFechaCaduca = CStr(vFechaOriginal)
+            tmp.Dispose()
             Exit Sub
         End If
 
@@ -430,7 +431,10 @@ Partial Public Class Ventas_GESTION
         tmp.ShowDialog()
         ' The returned date is read before the cancel check. A cancel exits without saving.
         vFechaNuevaRemito = CDate(tmp.RetornoFechaRemito)
-        If tmp.vCancelo Then Exit Sub
+        If tmp.vCancelo Then
+            tmp.Dispose()
+            Exit Sub
+        End If
 
         GuardoCambioFechaREMITO(vFechaNuevaRemito)
         tmp.Dispose()
