@@ -130,6 +130,7 @@ Partial Public Class Ventas_GESTION
         ' An empty list ID means no price list was resolved, and the sale is left unchanged.
         If listaID = "" Then
             MessageBox.Show("NO se ha actualizado la lista de precios", mod_declaraciones.vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            oForm.Dispose()
             Exit Sub
         Else
             ' Company code 1418 uses its own update routine. All other companies use the general
@@ -261,7 +262,7 @@ Partial Public Class Ventas_GESTION
         ' therefore share a path.
         archivo_pdf = System.IO.Path.GetTempPath() & "\FacturaElectronica_" & Me.vClien_name.ToString() & ".PDF"
 
-        ' Only the six listed types write a PDF. The mail fields below are set for any type.
+        ' Only the six listed types write a PDF. Any other type is refused and nothing is mailed.
         Select Case ltipo.Text
             Case "FACTURA A"
                 Configuracion_IMPRESION.ImpresionFacturaElectronicaA(Me.vVenta_id, "PDF", archivo_pdf, "A")
@@ -275,6 +276,9 @@ Partial Public Class Ventas_GESTION
                 Configuracion_IMPRESION.ImpresionFacturaElectronica_NCB(vVenta_id, "PDF", archivo_pdf, "B")
             Case "NOTA CREDITO C"
                 Configuracion_IMPRESION.ImpresionFacturaElectronica_NCC(vVenta_id, "PDF", archivo_pdf, "C")
+            Case Else
+                MsgBox("No es posible enviar por mail este tipo de comprobante", MsgBoxStyle.Critical, mod_declaraciones.vsistema_nombre)
+                Exit Sub
         End Select
         ' The document type label doubles as the mail type and as part of the subject.
         Ventas_MAIL_SENDER.vUnTipo = Me.ltipo.Text
