@@ -22,36 +22,37 @@ Public Class Ventas_GESTION_FAC
     ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
     vCancelado = True
     vTipoFact = unTipoFactura
-    ' unaFecha must parse as a date. The empty default makes Convert.ToDateTime throw
-    ' FormatException.
-    tfec.Value = Convert.ToDateTime(unaFecha)
+    ' A nonempty unaFecha must parse as a date. The empty default keeps the control's date.
+    If unaFecha <> "" Then tfec.Value = Convert.ToDateTime(unaFecha)
         vCantItemGrilla = cantItemsGrilla
         vClienteID = unClieID
     vRemitoVinc = unRemitoNro
     vFactVinc = unaFACTURANRO
 
+    ' The fields above are set first because a selection in cfac runs Ejecuto_Computo, which reads
+    ' them.
+    LlenoCombo_FACTURAS(cfac, vTipoFact)
+
     'DETERMINO CUANTAS PAGINAS LLEVA LA IMPRESA A REALIZAR
     If cfac.Text = "FACTURA B" And inicioCentral.sys_can_item_fb <> 0 Then
             ' The nonzero check keeps Mod from dividing by zero, and with zero items per page the
             ' count stays 0. Example: 20 items at 10 per page gives 2 pages.
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fb
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fb
             auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fb > 0, 1, 0)
         End If
 
     If cfac.Text = "FACTURA A" And inicioCentral.sys_can_item_fa <> 0 Then
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fa
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fa
             auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fa > 0, 1, 0)
         End If
 
-    If cfac.Text = "FACTURA C" And inicioCentral.sys_can_item_fa <> 0 Then
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fa
-            auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fa > 0, 1, 0)
+    ' FACTURA C prints through Imprimir_Factura_SubDividida_B, so it pages by the B limit.
+    If cfac.Text = "FACTURA C" And inicioCentral.sys_can_item_fb <> 0 Then
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fb
+            auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fb > 0, 1, 0)
         End If
 
     vCantPaginas = auxCantPaginas
-    ' The fields above are set first because a selection in cfac runs Ejecuto_Computo, which reads
-    ' them.
-    LlenoCombo_FACTURAS(cfac, vTipoFact)
     LlenoCombo_Paginas(cpag, vCantPaginas)
 
 End Sub
@@ -123,7 +124,7 @@ End Sub
 End Sub
 
     ''' <summary>
-    ''' Esc and Enter set vCancelado before closing, so the caller reads the outcome from Cancelado.
+    ''' Esc sets vCancelado before closing and Enter runs the Aplicar checks, so the caller reads the outcome from Cancelado.
     ''' </summary>
     Private Sub cest_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cfac.KeyPress
 
@@ -134,8 +135,7 @@ End Sub
     End If
 
     If e.KeyChar() = Chr(13) Then
-        vCancelado = False
-        Me.Close()
+        menuAplicar_Click(menuAplicar, EventArgs.Empty)
     End If
 
 End Sub
@@ -155,19 +155,22 @@ End Sub
         tnro_vinc.Text = ""
 
         If cfac.Text = "FACTURA B" And inicioCentral.sys_can_item_fb <> 0 Then
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fb
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fb
             auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fb > 0, 1, 0)
         End If
 
         If cfac.Text = "FACTURA A" And inicioCentral.sys_can_item_fa <> 0 Then
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fa
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fa
             auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fa > 0, 1, 0)
         End If
 
         If cfac.Text = "FACTURA C" And inicioCentral.sys_can_item_fb <> 0 Then
-            auxCantPaginas = vCantItemGrilla / inicioCentral.sys_can_item_fb
+            auxCantPaginas = vCantItemGrilla \ inicioCentral.sys_can_item_fb
             auxCantPaginas += IIf(vCantItemGrilla Mod inicioCentral.sys_can_item_fb > 0, 1, 0)
         End If
+
+        vCantPaginas = auxCantPaginas
+        LlenoCombo_Paginas(cpag, vCantPaginas)
 
         '**************************************************************************
         'ACTIVO EL BUSCADOR DE REMITOS O FACTURAS PARA LAS NOTAS DE CREDITO
@@ -302,7 +305,7 @@ End Sub
             Return Me.cpag.Text
         End Get
         Set(ByVal Value As String)
-            Me.vCantPaginas = Value
+            Me.cpag.Text = Value
         End Set
     End Property
 

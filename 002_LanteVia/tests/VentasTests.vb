@@ -386,17 +386,21 @@ Public Class VentasTests
                                            Busco(g, fact.ToString())
                                            EnDialogo(Of Ventas_GESTION_FAC)(Sub(d)
                                                                                 d.cfac.Text = "FACTURA B"
+                                                                                Disparo(d.cfac, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                                                                                 d.menuAplicar.PerformClick()
                                                                                 d.cpto.Text = "0007"
                                                                                 d.menuAplicar.PerformClick()
                                                                             End Sub)
                                            ResponderMensaje()
                                            ResponderMensaje()
+                                           ResponderMensaje()
                                            g.bFACTURAR.PerformClick()
                                            g.Close()
                                        End Sub)
+                 ' Enter in the type list checks what Aplicar checks.
                  Assert.Contains("Debe seleccionar un punto de venta", Mensajes(0))
-                 Assert.StartsWith("FACTURA ELECTRONICA APROBADA POR AFIP", Mensajes(1))
+                 Assert.Contains("Debe seleccionar un punto de venta", Mensajes(1))
+                 Assert.StartsWith("FACTURA ELECTRONICA APROBADA POR AFIP", Mensajes(2))
                  Assert.Equal("FACTURA B|0007", Columna("concat_ws('|', fact_tipo, pto_venta)", fact))
                  Assert.True(CLng(Columna("fiscal_numero", fact)) > 0)
              End Sub)
