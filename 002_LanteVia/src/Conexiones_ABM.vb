@@ -106,7 +106,7 @@ Public Class Conexiones_ABM
         vs_ODBC = "dsn=" & vs_DSN & ";uid=" & vs_user & ";pwd=" & vs_pass & ";SERVER=" & class_ConexionODBC.vsrv & ";DATABASE=" & vs_bd & ";OPTION=" & 74481848
 
         vODBC_CONN = New OdbcConnection(vs_ODBC)
-        class_ConexionODBC.CONN_STRING = class_ConexionODBC.CONN.ConnectionString & "pwd=" & vs_pass
+        class_ConexionODBC.CONN_STRING = class_ConexionODBC.CONN.ConnectionString & ";pwd=" & vs_pass
 
         Try
             vODBC_CONN.Open()

@@ -55,7 +55,7 @@ Module class_ConexionODBC
         'OPTION=74481848
 
         CONN = New OdbcConnection("dsn=" + vdsn + ";uid=" + vuid + ";pwd=" + vpwd + ";SERVER=" + vsrv + ";DATABASE=" + vdb + ";OPTION=" + CStr(74481848)) 'configurar option...es para leer la cadena de caracteres "\"'
-        CONN_STRING = CONN.ConnectionString + "pwd=" + vpwd
+        CONN_STRING = CONN.ConnectionString
 
         Try
             CONN.Open()
@@ -86,7 +86,7 @@ Module class_ConexionODBC
         'OPTION=74481848
 
         CONN = New OdbcConnection("dsn=" + vdsn + ";uid=" + vuid + ";pwd=" + vpwd + ";SERVER=" + vsrv + ";DATABASE=" + vdb + ";OPTION=" + CStr(74481848)) 'configurar option...es para leer la cadena de caracteres "\"'
-        CONN_STRING = CONN.ConnectionString + "pwd=" + vpwd
+        CONN_STRING = CONN.ConnectionString
 
         Try
             CONN.Open()
