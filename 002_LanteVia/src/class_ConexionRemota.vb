@@ -120,6 +120,7 @@ Module class_ConexionRemota
     End Sub
     Public Function Recupero_Descripcion_REMOTA(ByVal vCod As String) As String
         Dim strConsulta As String = "SELECT products_name from products_description WHERE products_id = ?  "
+        vDataTable.Clear()
         Dim COMM = New System.Data.Odbc.OdbcDataAdapter(strConsulta, CONN_STRING_REMOTA)
         COMM.SelectCommand.Parameters.AddWithValue("products_id", If(vCod, ""))
         ' The adapter opens and closes its own connection from CONN_STRING_REMOTA, so this does
@@ -290,14 +291,14 @@ Module class_ConexionRemota
             Next
 
             vDataTable.Clear()
+            tran.Commit()
             ' The table is emptied only when vProductoID is empty. A single-product send leaves
             ' its row pending.
             Elimino_Productos_Tabla_Actualizacion()
 
-            ' The success entry is logged before Commit. A commit failure goes to the Catch, which
-            ' logs a failure as well.
+            ' The success entry is logged after Commit. A commit failure goes to the Catch, which
+            ' logs a failure.
             CargoEventoLog("Actualizacion osCommerce", "Se conecto y transfirieron los datos exitosamente " & vCantidadItems.ToString & " items | " & inicioCentral.com_host & " - " & inicioCentral.com_host_db)
-            tran.Commit()
         Catch
             MsgBox(Err.Description)
             CargoEventoLogQuery("Conexion a BD Remota", "No se pudo conectar a BD Remota: " & inicioCentral.com_host & " - " & inicioCentral.com_host_db, Err.Description)
