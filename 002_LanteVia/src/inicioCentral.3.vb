@@ -153,9 +153,9 @@ Handles StatusBarToolStripMenuItem.Click
     End Sub
 
     Private Sub vTimer_Tick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles vTimer.Tick
-        ' RunWorkerAsync throws InvalidOperationException while the worker is still busy, so each
-        ' upload has to finish within one interval.
-        BackgroundWork_WEB.RunWorkerAsync()
+        ' RunWorkerAsync throws InvalidOperationException while the worker is still busy, so a
+        ' tick that arrives while an upload is still running is skipped.
+        If Not BackgroundWork_WEB.IsBusy Then BackgroundWork_WEB.RunWorkerAsync()
     End Sub
 
     ''' <summary>
@@ -175,9 +175,15 @@ Handles StatusBarToolStripMenuItem.Click
         NotifyCentral.Visible = True
         ' A NotifyIcon without an Icon is not displayed, so it is set before the balloon is shown.
         NotifyCentral.Icon = System.Drawing.SystemIcons.Application
-        NotifyCentral.BalloonTipTitle = "Se ha actualizado SCC Cloud"
-        NotifyCentral.BalloonTipText = "La base de datos SCC Cloud se encuentra actualizada."
-        NotifyCentral.BalloonTipIcon = ToolTipIcon.Info
+        If e.Error IsNot Nothing Then
+            NotifyCentral.BalloonTipTitle = "Error al actualizar SCC Cloud"
+            NotifyCentral.BalloonTipText = e.Error.Message
+            NotifyCentral.BalloonTipIcon = ToolTipIcon.Error
+        Else
+            NotifyCentral.BalloonTipTitle = "Se ha actualizado SCC Cloud"
+            NotifyCentral.BalloonTipText = "La base de datos SCC Cloud se encuentra actualizada."
+            NotifyCentral.BalloonTipIcon = ToolTipIcon.Info
+        End If
         NotifyCentral.ShowBalloonTip(20000)
         NotifyCentral.Visible = False
 
@@ -199,15 +205,17 @@ Handles StatusBarToolStripMenuItem.Click
         ' ODBC binds "?" placeholders by position, so the parameter name is not used for matching.
         dbCmd.Parameters.Add("usu_nombre", vClass_Login.NombreUsuario)
         dbReader = dbCmd.ExecuteReader()
+        Try
+            If dbReader.Read() Then
 
-        If dbReader.Read() Then
+                ' Column 3 is the fourth column of SELECT *, so this depends on the column order of
+                ' the usuarios table.
+                MsgBox(dbReader.GetString(3))
 
-            ' Column 3 is the fourth column of SELECT *, so this depends on the column order of
-            ' the usuarios table.
-            MsgBox(dbReader.GetString(3))
-
-        End If
-        dbReader.Close()
+            End If
+        Finally
+            dbReader.Close()
+        End Try
 
     End Sub
     Private Sub MenuInicioSesion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuInicioSesion.Click

@@ -105,16 +105,20 @@ Public Class RemotoTests
                  Configuro()
                  Valor("UPDATE conf_remoto SET fec_ult_act = NOW()")
                  Producto("NUBE01", 7, 45)
+                 Valor("UPDATE productos SET fecha_alta = '2020-05-06 07:08:09' WHERE prod_id = 'NUBE01'")
                  Remoto("DELETE FROM productos WHERE prod_id = 'NUBE01'")
                  ' conf_url is also the cloud copy's host: a station that uploads to the cloud names it there.
                  Central.BD_host_url = "localhost"
                  Try
+                     Abrir("vTimer_Tick")
+                     ' The next interval comes while the upload still runs.
                      Abrir("vTimer_Tick")
                      Dim limite = Now.AddSeconds(60)
                      Do While Central.BackgroundWork_WEB.IsBusy And Now < limite
                          Application.DoEvents()
                      Loop
                      Assert.Equal(7.0, CDbl(Remoto("SELECT prod_stock_act FROM productos WHERE prod_id = 'NUBE01'")))
+                     Assert.Equal(New Date(2020, 5, 6, 7, 8, 9), CDate(Remoto("SELECT fecha_alta FROM productos WHERE prod_id = 'NUBE01'")))
                      Assert.Equal("Producto NUBE01", Remoto("SELECT prod_descrip FROM productos WHERE prod_id = 'NUBE01'"))
                  Finally
                      Valor("DELETE FROM productos WHERE prod_id = 'NUBE01'")
