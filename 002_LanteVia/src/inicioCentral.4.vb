@@ -181,8 +181,8 @@ Partial Public Class inicioCentral
         Ventas_LIST_CADUCIDAD.Show()
     End Sub
     Public Sub InicioProcesoDescargaListPrecios()
-        ' Same rule as the backup worker: a second call while the export is still running throws
-        ' InvalidOperationException.
+        ' Unlike InicioProceso there is no IsBusy check: a second call while the export is still
+        ' running throws InvalidOperationException.
         BackgroundWorker_LP.RunWorkerAsync()
     End Sub
     Private Sub BackgroundWorker_LP_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker_LP.DoWork
@@ -190,8 +190,8 @@ Partial Public Class inicioCentral
     End Sub
     Public Sub InicioProceso()
         ' RunWorkerAsync throws InvalidOperationException while the worker is still busy. Choosing
-        ' the backup menu again before the previous dump finishes therefore raises an error on the
-        ' UI thread.
+        ' the backup menu again before the previous dump finishes is therefore ignored.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         BackgroundWorker1.RunWorkerAsync()
     End Sub
     Private Sub CargaDeTarjetasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CargaDeTarjetasToolStripMenuItem.Click
@@ -289,14 +289,15 @@ Partial Public Class inicioCentral
         End If
     End Sub
     ''' <summary>
-    ''' Raised on the UI thread, so the notify icon can be touched here. vGenereBackup is also
-    ''' cleared by a failed price-list export, so the two jobs share this flag.
+    ''' Raised on the UI thread, so the notify icon can be touched here. The price-list export
+    ''' does not touch vGenereBackup.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         'Backup
         If vGenereBackup = True Then
             ' The icon is made visible just for the balloon and hidden again right after
-            ' ShowBalloonTip returns, so it does not stay in the tray between backups.
+            ' ShowBalloonTip returns, which also closes the balloon: under Mono a balloon left open
+            ' makes the next one, of any notify icon, throw.
             NotifyCentral.Visible = True
             NotifyCentral.Icon = SystemIcons.Application
             NotifyCentral.BalloonTipTitle = "Finalizacion de Backup Automatico"
@@ -321,10 +322,9 @@ Partial Public Class inicioCentral
         End If
 
         Using A As New Process
-            ' "hh" is the 12-hour clock with no AM/PM marker. Backups made at 09:15 and 21:15 on
-            ' the same day, or twice in the same minute, get the same name. mysqldump -r then
-            ' overwrites the earlier file.
-            Dim BACKUP_FILE As String = BACKUP_PATH & "BACKUP_" & (Format(Now, "dd_MM_yyyy@hh.mm")).ToString & ".sql"
+            ' "HH" is the 24-hour clock and the seconds are included, so backups made at 09:15 and
+            ' 21:15 on the same day, or twice in the same minute, get different names.
+            Dim BACKUP_FILE As String = BACKUP_PATH & "BACKUP_" & (Format(Now, "dd_MM_yyyy@HH.mm.ss")).ToString & ".sql"
             Try
                 A.StartInfo.FileName = "mysqldump.exe"
                 A.StartInfo.WorkingDirectory = WORKING_DIR
@@ -334,10 +334,11 @@ Partial Public Class inicioCentral
                 A.StartInfo.Arguments = "--host=""" + class_ConexionODBC.vsrv + """ --user=""" + class_ConexionODBC.vuid + """ --password=""" + class_ConexionODBC.vpwd + """ """ + class_ConexionODBC.vdb + """ -r """ + BACKUP_FILE + """"
                 A.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 A.Start()
-                ' Blocks this worker thread until mysqldump ends. The exit code is not read, so
-                ' only a failure to start the process reaches the Catch. The backup date is
-                ' updated whenever the process exits.
+                ' Blocks this worker thread until mysqldump ends. A non-zero exit code reaches the
+                ' Catch like a failure to start the process, so the backup date is only updated
+                ' when the dump succeeds.
                 A.WaitForExit()
+                If A.ExitCode <> 0 Then Throw New Exception("mysqldump finalizo con codigo de salida " & A.ExitCode.ToString)
                 ActualizoFechaBackup()
                 vGenereBackup = True
             Catch ex As Exception
@@ -389,8 +390,8 @@ Partial Public Class inicioCentral
         End If
 
         Using A As New Process
-            ' Uses the same 12-hour "hh" pattern as the backup file name. Two exports in the same
-            ' minute, or twelve hours apart on the same day, share one file name.
+            ' Uses a 12-hour "hh" pattern. Two exports in the same minute, or twelve hours apart on
+            ' the same day, share one file name.
             Dim BACKUP_FILE As String = BACKUP_PATH & "ListaPrecios_" & (Format(Now, "dd_MM_yyyy@hh.mm")).ToString & ".csv"
             Try
 
@@ -398,9 +399,9 @@ Partial Public Class inicioCentral
                 ActualizoListPre()
 
             Catch ex As Exception
-                ' Clearing vGenereBackup here also suppresses the balloon of a database backup
-                ' whose completion has not been handled yet.
-                MsgBox("Se produjo el siguiente error: " & ex.Message, MsgBoxStyle.Critical, ex.Message) : vGenereBackup = False
+                ' vGenereBackup is left untouched here, so the balloon of a database backup is
+                ' not affected by this export.
+                MsgBox("Se produjo el siguiente error: " & ex.Message, MsgBoxStyle.Critical, ex.Message)
             Finally
                 A.Close()
             End Try
