@@ -10,7 +10,7 @@ Partial Public Class inicioCentral
         Dim l_sql As String = ""
         ' The aliases become the CSV header row, and "Codigo" must match the name tested in
         ' DataTable2CSV. Only products with prod_habilitado = 'SI' are exported.
-        l_sql = " SELECT  prod_id as Codigo, prod_descrip as Descripcion, prod_stock_act as Stock ,prod_precos as Costo, prod_pre1 as Precio1, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre3 as Precio4, iva,rubro, prov_razsoc as Proveedor, marca, mon_descrip as Moneda  from view_productos where prod_habilitado='SI' "
+        l_sql = " SELECT  prod_id as Codigo, prod_descrip as Descripcion, prod_stock_act as Stock ,prod_precos as Costo, prod_pre1 as Precio1, prod_pre2 as Precio2, prod_pre3 as Precio3, prod_pre4 as Precio4, iva,rubro, prov_razsoc as Proveedor, marca, mon_descrip as Moneda  from view_productos where prod_habilitado='SI' "
 
         ' traer datos antes
         Dim qu1 As New Odbc.OdbcDataAdapter(l_sql, class_ConexionODBC.CONN_STRING)
