@@ -817,8 +817,9 @@ Partial Module mod_declaraciones
             comd.CommandText = "DROP VIEW IF EXISTS view_cta_cte_prov; "
             comd.ExecuteNonQuery()
 
-            ' Supplier account movements with cheque and bank data. Only cheques whose ctacte_tipo
-            ' is not 'C' join, since 'C' marks client cheques (see view_clie_cheque). Company data
+            ' Supplier account movements with cheque and bank data. Cheques whose ctacte_tipo is
+            ' 'C' (client, see view_clie_cheque) or 'E' (employee, see view_leg_cheque) do not
+            ' join. Company data
             ' always comes from conf_com ent_id 1. DeudaComprobante is the movement amount minus
             ' f_pagos_proveedor, so a debt of 1000 with 400 allocated shows 600. detalle is NULL
             ' for operations not in the CASE.
@@ -839,7 +840,7 @@ Partial Module mod_declaraciones
                 " transf, transf_banco, transf_trans, compra_fecha," &
                 "CAST(ch.fecha_cob AS CHAR) AS cheq_fcobro  " &
                 "FROM ((proveedores p join cuenta_corriente_prov cc on((p.prov_id = cc.prov_id))) left join compras f on((f.compra_id = cc.compra_id)) " &
-                " left join cheques ch ON  cc.id = ch.ctacte_id AND ctacte_tipo <> 'C' " &
+                " left join cheques ch ON  cc.id = ch.ctacte_id AND ch.ctacte_tipo NOT IN ('C','E') " &
                 " left join bancos bb on((ch.banco_id = bb.id))" &
                 " INNER JOIN conf_com ON conf_com.ent_id= 1 ); "
             comd.ExecuteNonQuery()
@@ -1011,7 +1012,7 @@ Partial Module mod_declaraciones
                 " fecha_cob as cheq_fcobro, cc.id as ccid, cc.ent_id " &
                 "FROM ((((view_clientes c " &
                 "join cuenta_corriente cc on((c.clie_id = cc.cliente_id))) " &
-                "left join cheques ch on((cc.id = ch.ctacte_id))) " &
+                "left join cheques ch on((cc.id = ch.ctacte_id) and (ch.ctacte_tipo = 'C'))) " &
                 "left join bancos bb on((ch.banco_id = bb.id))) " &
                 "join conf_com on((conf_com.com_id = 1))) " &
                 "  "
