@@ -129,7 +129,7 @@ Partial Module mod_declaraciones
                                 "  PRIMARY KEY (ped_id)) ENGINE=InnoDB DEFAULT CHARSET=latin1;"
             cmdy.ExecuteNonQuery()
 
-            ' The only key is ped_id and there is no foreign key, so nothing checks that the
+            ' The key is (ped_id, prod_id) and there is no foreign key, so nothing checks that the
             ' ped_id exists in pedidos_web.
             cmdy.CommandText = "CREATE TABLE  pedidos_web_det ( " & _
                 "ped_id int(10) unsigned NOT NULL, " & _
@@ -139,7 +139,7 @@ Partial Module mod_declaraciones
                  " fecha timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP, " & _
                  " operador varchar(60) NOT NULL, " & _
                  " host varchar(60) NOT NULL, " & _
-                 " PRIMARY KEY (ped_id) USING BTREE" & _
+                 " PRIMARY KEY (ped_id, prod_id) USING BTREE" & _
                  ") ENGINE=InnoDB DEFAULT CHARSET=latin1 COMMENT='Pedidos desde WEB';"
             cmdy.ExecuteNonQuery()
 
