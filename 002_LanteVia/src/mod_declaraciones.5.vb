@@ -151,7 +151,7 @@ Partial Module mod_declaraciones
             cms.Connection = class_ConexionODBC.CONN
 
             cms.CommandText = "UPDATE factura_detalle fd INNER JOIN view_productos p ON fd.prod_id = p.prod_id " & _
-                              "SET fd.rubro = p.rubro, fd.marca = p.marca, fd.proveedor = p.prov_razsoc, vps_desc='' , fd.cod_alternativo= p.prod_cod_alternativo, fd.subrubro=IFNULL('',p.subrubro_desc), fd.unidad='Unit', fd.vps_id = 1"
+                              "SET fd.rubro = p.rubro, fd.marca = p.marca, fd.proveedor = p.prov_razsoc, vps_desc='' , fd.cod_alternativo= p.prod_cod_alternativo, fd.subrubro=IFNULL(p.subrubro_desc,''), fd.unidad='Unit', fd.vps_id = 1"
             cms.ExecuteNonQuery()
 
             ' An exception in the UPDATE skips this step, so the table is created only after the
