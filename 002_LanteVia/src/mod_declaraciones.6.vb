@@ -185,7 +185,7 @@ Partial Module mod_declaraciones
             cmd.Connection = class_ConexionODBC.CONN
             cmd.Transaction = tre
             cmd.CommandText = "CREATE TABLE puntos_venta (" & _
-                    "pto_venta VARCHAR(4) NOT NULL DEFAULT 0001, " & _
+                    "pto_venta VARCHAR(4) NOT NULL DEFAULT '0001', " & _
                     "detalle VARCHAR(45) NOT NULL, " & _
                     "PRIMARY KEY (pto_venta)) ENGINE = InnoDB COMMENT = 'Puntos de Venta Facturacion';"
             cmd.ExecuteNonQuery()
@@ -422,7 +422,7 @@ Partial Module mod_declaraciones
                     " ('004','RECIBOS A','RECIBO A'), " & _
                     " ('005','NOTAS DE VENTA AL CONTADO A','NVCA'), " & _
                     " ('006','FACTURAS B','FACTURA B'), " & _
-                    " ('007','NOTAS DE DEBITO B','NOTA DEBITO A'), " & _
+                    " ('007','NOTAS DE DEBITO B','NOTA DEBITO B'), " & _
                     " ('008','NOTAS DE CREDITO B','NOTA CREDITO B'), " & _
                     " ('009','RECIBOS B','RECIBO B'), " & _
                     " ('010','NOTAS DE VENTA AL CONTADO B','NVCB'), " & _
