@@ -541,6 +541,8 @@ Partial Module mod_declaraciones
         ' The transaction is started outside the Try, so a failure to begin it is not caught here
         ' and goes to the caller.
         Dim miTransaccion As OdbcTransaction = class_ConexionODBC.CONN.BeginTransaction
+        Dim tablasCodRemoto() As String = {"rubros", "subrubros", "subrubros3"}
+        Dim alterHechos As Integer = 0
         ' Ahora en command vinculamos la transacion. 
         Try
 
@@ -550,10 +552,13 @@ Partial Module mod_declaraciones
             ' Existing rubros, subrubros and subrubros3 rows get cod_remoto '0'.
             cmd.CommandText = " ALTER TABLE rubros ADD COLUMN cod_remoto VARCHAR(45) NOT NULL DEFAULT '0'  "
             cmd.ExecuteNonQuery()
+            alterHechos = 1
             cmd.CommandText = " ALTER TABLE subrubros ADD COLUMN cod_remoto VARCHAR(45) NOT NULL DEFAULT '0' "
             cmd.ExecuteNonQuery()
+            alterHechos = 2
             cmd.CommandText = " ALTER TABLE subrubros3 ADD COLUMN cod_remoto VARCHAR(45) NOT NULL DEFAULT '0' "
             cmd.ExecuteNonQuery()
+            alterHechos = 3
 
             ' Commit is reached only when all three ALTERs have succeeded. On any failure the
             ' message is shown first and the rollback is attempted afterwards.
@@ -566,6 +571,17 @@ Partial Module mod_declaraciones
             ' error.
             Try
                 miTransaccion.Rollback()
+            Catch
+            End Try
+            ' Each ALTER is committed by the server on its own, so the columns already added are
+            ' dropped again here.
+            Try
+                Dim cmdDeshacer As New OdbcCommand
+                cmdDeshacer.Connection = class_ConexionODBC.CONN
+                For i As Integer = 0 To alterHechos - 1
+                    cmdDeshacer.CommandText = " ALTER TABLE " & tablasCodRemoto(i) & " DROP COLUMN cod_remoto "
+                    cmdDeshacer.ExecuteNonQuery()
+                Next
             Catch
             End Try
         End Try
