@@ -175,10 +175,11 @@ Public Class rubros_ABM
             ' happens after the checks.
             rpta = MessageBox.Show("Esta seguro que desea eliminar el rubro " & tdes.Text & "?", vsistema_nombre, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) 'si el resultado es si elimino el archivo
             If rpta = MsgBoxResult.Yes Then
-                class_ConexionODBC.ExecuteTransaction(vsql)
-                class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
-                ActualizoGrilla()
-                inicializoCampos()
+                If class_ConexionODBC.ExecuteTransaction(vsql) Then
+                    class_ConexionODBC.CargoEventoLog(vlog, "Eliminacion de " & vlog & ": " & tdes.Text & " | Deposito: " & vclass_login.VPS_DESC)
+                    ActualizoGrilla()
+                    inicializoCampos()
+                End If
             Else
                 Exit Sub
             End If
