@@ -332,7 +332,11 @@ Partial Public Class Ventas_GESTION
 
             MITRANS.Commit()
 
-            AsignoFormaPago(unaFormaPago, vFormaPagoDET, vFormaPagoTAR, vFormaPagoPOSTNET)
+            ' Me. names the fields, which the parameters hide; they take the new values only now.
+            vFormaPago = unaFormaPago
+            Me.vFormaPagoDET = vFormaPagoDET
+            Me.vFormaPagoPOSTNET = vFormaPagoPOSTNET
+            Me.vFormaPagoTAR = vFormaPagoTAR
 
             ' MuestroMensajesPantalla rebuilds lpag from the fields right after this, so this text
             ' is replaced.
@@ -357,13 +361,6 @@ Partial Public Class Ventas_GESTION
 
         End Try
 
-    End Sub
-
-    Private Sub AsignoFormaPago(ByVal unaForma As String, ByVal unDetalle As String, ByVal unaTarjeta As String, ByVal unPostnet As String)
-        vFormaPago = unaForma
-        vFormaPagoDET = unDetalle
-        vFormaPagoPOSTNET = unPostnet
-        vFormaPagoTAR = unaTarjeta
     End Sub
 
 
