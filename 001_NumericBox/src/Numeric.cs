@@ -62,66 +62,66 @@ namespace NumericBox
         /// The ref values are passed straight through, so a handler that changes KeyCode or Shift
         /// hands the new value back to the control.
         /// </summary>
-        public void KeyDown(ref short a, ref short b)
+        public void KeyDown(ref short KeyCode, ref short Shift)
         {
             // Only call this sink if there is an event to call
             if (m_KeyDownDelegate == null)
                 return;
 
-            m_KeyDownDelegate(ref a, ref b);
+            m_KeyDownDelegate(ref KeyCode, ref Shift);
         }
 
         /// <summary>
         /// A handler may rewrite KeyAscii; the changed value flows back to the control through the
         /// ref parameter.
         /// </summary>
-        public void KeyPress(ref short a)
+        public void KeyPress(ref short KeyAscii)
         {
             // Only call this sink if there is an event to call
             if (m_KeyPressDelegate == null)
                 return;
 
-            m_KeyPressDelegate(ref a);
+            m_KeyPressDelegate(ref KeyAscii);
         }
 
-        public void KeyUp(ref short a, ref short b)
+        public void KeyUp(ref short KeyCode, ref short Shift)
         {
             // Only call this sink if there is an event to call
             if (m_KeyUpDelegate == null)
                 return;
 
-            m_KeyUpDelegate(ref a, ref b);
+            m_KeyUpDelegate(ref KeyCode, ref Shift);
         }
 
         /// <summary>
         /// Button, Shift, X and Y are ref in the event interface, so the signature must keep them
         /// ref to match the dispatch call.
         /// </summary>
-        public void MouseDown(ref short a, ref short b, ref float c, ref float d)
+        public void MouseDown(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             // Only call this sink if there is an event to call
             if (m_MouseDownDelegate == null)
                 return;
 
-            m_MouseDownDelegate(ref a, ref b, ref c, ref d);
+            m_MouseDownDelegate(ref Button, ref Shift, ref X, ref Y);
         }
 
-        public void MouseMove(ref short a, ref short b, ref float c, ref float d)
+        public void MouseMove(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             // Only call this sink if there is an event to call
             if (m_MouseMoveDelegate == null)
                 return;
 
-            m_MouseMoveDelegate(ref a, ref b, ref c, ref d);
+            m_MouseMoveDelegate(ref Button, ref Shift, ref X, ref Y);
         }
 
-        public void MouseUp(ref short a, ref short b, ref float c, ref float d)
+        public void MouseUp(ref short Button, ref short Shift, ref float X, ref float Y)
         {
             // Only call this sink if there is an event to call
             if (m_MouseUpDelegate == null)
                 return;
 
-            m_MouseUpDelegate(ref a, ref b, ref c, ref d);
+            m_MouseUpDelegate(ref Button, ref Shift, ref X, ref Y);
         }
         
         public void Resize()
@@ -196,9 +196,9 @@ namespace NumericBox
             // Must equal the Guid on the __NumBox interface; FindConnectionPoint looks up the
             // control's event source by this IID, so a mismatch leaves no connection point to
             // advise.
-            Guid IID___NumBox = new Guid((string)"83c177f2-2254-11d6-9a02-0080296a949a");
+            Guid IID___NumBox = new Guid("83c177f2-2254-11d6-9a02-0080296a949a");
             m_ConnectionPointContainer.FindConnectionPoint(ref IID___NumBox, out pCPLooseRef);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCPLooseRef;
+            m_ConnectionPoint = pCPLooseRef;
             // Each Init starts with an empty list, so after the last listener is removed and
             // fields are nulled, the next add builds fresh state.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -253,19 +253,19 @@ namespace NumericBox
                     // Count is read before RemoveAt; the loop breaks right after removing, so the
                     // shifted indices are never visited.
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_ClickDelegate != null) && curEvent.m_ClickDelegate.Equals(OldDelegate))
+                        if ((sink.m_ClickDelegate != null) && sink.m_ClickDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
+                            m_aEventSinkHelpers.RemoveAt(i);
                             // Uses the cookie of the removed sink, so other listeners on the same
                             // connection point keep receiving events.
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -327,17 +327,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_DblClickDelegate != null) && curEvent.m_DblClickDelegate.Equals(OldDelegate))
+                        if ((sink.m_DblClickDelegate != null) && sink.m_DblClickDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -397,17 +397,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_KeyDownDelegate != null) && curEvent.m_KeyDownDelegate.Equals(OldDelegate))
+                        if ((sink.m_KeyDownDelegate != null) && sink.m_KeyDownDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -467,17 +467,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_KeyPressDelegate != null) && curEvent.m_KeyPressDelegate.Equals(OldDelegate))
+                        if ((sink.m_KeyPressDelegate != null) && sink.m_KeyPressDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -537,17 +537,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_KeyUpDelegate != null) && curEvent.m_KeyUpDelegate.Equals(OldDelegate))
+                        if ((sink.m_KeyUpDelegate != null) && sink.m_KeyUpDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -607,17 +607,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_MouseDownDelegate != null) && curEvent.m_MouseDownDelegate.Equals(OldDelegate))
+                        if ((sink.m_MouseDownDelegate != null) && sink.m_MouseDownDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -677,17 +677,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_MouseMoveDelegate != null) && curEvent.m_MouseMoveDelegate.Equals(OldDelegate))
+                        if ((sink.m_MouseMoveDelegate != null) && sink.m_MouseMoveDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -747,17 +747,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_MouseUpDelegate != null) && curEvent.m_MouseUpDelegate.Equals(OldDelegate))
+                        if ((sink.m_MouseUpDelegate != null) && sink.m_MouseUpDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -817,17 +817,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_ResizeDelegate != null) && curEvent.m_ResizeDelegate.Equals(OldDelegate))
+                        if ((sink.m_ResizeDelegate != null) && sink.m_ResizeDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
@@ -887,17 +887,17 @@ namespace NumericBox
                 if (m_aEventSinkHelpers != null)
                 {
                     int count = m_aEventSinkHelpers.Count;
-                    for (int CurDelegate = 0; CurDelegate < count; ++CurDelegate)
+                    for (int i = 0; i < count; ++i)
                     {
-                        __NumBox_SinkHelper curEvent = (__NumBox_SinkHelper)m_aEventSinkHelpers[CurDelegate];
+                        __NumBox_SinkHelper sink = (__NumBox_SinkHelper)m_aEventSinkHelpers[i];
 
                         // Is it the right one?
-                        if ((curEvent.m_ChangeDelegate != null) && curEvent.m_ChangeDelegate.Equals(OldDelegate))
+                        if ((sink.m_ChangeDelegate != null) && sink.m_ChangeDelegate.Equals(OldDelegate))
                         {
                             // Found it. Remove it from the ArrayList and stop listening
                             // (the EventInterface will Release/Dispose when the RCW is finalized)
-                            m_aEventSinkHelpers.RemoveAt(CurDelegate);
-                            m_ConnectionPoint.Unadvise(curEvent.m_dwCookie);
+                            m_aEventSinkHelpers.RemoveAt(i);
+                            m_ConnectionPoint.Unadvise(sink.m_dwCookie);
 
                             // Shut it down if there aren't any more listeners
                             if (count == 1)
