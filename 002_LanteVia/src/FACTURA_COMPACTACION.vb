@@ -142,7 +142,7 @@ Public Class FACTURA_COMPACTACION
                 " SELECT ?, ?, SUM(fact_total), SUM(fact_total), SUM(fact_items), 0, SUM(fact_costo), SUM(fact_iva), 0, MIN(fact_fpago), '', 0, MIN(fact_envio), 'Agrupado', ?, ?, 0, 'PEDIDO (X)', MIN(fact_vendedor), 0, 'NO', ?, ?, " &
                 " SUM(iva0*(1+(fact_recargo-fact_desc)/100)), SUM(iva10*(1+(fact_recargo-fact_desc)/100)), SUM(iva21*(1+(fact_recargo-fact_desc)/100)), SUM(iva27*(1+(fact_recargo-fact_desc)/100)), SUM(imp_int_tot), ?, '', 0 " &
                 " FROM factura WHERE fact_id IN (" & vIn & ")", CONN, trans)
-            cm.Parameters.AddWithValue("ent_id", CStr(vclass_login.ent_id))
+            cm.Parameters.AddWithValue("ent_id", vclass_login.ent_id)
             cm.Parameters.AddWithValue("fecha", Format(Now, "yyyy-MM-dd HH:mm:ss"))
             cm.Parameters.AddWithValue("resp", vclass_login.NombreUsuario)
             cm.Parameters.AddWithValue("host", vclass_login.HostUsuario)
@@ -178,7 +178,7 @@ Public Class FACTURA_COMPACTACION
                 cm.Parameters.AddWithValue("fact_id", n)
                 cm.Parameters.AddWithValue("user", vclass_login.NombreUsuario)
                 cm.Parameters.AddWithValue("accion", IIf(n = CStr(vFactID), vObs, "Remito facturado por agrupacion en la venta Nro Interno " & vFactID.ToString))
-                cm.Parameters.AddWithValue("ent_id", CStr(vclass_login.ent_id))
+                cm.Parameters.AddWithValue("ent_id", vclass_login.ent_id)
                 cm.ExecuteNonQuery()
             Next
             trans.Commit()

@@ -445,7 +445,7 @@ Public Class ConfiguracionTests
             Valor("UPDATE conf_facturas SET margen_izq = ?, margen_sup = ? WHERE factura = 'Ticket' AND campo = 'Dia'", antes(0), antes(1))
         End Try
         Assert.Equal("Los margenes y el tamaño deben ser numeros", Mensajes(0))
-        Assert.Equal("Campo DIA|" & CDbl(Val(antes(0))) & "|" & CDbl(Val(antes(1))), vistos(0))
+        Assert.Equal("Campo DIA|" & Val(antes(0)) & "|" & Val(antes(1)), vistos(0))
         Assert.Equal("4.5|6|" & antes(2), vistos(1))
     End Sub
 

@@ -458,7 +458,7 @@ Public Class InformesJobsTests
                     Dim txt = Path.Combine(Path.GetTempPath(), "infjobs_ventas.txt")
                     File.Delete(txt)
                     ElijoArchivo(txt)
-                    CType(f.ToolStripButton1, ToolStripDropDownItem).DropDownItems(0).PerformClick()
+                    f.ToolStripButton1.DropDownItems(0).PerformClick()
                     Assert.Equal(2, File.ReadAllLines(txt).Length)
                     Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)
                 End Sub)
