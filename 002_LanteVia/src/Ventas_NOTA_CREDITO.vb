@@ -52,8 +52,8 @@ Public Class Ventas_NOTA_CREDITO
 
         ' Each line keeps its quantity and gets its prices scaled by amount / sum of the lines, so
         ' the lines add up to the credited amount: 300 of lines worth 1000 scales every price by 0.3.
-        Dim vLineas As Object = vDetalle.Compute("SUM(PTotal)", "")
-        Dim vFactor As Double = If(IsDBNull(vLineas) OrElse CDbl(vLineas) = 0, 1, vMonto / CDbl(vLineas))
+        Dim vSumaLineas As Object = vDetalle.Compute("SUM(PTotal)", "")
+        Dim vFactor As Double = If(IsDBNull(vSumaLineas) OrElse CDbl(vSumaLineas) = 0, 1, vMonto / CDbl(vSumaLineas))
         Dim unaGrilla As New DataGridView
         unaGrilla.AllowUserToAddRows = False
         unaGrilla.ColumnCount = 11

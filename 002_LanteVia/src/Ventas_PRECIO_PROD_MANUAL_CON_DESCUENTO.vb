@@ -6,7 +6,7 @@
 Public Class Ventas_PRECIO_PROD_MANUAL_CON_DESCUENTO
     Private vAplicado As Boolean = False
     Private vPrecioDescuento As Double
-    Private vCantidadOrig As String, vDescOrig As String, vDescuentoOrig As String
+    Private vCantidadOrig As String, vDescripcionOrig As String, vDescuentoOrig As String
 
     Public Function retornoPrecioDescuento() As Double
         Return vPrecioDescuento
@@ -31,7 +31,7 @@ Public Class Ventas_PRECIO_PROD_MANUAL_CON_DESCUENTO
     Private Sub Ventas_PRECIO_PROD_MANUAL_CON_DESCUENTO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim vDesc As Double = Val(Convertir(tdescuento.Text))
         vPrecioDescuento = Val(Convertir(tprecio.Text))
-        vCantidadOrig = tcantidad.Text : vDescOrig = tdes.Text : vDescuentoOrig = tdescuento.Text
+        vCantidadOrig = tcantidad.Text : vDescripcionOrig = tdes.Text : vDescuentoOrig = tdescuento.Text
         If tdescuento.Text = "" Then tdescuento.Text = "0"
         If vDesc > 0 And vDesc < 100 Then
             tprecio.Text = Math.Round(vPrecioDescuento / (1 - vDesc / 100), inicioCentral.sys_cant_dec)
@@ -60,7 +60,7 @@ Public Class Ventas_PRECIO_PROD_MANUAL_CON_DESCUENTO
 
     Private Sub Ventas_PRECIO_PROD_MANUAL_CON_DESCUENTO_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not vAplicado Then
-            tcantidad.Text = vCantidadOrig : tdes.Text = vDescOrig : tdescuento.Text = vDescuentoOrig
+            tcantidad.Text = vCantidadOrig : tdes.Text = vDescripcionOrig : tdescuento.Text = vDescuentoOrig
         End If
     End Sub
 

@@ -55,9 +55,9 @@ Public Class ProveedoresTests
                  compra.menuGuardar.PerformClick()
                  compra.Close()
              End Sub)
-        Dim fila = New OdbcDataAdapter("SELECT prov_id, iva21, neto21, iva10, neto10, periibb, compra_monto_fact FROM compras WHERE compra_fact = '" & factura & "'", class_ConexionODBC.CONN_STRING)
+        Dim adaptador = New OdbcDataAdapter("SELECT prov_id, iva21, neto21, iva10, neto10, periibb, compra_monto_fact FROM compras WHERE compra_fact = '" & factura & "'", class_ConexionODBC.CONN_STRING)
         Dim t As New DataTable
-        fila.Fill(t)
+        adaptador.Fill(t)
         Assert.Equal(New Object() {1.0, 147.0, 700.0, 10.5, 100.0, 42.5, 1000.0}, t.Rows(0).ItemArray.Select(Function(v) CObj(CDbl(v))).ToArray())
     End Sub
 
