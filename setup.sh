@@ -1,8 +1,8 @@
 #!/bin/bash
 # Prepares this machine to run LanteVia: MariaDB with the program's database, the ODBC DSN and the
 # DSN values the program reads from Mono's registry, and the stand-ins for its remote services. Run as root; running it again changes nothing.
-# It installs no packages (see README.md for the apt packages). Each part is one step below; add
-# further steps (printers, mail, web stand-in...) as functions and call them at the end.
+# It installs no packages (see README.md for the apt packages). Each part is a function below,
+# called at the end.
 set -e
 cd "$(dirname "$0")"
 

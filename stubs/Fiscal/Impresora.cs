@@ -141,7 +141,7 @@ namespace FiscalStandIn
         }
 
         // Z closing: numbers it, journals and returns the totals since the last one (plus "Z", its
-        // number and "Fecha"), and starts them again from zero.
+        // number), and starts them again from zero.
         public Dictionary<string, double> CierreZ()
         {
             Cancelar();
