@@ -124,7 +124,7 @@ start_mail_sink() {
         -c aiosmtpd.handlers.Mailbox "$MAIL_DIR"
 }
 
-# The program writes its price list to C:\Backups\ (inicioCentral.4.vb), relative to its working folder: under
+# The program writes its price list to C:\Backups\ (inicioCentral.MenusInformesYBackup.vb), relative to its working folder: under
 # Mono with MONO_IOMAP that is C:/Backups/ there. In the program's folder and the tests' it leads to /Backups,
 # where the backup's mysqldump stand-in writes C:\Backups\.
 link_backups() {
