@@ -469,7 +469,7 @@ L0:
     End Sub
     ''' <summary>
     ''' Same as above but enlisted in tran, so the log row commits or rolls back together with the
-    ''' caller's changes.
+    ''' caller's changes. Here errors are shown and then rethrown.
     ''' </summary>
     Public Sub INSERTO_HISTORICO_CAMBIO_PRECIO_COSTO(ByVal unProdID As String, ByVal unNuevoCosto As Double, ByVal tran As OdbcTransaction)
 

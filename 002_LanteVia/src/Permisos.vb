@@ -606,9 +606,8 @@ Module Permisos
     End Sub
     ''' <summary>
     ''' Not every item a role sets is reset here. The balance, credit card and ranking reports,
-    ''' ResumenDeCtaCteToolStripMenuItem,
-    ''' menuEntidades and menuDeposito are left alone. A role that does not set them leaves them as
-    ''' they were before this routine ran.
+    ''' ResumenDeCtaCteToolStripMenuItem, menuEntidades and menuDeposito are left alone. A role that
+    ''' does not set them leaves them as they were before this routine ran.
     ''' </summary>
     Private Sub DeshabilitoTOdosLosPermisos()
         ' sys_serv selects which service menus appear: 2 shows recipes, and 3 shows restaurant and

@@ -89,7 +89,8 @@ Public Class Productos_BUS_AT
 
             Dim DataAdapter As New Odbc.OdbcDataAdapter(sSqllist, CONN_STRING)
             ' ODBC binds parameters by position, not by name, so these must be added in the same
-            ' order as the ? marks in Condiciones: description, code, then supplier.
+            ' order as the ? marks in Condiciones: one per description word, the code three
+            ' times (Codigo, CodAlt, SKU), then supplier.
             For Each sWord In Split(tbus.Text, " ")
                 DataAdapter.SelectCommand.Parameters.AddWithValue("@descrip", "%" & sWord & "%")
             Next

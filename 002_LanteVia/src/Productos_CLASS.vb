@@ -1665,8 +1665,8 @@ L0:
         End If
         dr.Close()
         Exit Sub
-' Errors are raised to the caller here as in the constructor. The caller's transaction is not rolled back by
-' this sub.
+' Errors are rethrown to the caller here as in the constructor, but the connection is rebuilt only
+' when no transaction was passed. The caller's transaction is not rolled back by this sub.
 L0:
         Dim exCarga As Exception = Err.GetException()
         If tran Is Nothing Then Call CrearConexion()
