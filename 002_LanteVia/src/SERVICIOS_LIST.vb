@@ -20,7 +20,6 @@ Public Class SERVICIOS_LIST
             Dim Sql = "SELECT serv_id as ServID, clie_razsoc as Cliente,clie_dni as DNI,clie_tel as Telefono,clie_mail as Mail,serv_fing as FecIngreso,serv_equipo as Equipo,serv_sn as SN,serv_falla as Falla,serv_tecnico as Tecnico,serv_estado as Estado,serv_importe as Importe,serv_fretiro as FechaRetiro FROM servicios  " & Condiciones()
             Dim adp As New Odbc.OdbcDataAdapter(Sql, class_ConexionODBC.CONN_STRING)
             Dim tabla As New DataTable()
-            Dim fila As DataRow = tabla.NewRow()
             adp.Fill(tabla)
             grilla.DataSource = tabla
             ' Widths are set by column position, so reordering the SELECT list changes which

@@ -549,8 +549,6 @@ Public Class VENTAS_Class
         Return venta_total
     End Function
     Function total_iva_venta_CALC() As Double
-        Dim vIncDesc As Double
-        vIncDesc = intereses_porc - descuentos_porc
         Return total_iva_venta()
     End Function
     ''' <summary>
