@@ -94,7 +94,7 @@ Public Class RRHH_Legajos
         ' matching row ExecuteScalar gives Nothing, which VB compares equal to "".
         strCliente = "SELECT leg_id FROM legajos c where leg_cuit = ? and leg_id <> '" & unLegID & "' "
         comidClienteExistente = New OdbcCommand(strCliente, CONN)
-        comidClienteExistente.Parameters.Add(New OdbcParameter("@leg_dni", unCuit))
+        comidClienteExistente.Parameters.Add(New OdbcParameter("@leg_cuit", unCuit))
         resultado_ = comidClienteExistente.ExecuteScalar
         Return resultado_
     End Function
