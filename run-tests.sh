@@ -9,7 +9,7 @@ $SUDO bash setup.sh || { echo "0 passed, 1 failed"; exit 1; }
 RUNNER=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 mkdir -p TestResults
 passed=0; failed=0
-for dll in 001_NumericBox/tests/bin/Debug/net48/NumericBox.Tests.dll 002_LanteVia/tests/bin/Debug/net48/LanteVia.Tests.dll; do
+for dll in NumericBox/tests/bin/Debug/net48/NumericBox.Tests.dll LanteVia/tests/bin/Debug/net48/LanteVia.Tests.dll; do
     name=$(basename "$dll" .dll)
     rm -f "TestResults/$name.xml"
     (cd "$(dirname "$dll")" && timeout 3000 xvfb-run -a mono "$RUNNER" "$(basename "$dll")" -noshadow -noappdomain -xml "$OLDPWD/TestResults/$name.xml")

@@ -129,7 +129,7 @@ start_mail_sink() {
 # where the backup's mysqldump stand-in writes C:\Backups\.
 link_backups() {
     local d
-    for d in 002_LanteVia/src/bin/Debug/net48 002_LanteVia/tests/bin/Debug/net48; do
+    for d in LanteVia/src/bin/Debug/net48 LanteVia/tests/bin/Debug/net48; do
         mkdir -p /Backups "$d/C:" && ln -sfn /Backups "$d/C:/Backups"
     done
 }
@@ -142,12 +142,12 @@ make_desktop() {
 }
 
 start_mariadb
-create_database "$DB" 002_LanteVia/db/schema.sql
+create_database "$DB" LanteVia/db/schema.sql
 write_dsn "$DSN" "$DB"
 start_printers
 make_afip_certificate
 # Remote databases (DSN sccprof): a second database on this MariaDB, and scc_obsabex beside it.
-create_database "$REMOTE_DB" 002_LanteVia/db/remoto.sql
+create_database "$REMOTE_DB" LanteVia/db/remoto.sql
 sql -e "GRANT ALL ON scc_obsabex.* TO '$DB_USER'@'localhost'"
 write_dsn sccprof "$REMOTE_DB"
 start_web_platform
