@@ -89,8 +89,18 @@ start_printers() {
 make_afip_certificate() {
     local dir=/var/lib/lantevia/afip
     mkdir -p "$dir"
-    [ -f "$dir/prueba.key" ] || openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=lantevia prueba" \
-        -keyout "$dir/prueba.key" -out "$dir/prueba.crt" 2>/dev/null
+    # Mono pads the key's private values to full length when it hands the key on to BoringSSL, which
+    # refuses one that then starts with a zero byte; such a key can't sign, so another is made.
+    until full_length_key "$dir/prueba.key"; do
+        openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=lantevia prueba" \
+            -keyout "$dir/prueba.key" -out "$dir/prueba.crt" 2>/dev/null
+    done
+}
+
+# full_length_key FILE: true when FILE is an RSA 2048 key whose d takes 256 bytes and dp, dq, qinv 128.
+full_length_key() {
+    [ -f "$1" ] && openssl rsa -in "$1" -traditional -outform DER 2>/dev/null | openssl asn1parse -inform DER |
+        awk '/INTEGER/ { n++; sub(/.*l= */, ""); if ((n == 4 && $1 < 256) || (n > 6 && $1 < 128)) bad = 1 } END { exit bad }'
 }
 
 # listening PORT: true when something accepts connections on 127.0.0.1:PORT.
