@@ -734,7 +734,7 @@ Public Class ALQUILER_V2
                 AgregoParametro(comm, Convertir(grilla.Item(vcol_observaciones, f).Value))
                 AgregoParametro(comm, unProducto.rubro_desc_producto)
                 AgregoParametro(comm, unProducto.marca_desc_producto)
-                AgregoParametro(comm, unProducto.marca_desc_producto)
+                AgregoParametro(comm, unProducto.proveedor_desc_producto)
                 AgregoParametro(comm, vclass_login.VPS_DESC)
                 AgregoParametro(comm, unProducto.unidad)
                 AgregoParametro(comm, unProducto.proveedor_id_producto)

@@ -5,7 +5,8 @@ Partial Module Configuracion_IMPRESION
     Private Sub print_FacturaA(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Any statement that fails is skipped and execution carries on, so a bad cell or missing
         ' layout entry leaves a blank or stale value rather than stopping the page, and the
-        ' figures at the end are still recorded.
+        ' figures at the end are still recorded. Only a unit price or amount that cannot be read as
+        ' a number stops the print with an error, so the invoice is not recorded without that row.
         On Error Resume Next
 
         Dim vFuente As Font, cImporte, dImporte As Double
@@ -146,7 +147,9 @@ Partial Module Configuracion_IMPRESION
 
             '---------------------------------------------------------UNITARIO
 
+            Err.Clear()
             dImporte = Math.Round(vGrilla.Item(6, i).Value, My.Forms.inicioCentral.sys_cant_dec)
+            If Err.Number <> 0 Then On Error GoTo 0 : Throw New InvalidCastException("El precio unitario de la fila " & (i + 1) & " no es un numero")
 
             vPrecio_X = configRecuperada.vpunit.margen_izq
             vFuente = New Font("Arial", configRecuperada.vpunit.tamanio, FontStyle.Regular)
@@ -175,7 +178,9 @@ Partial Module Configuracion_IMPRESION
             ' amounts already printed.
             subTotal_acum = Math.Round(subTotal_acum + cImporte, My.Forms.inicioCentral.sys_cant_dec)
             ' Column 4 is summed as stored, not recomputed from price and quantity.
+            Err.Clear()
             tot_fact_acum = tot_fact_acum + CDbl(vGrilla.Item(4, i).Value)
+            If Err.Number <> 0 Then On Error GoTo 0 : Throw New InvalidCastException("El importe de la fila " & (i + 1) & " no es un numero")
         Next
 
         ' Difference between the column-4 sum and the rounded line amounts, e.g. 121.00 - 100.00 =

@@ -10,7 +10,8 @@ Partial Module Configuracion_IMPRESION
     '' PRINT DOCUMENTS
     Private Sub print_FacturaB(sender As Object, e As PrintPageEventArgs)
         ' A failing step is skipped and drawing continues, so later fields and the final record
-        ' still run.
+        ' still run. Only a unit price or amount that cannot be read as a number stops the print
+        ' with an error, so the invoice is not recorded with that row left out.
         On Error Resume Next
 
         Dim vfont As Font
@@ -113,7 +114,9 @@ Partial Module Configuracion_IMPRESION
             e.Graphics.DrawString(vGrilla.Item(1, X).Value, vfont, Brushes.Black, ConversionCM_to_Pixel(Xpos, 0), ConversionCM_to_Pixel(Ypos_detalle, vfont.Height))
 
             '' PRECIO UNITARIO
+            Err.Clear()
             vImporte = Math.Round(vGrilla.Item(3, X).Value, inicioCentral.sys_cant_dec)
+            If Err.Number <> 0 Then On Error GoTo 0 : Throw New InvalidCastException("El precio unitario de la fila " & (X + 1) & " no es un numero")
             Xpos = vctl.vpunit.margen_izq
             vfont.Dispose()
             vfont = New Font("Arial", vctl.vpunit.tamanio, FontStyle.Regular)
@@ -128,7 +131,9 @@ Partial Module Configuracion_IMPRESION
 
             ' The total adds up only column 4 of the rows printed on this page, not the whole
             ' grid. It uses the unrounded cell value.
+            Err.Clear()
             vImporteTotal = vImporteTotal + CDbl(vGrilla.Item(4, X).Value)
+            If Err.Number <> 0 Then On Error GoTo 0 : Throw New InvalidCastException("El importe de la fila " & (X + 1) & " no es un numero")
 
             ' Each item line moves down 0.5 cm, which is 20 units after conversion.
             Ypos_cant = Ypos_cant + 0.5

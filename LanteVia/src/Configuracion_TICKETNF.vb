@@ -151,10 +151,11 @@ Public Class Configuracion_TICKETNF
 
     Private Sub menuExportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuExportar.Click
 
-        ' Every 'Ticket' row is deleted before the defaults are inserted, so a restore replaces
-        ' edited positions instead of adding duplicate rows for the same field. The insert must
-        ' stay after the delete.
-        Dim const3 As String = "DELETE FROM conf_facturas where factura ='Ticket' "
+        ' Every 'Ticket' row with a default below is deleted before the defaults are inserted, so a
+        ' restore replaces edited positions instead of adding duplicate rows for the same field.
+        ' Localidad, CondIVA and Codigo have buttons here but no default, so their rows are kept.
+        ' The insert must stay after the delete.
+        Dim const3 As String = "DELETE FROM conf_facturas where factura ='Ticket' AND campo NOT IN ('Localidad','CondIVA','Codigo') "
         class_ConexionODBC.ExecuteSimple(const3)
 
         ' Default positions are in centimetres, as the form's note says. For example, Dia sits 5

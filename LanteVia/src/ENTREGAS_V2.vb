@@ -311,7 +311,7 @@ Public Class ENTREGAS_V2
     ''' </summary>
     Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click
         Me.Close()
-        Me.Dispose()
+        If Not Me.IsDisposed AndAlso Not Me.Visible Then Me.Dispose()
     End Sub
     Private Sub DGLineas_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
         AddHandler e.Control.KeyPress, AddressOf ValidarPunto
@@ -565,7 +565,7 @@ Public Class ENTREGAS_V2
                     AgregoParametro(OdbcCmd, Convertir(CStr(Me.grilla.Item(Me.vPreCos, i).Value)))
                     AgregoParametro(OdbcCmd, unProducto.rubro_desc_producto)
                     AgregoParametro(OdbcCmd, unProducto.marca_desc_producto)
-                    AgregoParametro(OdbcCmd, unProducto.marca_desc_producto)
+                    AgregoParametro(OdbcCmd, unProducto.proveedor_desc_producto)
                     AgregoParametro(OdbcCmd, vclass_login.VPS_DESC)
                     AgregoParametro(OdbcCmd, unProducto.unidad)
                     AgregoParametro(OdbcCmd, unProducto.proveedor_id_producto)
@@ -854,6 +854,7 @@ Public Class ENTREGAS_V2
             Me.tcod.Focus()
         Else
             grilla.Rows.Add(1)
+            vedicion = True
             grilla.Item(Me.vCodigo, Me.grilla.RowCount - 1).Value = unProducto.codigo_producto 'CODIGO_PRoducto
             grilla.Item(Me.vDescrip, Me.grilla.RowCount - 1).Value = unProducto.descrip_producto 'descripcion
             grilla.Item(Me.vCant, Me.grilla.RowCount - 1).Value = Me.tcant.Text
@@ -872,6 +873,7 @@ Public Class ENTREGAS_V2
     ''' </summary>
     Public Sub AGREGO_PRODUCTO_A_GRILLA_EXTERNO(ByVal codigo As String, ByVal descrip As String, ByVal precio1 As Double, ByVal precosto As Double, ByVal att As String)
         grilla.Rows.Add(1)
+        vedicion = True
         grilla.Item(Me.vCodigo, Me.grilla.RowCount - 1).Value = codigo 'CODIGO_PRoducto
         grilla.Item(Me.vDescrip, Me.grilla.RowCount - 1).Value = descrip 'descripcion
         grilla.Item(Me.vCant, Me.grilla.RowCount - 1).Value = Me.tcant.Text
@@ -1000,6 +1002,7 @@ Public Class ENTREGAS_V2
 
             While LECTOR.Read()
                 grilla.Rows.Add(1)
+                vedicion = True
                 unaFila = grilla.RowCount - 1
                 grilla.Item(Me.vCodigo, unaFila).Value = Convert.ToString(LECTOR.Item("prod_id"))
                 grilla.Item(Me.vDescrip, unaFila).Value = Convert.ToString(LECTOR.Item("prod_descrip"))
@@ -1050,6 +1053,7 @@ Public Class ENTREGAS_V2
 
             While LECTOR.Read()
                 grilla.Rows.Add(1)
+                vedicion = True
                 unaFila = grilla.RowCount - 1
                 grilla.Item(Me.vCodigo, unaFila).Value = Convert.ToString(LECTOR.Item("prod_id"))
                 grilla.Item(Me.vDescrip, unaFila).Value = Convert.ToString(LECTOR.Item("prod_descrip"))

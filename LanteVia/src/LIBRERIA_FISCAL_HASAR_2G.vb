@@ -308,6 +308,9 @@ Module LIBRERIA_FISCAL_HASAR_2G
             If unaVenta.descuentos_porc > 0 Then
                 hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
+            If unaVenta.intereses_porc > 0 Then
+                hasar.ImprimirAjuste("Recargo", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+            End If
 
             ' Payment is registered for the whole sale total. The payment form name is sent as
             ' text, and its code comes from FormaDePago_2G.
@@ -419,6 +422,9 @@ Module LIBRERIA_FISCAL_HASAR_2G
             If unaVenta.descuentos_porc > 0 Then
                 hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
             End If
+            If unaVenta.intereses_porc > 0 Then
+                hasar.ImprimirAjuste("Recargo", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
+            End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
                                              HasarImpresoraFiscalRG3561.ModosDePago.SinDisplay,
@@ -522,6 +528,9 @@ Module LIBRERIA_FISCAL_HASAR_2G
 
             If unaVenta.descuentos_porc > 0 Then
                 hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
+            End If
+            If unaVenta.intereses_porc > 0 Then
+                hasar.ImprimirAjuste("Recargo", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),
@@ -641,6 +650,9 @@ Module LIBRERIA_FISCAL_HASAR_2G
 
             If unaVenta.descuentos_porc > 0 Then
                 hasar.ImprimirAjuste("Descuento", unaVenta.descuentos_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.DescuentoGeneral)
+            End If
+            If unaVenta.intereses_porc > 0 Then
+                hasar.ImprimirAjuste("Recargo", unaVenta.intereses_pesos, HasarImpresoraFiscalRG3561.ModosDeDisplay.MuestraAmbos, HasarImpresoraFiscalRG3561.ModosDePrecio.SinImpuestosInternosNiOtrosIVA, "", HasarImpresoraFiscalRG3561.TiposDeAjustes.Recargo)
             End If
 
             Respuesta1 = hasar.ImprimirPago(unaVenta.forma_de_pago, unaVenta.total_venta(),

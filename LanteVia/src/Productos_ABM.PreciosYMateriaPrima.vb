@@ -96,20 +96,23 @@ Partial Public Class Productos_ABM
         Dim vmar As String = cmar.Text
         Dim vrub As String = crub.Text
         Dim vrub2 As String = crub2.Text
+        Dim vrub3 As String = crub3.Text
 
         LIBRERIAS.LlenoCombo_IVA(civa)
         LIBRERIAS.LlenoCombo_PROVEEDORES(cprov)
         LIBRERIAS.LlenoCombo_RUBROS(crub, vclass_login.VPS_ID)
-        LIBRERIAS.LlenoCombo_SUBRUBROS(crub, 0)
-        LIBRERIAS.LlenoCombo_SUBRUBROS3(crub2, 0)
+        LIBRERIAS.LlenoCombo_SUBRUBROS(crub2, 0)
+        LIBRERIAS.LlenoCombo_SUBRUBROS3(crub3, 0)
         LIBRERIAS.LlenoCombo_MARCAS(cmar, vclass_login.VPS_ID)
 
-        ' crub3 is not saved or restored.
+        ' Restoring crub refills crub2 with that rubro's subrubros, and crub2 refills crub3, so
+        ' the three are restored in that order.
         civa.Text = viva
         cprov.Text = vprov
         cmar.Text = vmar
         crub.Text = vrub
         crub2.Text = vrub2
+        crub3.Text = vrub3
     End Sub
 
 #Region "Imagenes"

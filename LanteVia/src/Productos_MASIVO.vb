@@ -82,6 +82,7 @@ Public Class Productos_MASIVO
             Dim Str As String = "SELECT prod_id as Codigo, prod_descrip as Producto " & Me.CampoSeleccionado() & " FROM productos_temp_masivo"
             '------------------------------------
             Dim da As New System.Data.Odbc.OdbcDataAdapter(Str, CONN_STRING)
+            If Str.Contains("?") Then da.SelectCommand.Parameters.AddWithValue("vps_id", vclass_login.VPS_ID)
             Dim dt As New DataTable()
             da.Fill(dt)
             grilla.DataSource = dt
@@ -335,17 +336,19 @@ L0:
                 cunid.Visible = True
                 Return " , unidad_id as Unidad"
             Case "Producto en Oferta"
+                ' productos_temp_masivo does not carry these three fields (its usar_rentabilidad is
+                ' never filled), so they are read from productos, as Guardar writes them there.
                 calerta.Visible = True
                 calerta.Text = "SI"
-                Return " , prod_alerta_on as ProductoOferta"
+                Return " , (SELECT p.prod_oferta FROM productos p WHERE p.prod_id = productos_temp_masivo.prod_id AND p.vps_id = ?) as ProductoOferta"
             Case "Envio Web"
                 calerta.Visible = True
                 calerta.Text = "SI"
-                Return " , prod_alerta_on as envio_web"
+                Return " , (SELECT p.envio_web FROM productos p WHERE p.prod_id = productos_temp_masivo.prod_id AND p.vps_id = ?) as envio_web"
             Case "Usar Rentabilidad"
                 calerta.Visible = True
                 calerta.Text = "SI"
-                Return " , prod_alerta_on as usar_rentabilidad"
+                Return " , (SELECT p.usar_rentabilidad FROM productos p WHERE p.prod_id = productos_temp_masivo.prod_id AND p.vps_id = ?) as usar_rentabilidad"
             Case Else
                 Return ",' ' as Seleccione "
         End Select

@@ -183,45 +183,56 @@ Partial Public Class Proveedores_ABM
         CONFIRMO.Dispose()
 
         Dim sSQL As String
-        ' These INSERTs run with no transaction. Together with the caja 'NO' literal, they
-        ' record the payment only in the supplier account.
-        sSQL = " INSERT INTO cuenta_corriente_prov (operacion,monto,prov_id,compra_id,fecha,caja,autoriza, negocio, ent_id) VALUES ('PAGO',?,?,?,?, 'NO', ?,?,?) "
-        COMANDO.CommandText = sSQL
-        ' If(x, "") sends an empty string instead of Nothing for any parameter that is null.
-        COMANDO.Parameters.Add(New OdbcParameter("monto", If(Convertir(MontoPago), "")))
-        COMANDO.Parameters.Add(New OdbcParameter("prov_id", tcod.Text))
-        COMANDO.Parameters.Add(New OdbcParameter("compra_id", CStr(nro_factu)))
-        ' The date is sent as text in yyyy-MM-dd HH:mm:ss form.
-        COMANDO.Parameters.Add(New OdbcParameter("fecha", Format(Now, "yyyy-MM-dd HH:mm:ss")))
-        COMANDO.Parameters.Add(New OdbcParameter("autoriza", If(strUsuario, "")))
-        COMANDO.Parameters.Add(New OdbcParameter("negocio", If(inicioCentral.sys_negocio, "")))
-        COMANDO.Parameters.Add(New OdbcParameter("ent_id", If(vclass_login.ent_id, "")))
-        COMANDO.ExecuteNonQuery()
-        ' As in the total payment: the _rem row takes the amount off this purchase's debt
-        ' (f_pagos_proveedor) and the _fp row off the supplier's balance (Proveedor_Pago).
-        Dim ccid As Double = LIBRERIAS.LastInsertID
-        COMANDO.Parameters.Clear()
-        COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_rem (ccid, compra_id, importe_rem) VALUES (?, ?, ?) "
-        COMANDO.Parameters.AddWithValue("@ccid", ccid)
-        COMANDO.Parameters.AddWithValue("@compra_id", nro_factu)
-        COMANDO.Parameters.AddWithValue("@importe_rem", Convertir(MontoPago))
-        COMANDO.ExecuteNonQuery()
-        COMANDO.Parameters.Clear()
-        COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_fp (ccid, forma_pago, detalle, transaccion, importe) VALUES (?, 'EFECTIVO', '', '', ?) "
-        COMANDO.Parameters.AddWithValue("@ccid", ccid)
-        COMANDO.Parameters.AddWithValue("@importe", Convertir(MontoPago))
-        COMANDO.ExecuteNonQuery()
+        ' The three INSERTs share one transaction, so a failing one leaves no part of the payment.
+        ' With the caja 'NO' literal, they record the payment only in the supplier account.
+        Dim trans As OdbcTransaction = CONN.BeginTransaction()
+        Try
+            COMANDO.Transaction = trans
+            sSQL = " INSERT INTO cuenta_corriente_prov (operacion,monto,prov_id,compra_id,fecha,caja,autoriza, negocio, ent_id) VALUES ('PAGO',?,?,?,?, 'NO', ?,?,?) "
+            COMANDO.CommandText = sSQL
+            ' If(x, "") sends an empty string instead of Nothing for any parameter that is null.
+            COMANDO.Parameters.Add(New OdbcParameter("monto", If(Convertir(MontoPago), "")))
+            COMANDO.Parameters.Add(New OdbcParameter("prov_id", tcod.Text))
+            COMANDO.Parameters.Add(New OdbcParameter("compra_id", CStr(nro_factu)))
+            ' The date is sent as text in yyyy-MM-dd HH:mm:ss form.
+            COMANDO.Parameters.Add(New OdbcParameter("fecha", Format(Now, "yyyy-MM-dd HH:mm:ss")))
+            COMANDO.Parameters.Add(New OdbcParameter("autoriza", If(strUsuario, "")))
+            COMANDO.Parameters.Add(New OdbcParameter("negocio", If(inicioCentral.sys_negocio, "")))
+            COMANDO.Parameters.Add(New OdbcParameter("ent_id", If(vclass_login.ent_id, "")))
+            COMANDO.ExecuteNonQuery()
+            ' As in the total payment: the _rem row takes the amount off this purchase's debt
+            ' (f_pagos_proveedor) and the _fp row off the supplier's balance (Proveedor_Pago).
+            Dim ccid As Double = LIBRERIAS.LastInsertID(trans)
+            COMANDO.Parameters.Clear()
+            COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_rem (ccid, compra_id, importe_rem) VALUES (?, ?, ?) "
+            COMANDO.Parameters.AddWithValue("@ccid", ccid)
+            COMANDO.Parameters.AddWithValue("@compra_id", nro_factu)
+            COMANDO.Parameters.AddWithValue("@importe_rem", Convertir(MontoPago))
+            COMANDO.ExecuteNonQuery()
+            COMANDO.Parameters.Clear()
+            COMANDO.CommandText = " INSERT INTO cuenta_corriente_prov_fp (ccid, forma_pago, detalle, transaccion, importe) VALUES (?, 'EFECTIVO', '', '', ?) "
+            COMANDO.Parameters.AddWithValue("@ccid", ccid)
+            COMANDO.Parameters.AddWithValue("@importe", Convertir(MontoPago))
+            COMANDO.ExecuteNonQuery()
+            trans.Commit()
 
-        '///////////// LOG
-        msg = "Pago Parcial de Factura: " & NroFactura & ", $ " & MontoPago.ToString & "  |  Proveedor: " & traz.Text
-        CargoEventoLogQuery_c_Usuario("Cta Cte Proveedor - Alta de Pago Parcial", msg, "", strUsuario)
-        '/////////////
+            '///////////// LOG
+            msg = "Pago Parcial de Factura: " & NroFactura & ", $ " & MontoPago.ToString & "  |  Proveedor: " & traz.Text
+            CargoEventoLogQuery_c_Usuario("Cta Cte Proveedor - Alta de Pago Parcial", msg, "", strUsuario)
+            '/////////////
 
-        MessageBox.Show("El pago ha sido efectuado correctamente", vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("El pago ha sido efectuado correctamente", vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-        ACTUALIZO_GRILLA_CUENTA_CORRIENTE()
-        ACTUALIZO_GRILLA_HISTORICO_COMPRAS()
-        ActualizoSaldo()
+            ACTUALIZO_GRILLA_CUENTA_CORRIENTE()
+            ACTUALIZO_GRILLA_HISTORICO_COMPRAS()
+            ActualizoSaldo()
+        Catch ex As Exception
+            MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            Try
+                trans.Rollback()
+            Catch
+            End Try
+        End Try
 
     End Sub
 

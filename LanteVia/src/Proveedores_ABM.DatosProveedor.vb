@@ -51,7 +51,7 @@ Partial Public Class Proveedores_ABM
 
     Private Sub menuSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSalir.Click
         Me.Close()
-        Me.Dispose()
+        If Not Me.IsDisposed AndAlso Not Me.Visible Then Me.Dispose()
     End Sub
 
     'NUEVO PROVEEDOR

@@ -425,45 +425,56 @@ Partial Public Class Proveedores_ABM
         pusuario = pwconf.RecuperoUsuario
         pwconf.Dispose()
 
-        YSQL = " INSERT INTO cuenta_corriente_prov (operacion,monto,prov_id,compra_id,fecha,caja,autoriza, negocio, ent_id) " & _
-            "VALUES ('PAGO', ?, ?, ?, ?, 'NO', ?, ?, ?) "
+        Dim transaction As OdbcTransaction = CONN.BeginTransaction()
+        Try
+            CONSULTA_SQL.Transaction = transaction
+            YSQL = " INSERT INTO cuenta_corriente_prov (operacion,monto,prov_id,compra_id,fecha,caja,autoriza, negocio, ent_id) " & _
+                "VALUES ('PAGO', ?, ?, ?, ?, 'NO', ?, ?, ?) "
 
-        CONSULTA_SQL.CommandText = YSQL
-        CONSULTA_SQL.Parameters.Clear()
-        CONSULTA_SQL.Parameters.AddWithValue("@monto", Convertir(IMPORTE_COMPRA))
-        CONSULTA_SQL.Parameters.AddWithValue("@prov_id", tcod.Text)
-        CONSULTA_SQL.Parameters.AddWithValue("@compra_id", Pnum_compra)
-        CONSULTA_SQL.Parameters.AddWithValue("@fecha", Format(Now, "yyyy-MM-dd HH:mm:ss"))
-        CONSULTA_SQL.Parameters.AddWithValue("@autoriza", pusuario)
-        CONSULTA_SQL.Parameters.AddWithValue("@negocio", inicioCentral.sys_negocio)
-        CONSULTA_SQL.Parameters.AddWithValue("@ent_id", vclass_login.ent_id)
-        CONSULTA_SQL.ExecuteNonQuery()
-        ID_INSERT = LIBRERIAS.LastInsertID
+            CONSULTA_SQL.CommandText = YSQL
+            CONSULTA_SQL.Parameters.Clear()
+            CONSULTA_SQL.Parameters.AddWithValue("@monto", Convertir(IMPORTE_COMPRA))
+            CONSULTA_SQL.Parameters.AddWithValue("@prov_id", tcod.Text)
+            CONSULTA_SQL.Parameters.AddWithValue("@compra_id", Pnum_compra)
+            CONSULTA_SQL.Parameters.AddWithValue("@fecha", Format(Now, "yyyy-MM-dd HH:mm:ss"))
+            CONSULTA_SQL.Parameters.AddWithValue("@autoriza", pusuario)
+            CONSULTA_SQL.Parameters.AddWithValue("@negocio", inicioCentral.sys_negocio)
+            CONSULTA_SQL.Parameters.AddWithValue("@ent_id", vclass_login.ent_id)
+            CONSULTA_SQL.ExecuteNonQuery()
+            ID_INSERT = LIBRERIAS.LastInsertID(transaction)
 
-        YSQL = " INSERT INTO cuenta_corriente_prov_rem (ccid, compra_id, importe_rem)  VALUES (?, ?, ?) "
-        CONSULTA_SQL.CommandText = YSQL
-        CONSULTA_SQL.Parameters.Clear()
-        CONSULTA_SQL.Parameters.AddWithValue("@ccid", ID_INSERT)
-        CONSULTA_SQL.Parameters.AddWithValue("@compra_id", Pnum_compra)
-        CONSULTA_SQL.Parameters.AddWithValue("@importe_rem", Convertir(IMPORTE_COMPRA))
-        CONSULTA_SQL.ExecuteNonQuery()
+            YSQL = " INSERT INTO cuenta_corriente_prov_rem (ccid, compra_id, importe_rem)  VALUES (?, ?, ?) "
+            CONSULTA_SQL.CommandText = YSQL
+            CONSULTA_SQL.Parameters.Clear()
+            CONSULTA_SQL.Parameters.AddWithValue("@ccid", ID_INSERT)
+            CONSULTA_SQL.Parameters.AddWithValue("@compra_id", Pnum_compra)
+            CONSULTA_SQL.Parameters.AddWithValue("@importe_rem", Convertir(IMPORTE_COMPRA))
+            CONSULTA_SQL.ExecuteNonQuery()
 
-        YSQL = " INSERT INTO cuenta_corriente_prov_fp (ccid, forma_pago, detalle, transaccion, importe)  VALUES (?,'EFECTIVO','','',?) "
+            YSQL = " INSERT INTO cuenta_corriente_prov_fp (ccid, forma_pago, detalle, transaccion, importe)  VALUES (?,'EFECTIVO','','',?) "
 
-        CONSULTA_SQL.CommandText = YSQL
-        CONSULTA_SQL.Parameters.Clear()
-        CONSULTA_SQL.Parameters.AddWithValue("@ccid", ID_INSERT)
-        CONSULTA_SQL.Parameters.AddWithValue("@importe", Convertir(IMPORTE_COMPRA))
-        CONSULTA_SQL.ExecuteNonQuery()
+            CONSULTA_SQL.CommandText = YSQL
+            CONSULTA_SQL.Parameters.Clear()
+            CONSULTA_SQL.Parameters.AddWithValue("@ccid", ID_INSERT)
+            CONSULTA_SQL.Parameters.AddWithValue("@importe", Convertir(IMPORTE_COMPRA))
+            CONSULTA_SQL.ExecuteNonQuery()
+            transaction.Commit()
 
-        Wdes = "Pago Total de Factura en Efectivo: " & p_factura & ", $ " & IMPORTE_COMPRA.ToString & "  |  Proveedor: " & traz.Text
-        'CLASE PARA GRABAR EVENTO
-        CargoEventoLogQuery_c_Usuario("Cta Cte Proveedor - Alta de Pago Total Factura", Wdes, "", pusuario)
-        MessageBox.Show("El pago ha sido efectuado correctamente", vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Wdes = "Pago Total de Factura en Efectivo: " & p_factura & ", $ " & IMPORTE_COMPRA.ToString & "  |  Proveedor: " & traz.Text
+            'CLASE PARA GRABAR EVENTO
+            CargoEventoLogQuery_c_Usuario("Cta Cte Proveedor - Alta de Pago Total Factura", Wdes, "", pusuario)
+            MessageBox.Show("El pago ha sido efectuado correctamente", vsistema_nombre, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-        ACTUALIZO_GRILLA_CUENTA_CORRIENTE()
-        ACTUALIZO_GRILLA_HISTORICO_COMPRAS()
-        Me.ActualizoSaldo()
+            ACTUALIZO_GRILLA_CUENTA_CORRIENTE()
+            ACTUALIZO_GRILLA_HISTORICO_COMPRAS()
+            Me.ActualizoSaldo()
+        Catch ex As Exception
+            MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
+            Try
+                transaction.Rollback()
+            Catch
+            End Try
+        End Try
 
     End Sub
 

@@ -710,9 +710,13 @@ Public Class Proveedores_PED
             Dim unaTable As New DataTable
 
             unComando.Fill(unaTable)
-            ' The grid becomes bound to the DataTable, and its columns take the query's aliases,
-            ' so the Pedido header here is "prod_stock_ped".
-            grilla.DataSource = unaTable
+            ' The rows are copied into the grid's own columns, as EjecutoConsulta does, so the grid
+            ' stays unbound: Nuevo, a new query and an added product can still add rows, and the
+            ' Pedido header and the marker column are kept.
+            InicializoGrilla()
+            For Each unaFila As DataRow In unaTable.Rows
+                grilla.Rows.Add(unaFila.ItemArray)
+            Next
 
             TamanioColumnas()
 

@@ -260,7 +260,7 @@ Partial Public Class RESTO_ABM
                                   "'   ,'" & producto_id & "','" & Me.grilla(1, ii).Value & "', '" & Convertir(Me.grilla(2, ii).Value) & "', '" & Convertir(Me.grilla(3, ii).Value) & "', '" & Convertir(Me.grilla(6, ii).Value) & "' ,'" & Convertir(Me.grilla(5, ii).Value) & "','" & Convertir(Me.grilla(7, ii).Value) & _
                                   "', '" & Convertir(Me.grilla(vcol_ivapro, ii).Value) & _
                                    "' , '" & vproducto_class.rubro_desc_producto & _
-                                  "', '" & vproducto_class.marca_desc_producto & "',  '" & vproducto_class.marca_desc_producto & _
+                                  "', '" & vproducto_class.marca_desc_producto & "',  '" & vproducto_class.proveedor_desc_producto & _
                                   "', '" & vclass_login.VPS_DESC & _
                                   "', '" & vproducto_class.unidad & _
                                   "', '" & vproducto_class.proveedor_id_producto & _

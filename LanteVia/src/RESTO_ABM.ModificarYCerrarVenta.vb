@@ -132,7 +132,7 @@ Partial Public Class RESTO_ABM
                 ComandoODBC.Parameters.Add(TextoParametro(Convertir(grilla.Item(vcol_ivapro, i).Value)))
                 ComandoODBC.Parameters.Add(TextoParametro(vProducto.rubro_desc_producto))
                 ComandoODBC.Parameters.Add(TextoParametro(vProducto.marca_desc_producto))
-                ComandoODBC.Parameters.Add(TextoParametro(vProducto.marca_desc_producto))
+                ComandoODBC.Parameters.Add(TextoParametro(vProducto.proveedor_desc_producto))
                 ComandoODBC.Parameters.Add(TextoParametro(vclass_login.VPS_DESC))
                 ComandoODBC.Parameters.Add(TextoParametro(vProducto.unidad))
                 ComandoODBC.Parameters.Add(TextoParametro(vProducto.proveedor_id_producto))

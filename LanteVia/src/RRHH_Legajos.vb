@@ -49,7 +49,7 @@ Public Class RRHH_Legajos
 
     Private Sub menuSalir_Click(sender As Object, e As EventArgs) Handles menuSalir.Click
         Me.Close()
-        Me.Dispose()
+        If Not Me.IsDisposed AndAlso Not Me.Visible Then Me.Dispose()
     End Sub
 
     Private Sub menuNuevo_Click(sender As Object, e As EventArgs) Handles menuNuevo.Click

@@ -52,7 +52,7 @@ Module SCCProfAPI
 
     ''' <summary>
     ''' Sends one product's data to the shop to add or update it. Returns the shop's reply, or the
-    ''' exception message on failure.
+    ''' exception message after "Error" on failure.
     ''' </summary>
     Public Function InsertoProducto(ByVal unProducto As Productos_CLASS) As String
 
@@ -130,9 +130,9 @@ Module SCCProfAPI
             objReader.Close()
 
         Catch ex As Exception
-            ' Failure is not logged here. The exception message is returned to the caller as plain
-            ' text.
-            Return ex.Message
+            ' Failure is not logged here. The exception message is returned after "Error", the
+            ' prefix callers test to stop a batch.
+            Return "Error al enviar producto: " & ex.Message
         End Try
         Return dataRet
 
@@ -303,7 +303,7 @@ Module SCCProfAPI
 
     ''' <summary>
     ''' Uploads one base64 product image for the given product id. Returns the reply, or the
-    ''' exception message on failure.
+    ''' exception message after "Error" on failure.
     ''' </summary>
     Public Function ActualizoImagenesProductos(ByVal vprod_id As String, ByVal unaImagen As String) As String
 
@@ -356,7 +356,7 @@ Module SCCProfAPI
             objReader.Close()
 
         Catch ex As Exception
-            Return ex.Message
+            Return "Error al enviar imagen: " & ex.Message
         End Try
 
         Return dataRet
@@ -849,8 +849,8 @@ Module SCCProfAPI
     End Function
 
     ''' <summary>
-    ''' Removes one product from the web shop by id. Returns the reply, or the exception message on
-    ''' failure.
+    ''' Removes one product from the web shop by id. Returns the reply, or the exception message
+    ''' after "Error" on failure.
     ''' </summary>
     Public Function EliminacionPRODUCTOS_WEB(ByVal vprod_id As String) As String
 
@@ -888,7 +888,7 @@ Module SCCProfAPI
             objReader.Close()
 
         Catch ex As Exception
-            Return ex.Message
+            Return "Error al eliminar producto: " & ex.Message
         End Try
 
         Return dataRet

@@ -11,8 +11,8 @@ Partial Module mod_declaraciones
     Public vclass_login As New class_login("", "", "", "", "")
 
     ''' <summary>
-    ''' This is compared as text with the version stored in the database. Raising it above the
-    ''' stored value is what makes the upgrade pass run.
+    ''' This is compared part by part as numbers with the version stored in the database. Raising
+    ''' it above the stored value is what makes the upgrade pass run.
     ''' </summary>
     Public vsistema_version As String = "4.5.5"
     Public vsistema_ult_act As String = "28/12/2023"
@@ -113,10 +113,9 @@ Partial Module mod_declaraciones
 
         Dim devuelve As Integer
 
-        ' String.Compare orders the two version strings as text, character by character, not as
-        ' numbers. With "4.5.5" here and "4.5.4" stored, it returns a positive value and the
-        ' upgrade pass runs.
-        devuelve = String.Compare(vsistema_version, LIBRERIAS.Version_Sistema_BD())
+        ' Version.CompareTo orders the two version strings part by part as numbers, not as text.
+        ' With "4.5.10" here and "4.5.9" stored, it returns 1 and the upgrade pass runs.
+        devuelve = New Version(vsistema_version).CompareTo(New Version(LIBRERIAS.Version_Sistema_BD()))
         ' Only a result of exactly 1 starts the upgrade. A matching version, or one the database
         ' reports as newer, leaves the schema untouched.
         Select Case devuelve

@@ -263,6 +263,7 @@ Public Class CajaTests
 
                  Assert.Equal(pago, Valor("SELECT concat_ws('|', fact_total, fact_fpago) FROM factura WHERE mesa_id = ?", mesa))
                  Assert.Equal(0, CInt(Valor("SELECT count(*) FROM mesas_temp WHERE mesa_id = ?", mesa)))
+                 Assert.Equal("Proveedor General", Valor("SELECT DISTINCT d.proveedor FROM factura_detalle d JOIN factura f ON f.fact_id = d.fact_id WHERE f.mesa_id = ?", mesa))
                  Valor("DELETE FROM mesas WHERE descrip = ?", mesa)
              End Sub)
     End Sub

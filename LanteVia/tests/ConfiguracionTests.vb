@@ -765,4 +765,12 @@ Public Class ConfiguracionTests
                  Assert.Equal(antes + 1, CInt(Valor("SELECT count(*) FROM logs WHERE log_tipo = 'Salida del Sistema' AND log_detalle = 'Salida del sistema del usuario: admin'")))
              End Sub)
     End Sub
+
+    <Fact> Public Sub Restaurar_valores_del_ticket_conserva_localidad_condiva_y_codigo()
+        Valor("DELETE FROM conf_facturas WHERE factura = 'Ticket' AND campo IN ('Localidad', 'CondIVA', 'Codigo')")
+        Valor("INSERT INTO conf_facturas (factura, campo, margen_izq, margen_sup, tamanio_tipog, negrita) VALUES ('Ticket', 'Localidad', 1, 7, 9, 'False'), ('Ticket', 'CondIVA', 1, 7.5, 9, 'False'), ('Ticket', 'Codigo', 0.5, 9, 9, 'False')")
+        Trabajo(Of Configuracion_TICKETNF)("ConfiguracionDeTicketNoFiscalesToolStripMenuItem_Click", Sub(f) Clic(f, "menuExportar"))
+        Assert.Equal(3, CInt(Valor("SELECT count(*) FROM conf_facturas WHERE factura = 'Ticket' AND campo IN ('Localidad', 'CondIVA', 'Codigo')")))
+        Assert.Equal(1, CInt(Valor("SELECT count(*) FROM conf_facturas WHERE factura = 'Ticket' AND campo = 'Dia'")))
+    End Sub
 End Class

@@ -907,4 +907,43 @@ Public Class CuentasTests
                      CStr(Valor("SELECT group_concat(concat_ws(' ', clie_nombres, clie_cuit, clie_tipo_doc, clie_lista_precio) ORDER BY clie_nombres SEPARATOR '|') FROM clientes WHERE clie_nombres IN (?, ?)", nombre & " A", nombre & " B")))
         Assert.Equal(1200.0, CDbl(Valor("SELECT sum(importe) FROM cuenta_corriente_clie_fp WHERE ccid = ?", pago)))
     End Sub
+
+    <Fact>
+    Public Sub El_pedido_cargado_deja_hacer_nuevo_y_otra_consulta()
+        Dim nombre = Unico("Proveedor Cargado")
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Proveedor(nombre)
+                 Dim p1 = Producto(prov, 5, 2, 10)
+                 Dim ped = Ejecuto("INSERT INTO pedidos (prov_id, ped_fecha, ped_cant_items, ped_monto) VALUES (?, NOW(), 1, 40)", prov)
+                 Valor("INSERT INTO pedidos_det (ped_id, prod_id, prod_descrip, prod_costo, prod_stock_act, prod_stock_ped, prov_primario, prod_total_costo) VALUES (?, ?, ?, 5, 2, 8, 'SI', 40)", ped, p1, "PRUEBA " & p1)
+                 Abrir("GestionDePedidosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.Proveedores_PED
+                 f.tbus.Text = ped.ToString
+                 f.menuBuscar.PerformClick()
+                 Assert.Equal({"Pedido", ""}, {f.grilla.Columns(4).HeaderText, f.grilla.Columns(7).HeaderText})
+                 Assert.Equal(p1 & "|8", f.grilla.Rows(0).Cells(0).Value & "|" & f.grilla.Rows(0).Cells(4).Value)
+                 f.menuNuevo.PerformClick()
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 f.bquery.PerformClick()
+                 Assert.Empty(Mensajes)
+                 Assert.Equal({p1}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+                 f.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Salir_del_legajo_con_cambios_respondiendo_No_no_lo_cierra()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Abrir("AltaDeEmpleadosToolStripMenuItem_Click")
+                 Dim f = LanteVia.My.MyProject.Forms.RRHH_Legajos
+                 f.traz.Text = Unico("Empleado Salir")
+                 ResponderMensaje(DialogResult.No)
+                 f.menuSalir.PerformClick()
+                 Assert.False(f.IsDisposed)
+                 ResponderMensaje(DialogResult.Yes)
+                 f.menuSalir.PerformClick()
+             End Sub)
+    End Sub
 End Class

@@ -125,4 +125,37 @@ Public Class FiscalTests
                 Assert.Equal(28.35, CDbl(Valor("SELECT fiscal_iva FROM factura WHERE fact_id = ?", v.factura_numero)), 2)
             End Sub)
     End Sub
+
+    ''' <summary>The 2nd generation Hasar adds a sale's surcharge to a B invoice, as the C invoice and the other libraries do.</summary>
+    <Fact>
+    Public Sub Hasar_segunda_generacion_suma_el_recargo()
+        ConImpresoraFiscal("HASAR 1000F",
+            Sub()
+                Dim v = Venta()
+                v.intereses_porc = "10"
+                Dim factura = Diario("hasar2g", Sub() GENERACION_DE_FACTURA("FACTURA B", v, Grilla(), Now, "", "0001"))
+                Assert.Contains(factura, Function(l) l.Contains("AJUSTE Recargo") And l.EndsWith("| 18.15"))
+                Assert.Contains("| total 199.65", factura.Last(Function(l) l.Contains("CIERRA Nro ")))
+            End Sub)
+    End Sub
+
+    ''' <summary>A preprinted B invoice whose row amount is not a number is reported and not recorded.</summary>
+    <Fact>
+    Public Sub La_factura_B_preimpresa_sin_importe_en_una_fila_no_se_guarda()
+        ConImpresoraFiscal("", Sub()
+            Dim impresora = Central.sys_imp_factB, items = Central.sys_can_item_fb
+            Central.sys_FormaFactura = "FACTURA PREIMPRESA" : Central.sys_imp_factB = "Impresora por defecto" : Central.sys_can_item_fb = 0
+            Dim v = Venta()
+            Dim g = Grilla()
+            g.Columns.Add("Importe", "Importe")
+            g.Rows(0).Cells(4).Value = 121
+            g.Rows(1).Cells(4).Value = ""
+            ResponderMensaje()
+            GENERACION_DE_FACTURA("FACTURA B", v, g, Now, "Todo", "0001")
+            Assert.Contains("El importe de la fila 2 no es un numero", Mensajes(0))
+            Dim total = Valor("SELECT fiscal_total FROM factura WHERE fact_id = ?", v.factura_numero)
+            Assert.NotEqual(121.0, If(IsDBNull(total), 0.0, CDbl(total)))
+            Central.sys_imp_factB = impresora : Central.sys_can_item_fb = items
+        End Sub)
+    End Sub
 End Class

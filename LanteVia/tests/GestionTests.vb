@@ -354,6 +354,9 @@ Public Class GestionTests
                                                    f.tcant.Text = "3"
                                                    f.tcod.Text = "GESENT-B"
                                                    Tecla(f, ChrW(13))
+                                                   ResponderMensaje(DialogResult.No)
+                                                   Clic(f, "menuSalir")
+                                                   textos.Add(f.IsDisposed & " " & f.grilla.RowCount)
                                                    ResponderMensaje()
                                                    Clic(f, "menuGuardar")
                                                    EligoEnBusqueda(Of Clientes_BUS)(nombre)
@@ -371,13 +374,14 @@ Public Class GestionTests
                                                End Try
                                            End Sub)
              End Sub)
-        Assert.Equal({"ERROR, el detalle de la entrega no puede ser vacio",
+        Assert.Equal({"False 2", "ERROR, el detalle de la entrega no puede ser vacio",
                       "Error, el producto NO esta Habilitado para la venta.",
+                      "NO SE HAN GUARDADO LOS CAMBIOS," & ChrW(13) & " ¿Esta seguro que desea salir?",
                       "ERROR, debe incorporar un destinatario",
                       "La operación fue realizada correctamente", nombre, "0 True "}, textos.ToArray())
         Dim fact = CInt(Valor("SELECT max(fact_id) FROM factura_cliente WHERE clie_id = ?", clie))
         Assert.Equal("ENTREGA Pendiente 1900 4", Valor("SELECT concat_ws(' ', fact_tipo, fact_estado, fact_total, fact_items) FROM factura WHERE fact_id = ?", fact))
-        Assert.Equal("GESENT-A 1|GESENT-B 3", Valor("SELECT group_concat(concat(prod_id, ' ', prod_cant) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("GESENT-A 1 Proveedor General|GESENT-B 3 Proveedor General", Valor("SELECT group_concat(concat_ws(' ', prod_id, prod_cant, proveedor) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
         Assert.Equal("4 7", Valor("SELECT group_concat(prod_stock_act ORDER BY prod_id SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESENT-A', 'GESENT-B')"))
         Dim lineas = File.ReadAllLines(pdf)
         Assert.Equal("imp_REMITO_ENTREGA_v2.rpt", lineas(0))
@@ -628,7 +632,7 @@ Public Class GestionTests
         Assert.Equal("ALQUILER 12000 3000 2000 " & Today.AddDays(2).ToString("yyyy-MM-dd") & " " & Today.AddDays(4).ToString("yyyy-MM-dd"),
                      Valor("SELECT concat_ws(' ', fact_tipo, fact_total, alq_garantia, alq_senia, date(fecha_retiro), date(fecha_devolucion)) FROM factura WHERE fact_id = ?", fact))
         Assert.Equal("GESALQ-A 5000 Con cinturon|GESALQ-B 7000 ", Valor("SELECT group_concat(concat_ws(' ', prod_id, prod_preciou, serv_obs) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
-        Assert.Equal("Sin Especificar Sin Especificar|Sin Especificar Sin Especificar", Valor("SELECT group_concat(concat_ws(' ', rubro, marca) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
+        Assert.Equal("Sin Especificar Sin Especificar Proveedor General|Sin Especificar Sin Especificar Proveedor General", Valor("SELECT group_concat(concat_ws(' ', rubro, marca, proveedor) ORDER BY prod_id SEPARATOR '|') FROM factura_detalle WHERE fact_id = ?", fact))
         Assert.Equal("SEÑADO SEÑADO", Valor("SELECT group_concat(prod_estado SEPARATOR ' ') FROM productos WHERE prod_id IN ('GESALQ-A', 'GESALQ-B')"))
         Assert.StartsWith("imp_ALQUILER_DUP_v2.rpt", impreso)
         Assert.Equal("imp_ALQUILER_v2.rpt", File.ReadAllLines(pdf)(0))

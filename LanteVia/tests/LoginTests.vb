@@ -67,4 +67,23 @@ Public Class LoginTests
                  Assert.Equal(antes, Ingresos())
              End Sub)
     End Sub
+
+    ''' <summary>A program whose version part reaches two digits is newer than a stored single-digit one: the login's upgrade pass runs.</summary>
+    <Fact>
+    Public Sub Una_version_con_parte_de_dos_digitos_corre_la_actualizacion()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim programa = vsistema_version
+                 Dim guardada = CStr(Valor("SELECT version FROM version"))
+                 Try
+                     Valor("UPDATE version SET version = '4.5.9'")
+                     vsistema_version = "4.5.10"
+                     Assert.Equal(1, VerificoVersion())
+                     Assert.Equal("4.5.10", CStr(Valor("SELECT version FROM version")))
+                 Finally
+                     vsistema_version = programa
+                     Valor("UPDATE version SET version = ?", guardada)
+                 End Try
+             End Sub)
+    End Sub
 End Class

@@ -680,4 +680,53 @@ Public Class ProductosTests
         Assert.Equal("Deposito 1 5", deposito)
         Assert.Equal(1, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo)))
     End Sub
+
+    <Fact> Public Sub El_refresco_del_producto_recarga_rubros_y_conserva_rubro_y_subrubro()
+        Dim codigo = "REF" & Now.ToString("HHmmssfff")
+        Dim rubros As New List(Of String), subrubros As New List(Of String), textos As String() = Nothing
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim rub = Ejecuto("INSERT INTO rubros (descrip, vps_id) VALUES (?, 1)", "RUB " & codigo)
+                 Dim subr = Ejecuto("INSERT INTO subrubros (descrip, rubro_id, vps_id) VALUES (?, ?, 1)", "SUB " & codigo, rub)
+                 Producto(codigo, 150, 5)
+                 Valor("UPDATE productos SET rubro_id = ?, subrubro_id = ? WHERE prod_id = ?", rub, subr, codigo)
+                 Abrir("AltaDeProductoToolStripMenuItem_Click")
+                 Dim f = Abierto(Of Productos_ABM)()
+                 f.RecuperoDatosProducto(codigo, 1)
+                 f.mrefresh.PerformClick()
+                 rubros = f.crub.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToList()
+                 subrubros = f.crub2.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToList()
+                 textos = {f.crub.Text, f.crub2.Text, f.crub3.Text}
+                 ResponderMensaje(DialogResult.Yes)   ' the unsaved-changes prompt, if the combos flagged one
+                 f.Close()
+             End Sub)
+        Assert.Contains("RUB " & codigo, rubros)
+        Assert.Contains("SUB " & codigo, subrubros)
+        Assert.Equal({"RUB " & codigo, "SUB " & codigo, "SIN ESPECIFICAR"}, textos)
+    End Sub
+
+    <Fact> Public Sub La_modificacion_masiva_de_oferta_sin_aplicar_deja_el_valor_del_producto()
+        Dim codigo = "OFE" & Now.ToString("HHmmssfff")
+        Dim mostrado = ""
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto(codigo, 10, 1)
+                 Valor("UPDATE productos SET prod_oferta = 'NO', prod_alerta_on = 'SI' WHERE prod_id = ?", codigo)
+                 Abrir("MenuModificacionMasivaProductos2_Click")
+                 Dim f = Abierto(Of Productos_MASIVO)()
+                 Responder(Of Productos_MULTISELECT)(Sub(d)
+                                                         d.tbus.Text = codigo
+                                                         d.bAplicar.PerformClick()
+                                                     End Sub)
+                 f.mnuAgregarProductos.PerformClick()
+                 f.ccampo.Text = "Producto en Oferta"
+                 mostrado = CStr(f.grilla.Item(2, 0).Value)
+                 Clave("admin")
+                 ResponderMensaje()
+                 f.MenuGuarda.PerformClick()
+                 f.menuSalir.PerformClick()
+             End Sub)
+        Assert.Equal("NO", mostrado)
+        Assert.Equal("NO", CStr(Campo(codigo, "prod_oferta")))
+    End Sub
 End Class

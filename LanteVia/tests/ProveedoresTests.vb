@@ -96,6 +96,21 @@ Public Class ProveedoresTests
                  ResponderMensaje()
                  abm.PagoParcialDeFacturaToolStripMenuItem.PerformClick()
                  Assert.Equal("El pago parcial no puede ser mayor al adeudado.", Mensajes.Last())
+
+                 ' A payment whose last insert fails leaves no part of it.
+                 Valor("CREATE TRIGGER prueba_falla_fp BEFORE INSERT ON cuenta_corriente_prov_fp FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falla fp'")
+                 Try
+                     pago("300")
+                     Responder(Of Password_CONF)(Sub(f)
+                                                     f.tclave.Text = "admin"
+                                                     f.menuAplicar.PerformClick()
+                                                 End Sub)
+                     ResponderMensaje()
+                     abm.PagoParcialDeFacturaToolStripMenuItem.PerformClick()
+                     Assert.Contains("falla fp", Mensajes.Last())
+                 Finally
+                     Valor("DROP TRIGGER prueba_falla_fp")
+                 End Try
                  Assert.Equal(1, CInt(Valor("SELECT count(*) FROM cuenta_corriente_prov WHERE prov_id = ? AND operacion = 'PAGO'", prov)))
                  abm.Close()
              End Sub)
@@ -201,6 +216,53 @@ Public Class ProveedoresTests
                  Assert.Equal(1, CInt(Valor("SELECT count(*) FROM factura_hist WHERE fact_id = ? AND hst_accion = 'Impresion de Entrega | Imp'", fact)))
                  gestion.Close()
                  lista.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Salir_con_cambios_respondiendo_No_deja_abierto_el_proveedor()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Ejecuto("INSERT INTO proveedores (prov_razsoc, prov_habilitado, ent_id) VALUES (?, 'SI', 1)", Nombre("Prov Salir"))
+                 Dim abm As New Proveedores_ABM
+                 abm.Show()
+                 abm.RecuperoDatosProveedor(prov)
+                 abm.traz.Text = Nombre("Prov Salir B")
+                 ResponderMensaje(DialogResult.No)
+                 abm.menuSalir.PerformClick()
+                 Assert.False(abm.IsDisposed)
+                 ResponderMensaje(DialogResult.Yes)
+                 abm.menuSalir.PerformClick()
+                 Assert.True(abm.IsDisposed)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub El_pago_total_que_falla_no_deja_el_pago_sin_detalle()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim prov = Ejecuto("INSERT INTO proveedores (prov_razsoc, prov_habilitado, ent_id) VALUES (?, 'SI', 1)", Nombre("Prov Total"))
+                 Dim compra = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto_fact, fact_tipo, ent_id) VALUES (?, NOW(), '0001-00000002', 1000, 'A', 1)", prov)
+                 Valor("INSERT INTO cuenta_corriente_prov (operacion, monto, prov_id, compra_id, fecha, ent_id) VALUES ('DEUDA', 1000, ?, ?, NOW(), 1)", prov, compra)
+                 Valor("CREATE TRIGGER prueba_falla_fp BEFORE INSERT ON cuenta_corriente_prov_fp FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falla fp'")
+                 Try
+                     Dim abm As New Proveedores_ABM
+                     abm.Show()
+                     abm.RecuperoDatosProveedor(prov)
+                     abm.Tab.SelectedTab = abm.tab_his_comp
+                     ElijoFila(abm.grilla_compras, compra)
+                     Responder(Of Password_CONF)(Sub(f)
+                                                     f.tclave.Text = "admin"
+                                                     f.menuAplicar.PerformClick()
+                                                 End Sub)
+                     ResponderMensaje()
+                     abm.PagoTotalDeFacturaToolStripMenuItem.PerformClick()
+                     Assert.Contains("falla fp", Mensajes.Last())
+                     Assert.Equal(0, CInt(Valor("SELECT count(*) FROM cuenta_corriente_prov WHERE prov_id = ? AND operacion = 'PAGO'", prov)))
+                     abm.Close()
+                 Finally
+                     Valor("DROP TRIGGER prueba_falla_fp")
+                 End Try
              End Sub)
     End Sub
 End Class

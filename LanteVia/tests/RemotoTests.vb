@@ -320,4 +320,26 @@ Public Class RemotoTests
                  End Try
              End Sub)
     End Sub
+
+    ''' <summary>Without a connection to the platform the product sync stops as failed and its date stays, so the products are sent again.</summary>
+    <Fact>
+    Public Sub Sin_conexion_con_la_plataforma_el_envio_web_se_detiene_sin_mover_la_fecha()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Configuro()
+                 Valor("UPDATE conf_remoto SET conf_url = 'http://127.0.0.1:1/'")
+                 ProductoWeb("SINRED01")
+                 Dim fecha = CDate(Valor("SELECT fec_ult_act FROM conf_remoto"))
+                 Dim ultimo = CInt(Valor("SELECT max(log_id) FROM logs"))
+                 Try
+                     SCCProfAPI.Actualizo_Productos_Segun_Fecha()
+                     Assert.Equal(fecha, CDate(Valor("SELECT fec_ult_act FROM conf_remoto")))
+                     Assert.Equal(1, CInt(Valor("SELECT count(*) FROM logs WHERE log_id > ? AND log_tipo = 'Actualizacion de Productos a Web' AND log_detalle LIKE " &
+                                                "'Actualizacion con ERROR: Se produjo el siguiente error: Error al enviar producto: %'", ultimo)))
+                 Finally
+                     Valor("DELETE FROM productos WHERE prod_id = 'SINRED01'")
+                     Configuro()
+                 End Try
+             End Sub)
+    End Sub
 End Class

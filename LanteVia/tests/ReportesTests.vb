@@ -125,4 +125,19 @@ Public Class ReportesTests
                  Assert.All(lineas.Skip(2), Sub(l) Assert.StartsWith(v(0) & vbTab & "Cliente Ficha", l))
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub El_remito_con_imagenes_lleva_cada_item_una_vez()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Dim v = VentaGuardada("Cliente Remito Imagen")
+                 Valor("DELETE FROM productos_imagen WHERE prod_id IN ('1', '2')")
+                 Valor("INSERT INTO productos_imagen (prod_id, imagen, vps_id) VALUES ('1', 'a', 1), ('1', 'b', 2)")
+                 Dim pdf = Archivo(".pdf")
+                 ImpresionRemito_CON_IMAGEN(v(1), "PDF", "", pdf)
+                 Dim lineas = File.ReadAllLines(pdf)
+                 Assert.Equal(1, lineas.Count(Function(l) l.Contains("Yerba 1kg")))
+                 Assert.Equal(1, lineas.Count(Function(l) l.Contains("Azucar 1kg")))
+             End Sub)
+    End Sub
 End Class
