@@ -1047,7 +1047,7 @@ Partial Module mod_declaraciones
             Hubo_Cambio = True
         End If
 
-        If Not ExisteTabla("perfiles_permisos") Then
+        If Not ExisteTabla("usuarios_permisos") Then
             PERMISOS_PLATAFORMA_WEB()
             Hubo_Cambio = True
         End If
