@@ -26,6 +26,13 @@ Public Class ProveedoresTests
         grilla.CurrentCell = fila.Cells(0)
     End Sub
 
+    Private Shared Sub Clave()
+        Responder(Of Password_CONF)(Sub(f)
+                                        f.tclave.Text = "admin"
+                                        f.menuAplicar.PerformClick()
+                                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub La_compra_se_guarda_con_los_impuestos_editados()
         Dim factura = "0001-" & Now.ToString("HHmmssff")
@@ -83,10 +90,7 @@ Public Class ProveedoresTests
                             End Sub
 
                  pago("400")
-                 Responder(Of Password_CONF)(Sub(f)
-                                                 f.tclave.Text = "admin"
-                                                 f.menuAplicar.PerformClick()
-                                             End Sub)
+                 Clave()
                  ResponderMensaje()
                  abm.PagoParcialDeFacturaToolStripMenuItem.PerformClick()
                  Assert.Equal(600.0, CDbl(abm.grilla_compras.Item(6, abm.grilla_compras.CurrentRow.Index).Value))
@@ -97,16 +101,18 @@ Public Class ProveedoresTests
                  abm.PagoParcialDeFacturaToolStripMenuItem.PerformClick()
                  Assert.Equal("El pago parcial no puede ser mayor al adeudado.", Mensajes.Last())
 
-                 ' A payment whose last insert fails leaves no part of it.
+                 ' A partial or total payment whose last insert fails leaves no part of it.
                  Valor("CREATE TRIGGER prueba_falla_fp BEFORE INSERT ON cuenta_corriente_prov_fp FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falla fp'")
                  Try
                      pago("300")
-                     Responder(Of Password_CONF)(Sub(f)
-                                                     f.tclave.Text = "admin"
-                                                     f.menuAplicar.PerformClick()
-                                                 End Sub)
+                     Clave()
                      ResponderMensaje()
                      abm.PagoParcialDeFacturaToolStripMenuItem.PerformClick()
+                     Assert.Contains("falla fp", Mensajes.Last())
+                     ElijoFila(abm.grilla_compras, compra)
+                     Clave()
+                     ResponderMensaje()
+                     abm.PagoTotalDeFacturaToolStripMenuItem.PerformClick()
                      Assert.Contains("falla fp", Mensajes.Last())
                  Finally
                      Valor("DROP TRIGGER prueba_falla_fp")
@@ -234,35 +240,6 @@ Public Class ProveedoresTests
                  ResponderMensaje(DialogResult.Yes)
                  abm.menuSalir.PerformClick()
                  Assert.True(abm.IsDisposed)
-             End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub El_pago_total_que_falla_no_deja_el_pago_sin_detalle()
-        EnUI(Sub()
-                 IngresoAdministrador()
-                 Dim prov = Ejecuto("INSERT INTO proveedores (prov_razsoc, prov_habilitado, ent_id) VALUES (?, 'SI', 1)", Nombre("Prov Total"))
-                 Dim compra = Ejecuto("INSERT INTO compras (prov_id, compra_fecha, compra_fact, compra_monto_fact, fact_tipo, ent_id) VALUES (?, NOW(), '0001-00000002', 1000, 'A', 1)", prov)
-                 Valor("INSERT INTO cuenta_corriente_prov (operacion, monto, prov_id, compra_id, fecha, ent_id) VALUES ('DEUDA', 1000, ?, ?, NOW(), 1)", prov, compra)
-                 Valor("CREATE TRIGGER prueba_falla_fp BEFORE INSERT ON cuenta_corriente_prov_fp FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falla fp'")
-                 Try
-                     Dim abm As New Proveedores_ABM
-                     abm.Show()
-                     abm.RecuperoDatosProveedor(prov)
-                     abm.Tab.SelectedTab = abm.tab_his_comp
-                     ElijoFila(abm.grilla_compras, compra)
-                     Responder(Of Password_CONF)(Sub(f)
-                                                     f.tclave.Text = "admin"
-                                                     f.menuAplicar.PerformClick()
-                                                 End Sub)
-                     ResponderMensaje()
-                     abm.PagoTotalDeFacturaToolStripMenuItem.PerformClick()
-                     Assert.Contains("falla fp", Mensajes.Last())
-                     Assert.Equal(0, CInt(Valor("SELECT count(*) FROM cuenta_corriente_prov WHERE prov_id = ? AND operacion = 'PAGO'", prov)))
-                     abm.Close()
-                 Finally
-                     Valor("DROP TRIGGER prueba_falla_fp")
-                 End Try
              End Sub)
     End Sub
 End Class
