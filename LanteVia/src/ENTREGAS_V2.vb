@@ -752,10 +752,11 @@ Public Class ENTREGAS_V2
     End Sub
     ''' <summary>
     ''' "BUSQUEDA_FORM" always opens the search dialog, seeded with tcod. "AGREGO" opens it only
-    ''' when the code has attributes; otherwise it uses attribute 0. If the dialog is closed without
-    ''' a selection, the method exits before the stock check and tcod keeps its text.
+    ''' when the code has attributes and no attribute id was passed; otherwise it uses unAttID (0
+    ''' for a typed code). If the dialog is closed without a selection, the method exits before the
+    ''' stock check and tcod keeps its text.
     ''' </summary>
-    Private Sub BuscoProducto_Incorporo_Grilla(ByVal unTipoBusqueda As String, ByVal unCodigo As String)
+    Private Sub BuscoProducto_Incorporo_Grilla(ByVal unTipoBusqueda As String, ByVal unCodigo As String, Optional ByVal unAttID As Double = 0)
         Dim unProducto As Productos_CLASS
 
         Dim formBusqueda As New Productos_BUS_OBJ
@@ -772,7 +773,7 @@ Public Class ENTREGAS_V2
         End If
 
         If unTipoBusqueda = "AGREGO" Then
-            If LIBRERIAS.ProductoID_TieneAtributo(Me.tcod.Text, vclass_login.VPS_ID) Then
+            If unAttID = 0 AndAlso LIBRERIAS.ProductoID_TieneAtributo(unCodigo, vclass_login.VPS_ID) Then
                 formBusqueda.vLlamado_por = "Entregas"
                 formBusqueda.vlimite = " limit 50 "
                 formBusqueda.tbus.Text = Me.tcod.Text
@@ -781,7 +782,7 @@ Public Class ENTREGAS_V2
                 formBusqueda.Dispose()
                 If Not formBusqueda.vseleccion Then Exit Sub
             Else
-                unProducto = New Productos_CLASS(unCodigo, vclass_login.VPS_ID, 0)
+                unProducto = New Productos_CLASS(unCodigo, vclass_login.VPS_ID, unAttID)
             End If
         End If
 
@@ -794,10 +795,10 @@ Public Class ENTREGAS_V2
 
     End Sub
     ''' <summary>
-    ''' Goes through the "AGREGO" path, so the stock check applies.
+    ''' Goes through the "AGREGO" path with the caller's attribute id, so the stock check applies.
     ''' </summary>
     Public Sub BuscoProducto_EXTERNO(ByVal unProdID As String, ByVal vProdAttID As Double)
-        Call BuscoProducto_Incorporo_Grilla("AGREGO", unProdID)
+        Call BuscoProducto_Incorporo_Grilla("AGREGO", unProdID, vProdAttID)
     End Sub
     ''' <summary>
     ''' A disabled product is rejected outright. Otherwise the quantity already in the grid for the

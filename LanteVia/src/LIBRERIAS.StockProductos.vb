@@ -72,6 +72,12 @@ Partial Module LIBRERIAS
                 talonario = registro1("pto_venta").ToString & "-" & RELLENAR_CEROS(registro1("fiscal_numero").ToString, 8)
             ElseIf tipo_fact = "NOTA DEBITO C" Then
                 talonario = registro1("pto_venta").ToString & "-" & RELLENAR_CEROS(registro1("fiscal_numero").ToString, 8)
+            ElseIf tipo_fact = "NOTA CREDITO A" Then
+                talonario = registro1("pto_venta").ToString & "-" & RELLENAR_CEROS(registro1("fiscal_numero").ToString, 8)
+            ElseIf tipo_fact = "NOTA CREDITO B" Then
+                talonario = registro1("pto_venta").ToString & "-" & RELLENAR_CEROS(registro1("fiscal_numero").ToString, 8)
+            ElseIf tipo_fact = "NOTA CREDITO C" Then
+                talonario = registro1("pto_venta").ToString & "-" & RELLENAR_CEROS(registro1("fiscal_numero").ToString, 8)
             End If
         End If
         registro1.Close()

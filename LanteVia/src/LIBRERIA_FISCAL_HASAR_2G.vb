@@ -546,8 +546,8 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Respuesta3 = hasar.CerrarDocumento()
 
             'carga estado_nota_credito
-            Guardo_Datos_de_Factura(unaVenta.factura_numero, total_fact, total_iva_fact,
-                                    NroComp_FactA, "NOTA CREDITO A", "", "", "", inicioCentral.vWSDL_PTO_VTA, Now)
+            Guardo_Nota_de_Credito(unaVenta.factura_numero, total_fact, total_iva_fact,
+                                    NroComp_FactA, "NOTA CREDITO A", unaGrilla, "", "", "", unaVenta, inicioCentral.vWSDL_PTO_VTA, vRemitoVinculanteNC, Now)
 
 
             ImprimoNOTACREDITO_A_2G = True
@@ -668,8 +668,8 @@ Module LIBRERIA_FISCAL_HASAR_2G
             Respuesta3 = hasar.CerrarDocumento()
 
             'carga estado_nota_credito
-            Guardo_Datos_de_Factura(unaVenta.factura_numero, total_fact, total_iva_fact,
-                                    NroComp_FactA, "NOTA CREDITO B", "", "", "", inicioCentral.vWSDL_PTO_VTA, Now)
+            Guardo_Nota_de_Credito(unaVenta.factura_numero, total_fact, total_iva_fact,
+                                    NroComp_FactA, "NOTA CREDITO B", unaGrilla, "", "", "", unaVenta, inicioCentral.vWSDL_PTO_VTA, vRemitoVinculanteNC, Now)
 
 
             ImprimoNOTACREDITO_B_2G = True

@@ -62,8 +62,12 @@ Public Class Productos_PRODUCCION
     Private Sub bEnvioGrilla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bEnvioGrilla.Click
         ' With no product loaded, nothing is added and the entry fields are left as they are.
         If tcod.Text = "" Then Exit Sub
-        ' Serial mode adds one row per unit with quantity 1. Otherwise a single row carries the
-        ' whole quantity.
+        ' Serial mode adds one row per unit with quantity 1, so it needs a numeric quantity.
+        ' Otherwise a single row carries the whole quantity.
+        If cSerial.Checked And Not IsNumeric(tcan.Text) Then
+            MsgBox("Verifique la cantidad ingresada.", MsgBoxStyle.Critical, vsistema_nombre)
+            Exit Sub
+        End If
         If cSerial.Checked Then
             EnvioMasivoGrilla()
         Else
@@ -97,7 +101,8 @@ Public Class Productos_PRODUCCION
         Dim rowFIN As Integer = 0
         Dim nroSerial As String
         rowFIN = grilla.RowCount - 1
-        ' CInt throws on a non-numeric quantity. Zero or a negative number adds no rows.
+        ' The click handler lets only a numeric quantity through. Zero or a negative number adds
+        ' no rows.
         For i = 1 To CInt(tcan.Text)
             nroSerial = rellenoCerosString(NumeracionTalonario2("PRODUCCION"))
             grilla.Rows.Add()

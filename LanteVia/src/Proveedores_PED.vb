@@ -111,16 +111,17 @@ Public Class Proveedores_PED
 
 
             ' The "Pedido" column comes either from the calculated quantity or from the product's
-            ' own order quantity, chosen by the combo text.
+            ' own order quantity, chosen by the combo text. Total is Costo times that same
+            ' quantity, as CalculoTotal works it out when Pedido is edited.
             If ccantpedir.Text = "Calculada" Then
-                vTEMP_campo_stock_pedido = " abs(stock_a_pedir) as Pedido "
+                vTEMP_campo_stock_pedido = " abs(stock_a_pedir) "
             Else
-                vTEMP_campo_stock_pedido = " abs(prod_stock_ped) as Pedido "
+                vTEMP_campo_stock_pedido = " abs(prod_stock_ped) "
             End If
 
             Dim unaConsulta As String = " SELECT prod_id as Codigo, prod_descrip as Producto, prod_precos as Costo, prod_stock_act as StockAct, " & _
-                                        vTEMP_campo_stock_pedido & _
-                                        ", primario as Prim, (precio * abs(stock_a_pedir)) as Total FROM view_generar_pedidos " & _
+                                        vTEMP_campo_stock_pedido & " as Pedido " & _
+                                        ", primario as Prim, (prod_precos * " & vTEMP_campo_stock_pedido & ") as Total FROM view_generar_pedidos " & _
                                         Condiciones() & " ORDER BY prod_descrip"
 
             Dim unComando As New OdbcCommand(unaConsulta, CONN)
@@ -499,7 +500,7 @@ Public Class Proveedores_PED
             ProgressBar1.Visible = True
 
             ' vpedido_id is 0 after a new query or Nuevo, so the first save inserts a header.
-            ' After that, saves update the same order.
+            ' After that, and for an order loaded by number, saves update the same order.
             If Not existe Then
                 vcodpedido = "INSERT INTO pedidos (prov_id, ped_cant_items, ped_monto) VALUES ('" & _
                                                  vcodproveedor & "','" & Convertir(grilla.Rows.Count) & "','" & Convertir(SumoColumna(6)) & "')"
@@ -727,6 +728,8 @@ Public Class Proveedores_PED
 
             ProgressBar1.Maximum = grilla.Rows.Count
             ProgressBar1.Minimum = 0
+            ' Save and print use the loaded order; when no row was found there is none.
+            vpedido_id = IIf(unaTable.Rows.Count = 0, 0, unPed_ID)
             vedicion = False
 
         Catch ex As Exception

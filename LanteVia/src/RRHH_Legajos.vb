@@ -174,7 +174,7 @@ Public Class RRHH_Legajos
             vedicion = True
         End If
         Me.Text = traz.Text
-        vedicion_data = False
+        If guardado = True Then vedicion_data = False
     End Sub
 
     Private Sub AgregoParametros(ByVal cmd As OdbcCommand, ByVal ParamArray valores() As String)

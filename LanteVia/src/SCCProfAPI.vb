@@ -504,6 +504,9 @@ Module SCCProfAPI
         Dim CANT_ROWS2 As Double = 0
         Dim unProductoSCCP_API As New Productos_CLASS
         Dim DataRetorno As String = ""
+        ' The date stamped at the end is the run's start, so a product changed while it runs is
+        ' sent again by the next sync.
+        Dim vFechaInicio As DateTime = Now
 
         ' All web products are deleted before the enabled ones are sent. If the loop stops on an
         ' error, the web keeps only the products sent up to that point.
@@ -524,7 +527,7 @@ Module SCCProfAPI
             InsertoLogOperacion("Envio Manual de Productos Web", "Actualizacion de Productos: " + CANT_ROWS.ToString)
             ' As in the date-based sync, the timestamp is stamped only after the whole loop
             ' succeeded.
-            UPDATEO_FECHA_ULT_ACT_WEB()
+            UPDATEO_FECHA_ULT_ACT_WEB(vFechaInicio)
             With inicioCentral.NotifyCentral
                 .Visible = True
                 .Icon = System.Drawing.SystemIcons.Application
@@ -556,16 +559,16 @@ Module SCCProfAPI
     End Sub
 
     ''' <summary>
-    ''' Stamps the current local time as the last product sync. On failure it shows a box and
-    ''' returns without raising, so the calling sync still reports success.
+    ''' Stamps the given local time, the start of the calling sync, as the last product sync. On
+    ''' failure it shows a box and returns without raising, so the calling sync still reports success.
     ''' </summary>
-    Private Sub UPDATEO_FECHA_ULT_ACT_WEB()
+    Private Sub UPDATEO_FECHA_ULT_ACT_WEB(ByVal unaFecha As DateTime)
 
         Dim scm As New System.Data.Odbc.OdbcCommand
         scm.Connection = CONN
 
         Try
-            scm.CommandText = "UPDATE conf_remoto SET fec_ult_act='" & Format(Now, "yyyy-MM-dd  HH:mm:ss") & "'  "
+            scm.CommandText = "UPDATE conf_remoto SET fec_ult_act='" & Format(unaFecha, "yyyy-MM-dd  HH:mm:ss") & "'  "
             scm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & ControlChars.NewLine & ControlChars.NewLine & ex.Message, MsgBoxStyle.Critical, "ATENCION")
@@ -594,16 +597,16 @@ Module SCCProfAPI
     End Function
 
     ''' <summary>
-    ''' Stamps the current local time as the last image sync, with the same failure handling as the
-    ''' product date.
+    ''' Stamps the given local time, the start of the image sync, as the last image sync, with the
+    ''' same failure handling as the product date.
     ''' </summary>
-    Private Sub UPDATEO_FECHA_ULT_ACT_IMG_WEB()
+    Private Sub UPDATEO_FECHA_ULT_ACT_IMG_WEB(ByVal unaFecha As DateTime)
 
         Dim scm As New System.Data.Odbc.OdbcCommand
         scm.Connection = CONN
 
         Try
-            scm.CommandText = "UPDATE conf_remoto SET fec_ult_act_img='" & Format(Now, "yyyy-MM-dd  HH:mm:ss") & "'  "
+            scm.CommandText = "UPDATE conf_remoto SET fec_ult_act_img='" & Format(unaFecha, "yyyy-MM-dd  HH:mm:ss") & "'  "
             scm.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("Se produjo el siguiente error: " & ControlChars.NewLine & ControlChars.NewLine & ex.Message, MsgBoxStyle.Critical, "ATENCION")
@@ -671,6 +674,9 @@ Module SCCProfAPI
         Dim CANT_ROWS2 As Double = 0
         Dim unProductoSCCP_API As New Productos_CLASS
         Dim DataRetorno As String = ""
+        ' Taken before the changed rows are read and stamped at the end, so a product changed or
+        ' deleted while the run goes on is after the new date and the next run takes it up.
+        Dim vFechaInicio As DateTime = Now
 
         RecuperoConf_REMOTA()
 
@@ -701,7 +707,7 @@ Module SCCProfAPI
             vDataTable.Clear()
             ' The timestamp moves only after every product has gone through. A batch stopped by an
             ' error is taken up again from the same date on the next run.
-            UPDATEO_FECHA_ULT_ACT_WEB()
+            UPDATEO_FECHA_ULT_ACT_WEB(vFechaInicio)
             InsertoLogOperacion("Envio Automatico de Productos Web", "Actualizacion de Productos: " + CANT_ROWS.ToString)
             With inicioCentral.NotifyCentral
                 .Visible = True
@@ -758,6 +764,8 @@ Module SCCProfAPI
         Dim CANT_ROWS2 As Double = 0
         Dim unProductoSCCP_API As New Productos_CLASS
         Dim DataRetorno As String = ""
+        ' As in the product sync, the image date stamped at the end is the run's start.
+        Dim vFechaInicio As DateTime = Now
 
         BUSCO_PRODUCTOS_IMAGEN_SIN_ACTUALIZAR()
         CANT_ROWS = vDataTable.Rows.Count
@@ -772,7 +780,7 @@ Module SCCProfAPI
             Next
             vDataTable.Clear()
             ' Only the image timestamp moves here. Product and image syncs keep separate dates.
-            UPDATEO_FECHA_ULT_ACT_IMG_WEB()
+            UPDATEO_FECHA_ULT_ACT_IMG_WEB(vFechaInicio)
             InsertoLogOperacion("Envio Automatico de Productos Web", "Actualizacion de Productos: " + CANT_ROWS.ToString)
             With inicioCentral.NotifyCentral
                 .Visible = True

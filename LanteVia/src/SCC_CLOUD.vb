@@ -260,13 +260,17 @@ Public Class SCC_CLOUD
     End Sub
 
 
-    Private Sub Set_fecha_ult_act_to_product(ByVal codigProducto)
+    Private Sub Set_fecha_ult_act_to_product(ByVal codigProducto As Object, Optional ByVal tran As OdbcTransaction = Nothing)
         Dim comm As New OdbcCommand
         comm.Connection = CONN
-        Dim fecha_ult_act As Date = Fecha_Servidor()
+        ' The recovery passes its transaction on CONN, which every command on CONN must join, so the
+        ' server time is read through comm, with the same query as Fecha_Servidor.
+        comm.Transaction = tran
+        comm.CommandText = "SELECT now() "
+        Dim fecha_ult_act As Date = comm.ExecuteScalar()
         Try
 
-            ' The stamp comes from a fresh Fecha_Servidor call. If it lands in the same second as
+            ' The stamp is a fresh server time. If it lands in the same second as
             ' the later conf_remoto update, the product matches ">=" on the next run and is sent
             ' again. For example, a product stamped 10:00:05 with conf_remoto also at 10:00:05 is
             ' resent. Delete-then-insert makes that repeat harmless.
@@ -366,6 +370,10 @@ Public Class SCC_CLOUD
 
         Try
             GeneroDataTableRecuperados()
+            ' All local deletes and inserts of this run share one transaction, so an exception inside
+            ' the loop rolls back every row recovered so far and no product is left deleted.
+            trans = CONN.BeginTransaction
+            comm.Transaction = trans
 
             recordCount = vDataTable.Rows.Count
 
@@ -450,26 +458,30 @@ Public Class SCC_CLOUD
                 AgregarParametro(comm, Format(fecha_ult_act, "yyyy-MM-dd  HH:mm:ss"))
                 AgregarParametro(comm, inicioCentral.com_empcodigo)
                 comm.ExecuteNonQuery()
-                Set_fecha_ult_act_to_product(prod_id)
+                Set_fecha_ult_act_to_product(prod_id, trans)
 
             Next
 
             vDataTable.Clear()
+
+            ' As in Enviar_Productos_SCC_Cloud, the commit comes before the date and the log, which
+            ' run on CONN outside the transaction.
+            trans.Commit()
 
             Set_fecha_ult_act()
 
             CargoEventoLog("Recepcion de productos SCC Cloud", "Se conecto y transfirieron los datos exitosamente " & recordCount.ToString & " items | " &
                           inicioCentral.com_host & " - " & inicioCentral.com_host_db)
 
-            If trans IsNot Nothing Then trans.Commit()
-
         Catch ex As Exception
-            MsgBox(Err.Description)
-            CargoEventoLogQuery("Conexion a BD Remota", "No se pudo conectar a BD Remota: " & inicioCentral.com_host & " - " & inicioCentral.com_host_db, Err.Description)
+            ' The rollback comes first: CONN refuses the log insert below while the transaction is
+            ' pending, and the recovered rows stay locked while the message is shown.
             Try
                 trans.Rollback()
             Catch
             End Try
+            MsgBox(ex.Message)
+            CargoEventoLogQuery("Conexion a BD Remota", "No se pudo conectar a BD Remota: " & inicioCentral.com_host & " - " & inicioCentral.com_host_db, ex.Message)
 
         End Try
     End Sub

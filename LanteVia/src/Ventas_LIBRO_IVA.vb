@@ -403,7 +403,7 @@ Public Class Ventas_LIBRO_IVA
             Exit Sub
         End If
         ' The rate file sits next to the main file with _alicuotas added before .txt.
-        ArchNameAlicuotas = Replace(ArchName, ".txt", "_alicuotas.txt")
+        ArchNameAlicuotas = Replace(ArchName, ".txt", "_alicuotas.txt", 1, -1, CompareMethod.Text)
         Dim Al1 As New StreamWriter(ArchName)
         Wrr = cmd.ExecuteReader
         Do While Wrr.Read

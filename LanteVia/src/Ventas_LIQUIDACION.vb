@@ -39,21 +39,21 @@ Public Class Ventas_LIQUIDACION
 
             vparidad = LIBRERIAS.Recupero_Comision_Vendedor(unVendedorID)
 
-            Dim inputSTRING As String = " round((fact_total*'" & vparidad & "'/100),2) "
+            Dim inputSTRING As String = " round((fact_total*'" & Convertir(vparidad) & "'/100),2) "
 
 
             If cQuitarIVA.Checked = True Then
                 If cQuitarInteres.Checked = True Then
-                    inputSTRING = " round(((fact_total - IFNULL(fiscal_iva,0)) *'" & vparidad & "'/100),2) "
+                    inputSTRING = " round(((fact_total - IFNULL(fiscal_iva,0)) *'" & Convertir(vparidad) & "'/100),2) "
 
                 Else
-                    inputSTRING = " round(((fact_total - IFNULL(fiscal_iva,0)) *'" & vparidad & "'/100),2) "
+                    inputSTRING = " round(((fact_total - IFNULL(fiscal_iva,0)) *'" & Convertir(vparidad) & "'/100),2) "
 
                 End If
             Else
-                inputSTRING = " round(((fact_total) *'" & vparidad & "'/100),2) "
+                inputSTRING = " round(((fact_total) *'" & Convertir(vparidad) & "'/100),2) "
             End If
-            soloparidad = " round(((monto) *'" & vparidad & "'/100),2) "
+            soloparidad = " round(((monto) *'" & Convertir(vparidad) & "'/100),2) "
 
 
             If tmetodo.Text = "Liquidacion segun Ventas" Then

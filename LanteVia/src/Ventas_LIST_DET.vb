@@ -254,7 +254,7 @@ Public Class Ventas_LIST_DET
 
     Private Sub VerResumenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerResumenToolStripMenuItem.Click
 
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse IsDBNull(grilla(6, grilla.CurrentRow.Index).Value) Then
             Exit Sub
         End If
         Dim vorden As Double
@@ -268,14 +268,14 @@ Public Class Ventas_LIST_DET
 
 
     Private Sub ImprimirPedidoXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirPedidoXToolStripMenuItem.Click
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse IsDBNull(grilla(6, grilla.CurrentRow.Index).Value) Then
             Exit Sub
         End If
         Configuracion_IMPRESION.ImpresionREMITO_v2(grilla(6, grilla.CurrentRow.Index).Value, "Imp", "", inicioCentral.imp_rem_pre)
     End Sub
 
     Private Sub VerGestionDeVentaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerGestionDeVentaToolStripMenuItem.Click
-        If grilla.Rows.Count = 0 Then
+        If grilla.Rows.Count = 0 OrElse IsDBNull(grilla(6, grilla.CurrentRow.Index).Value) Then
             Exit Sub
         End If
         Ventas_GESTION.Show()
@@ -342,6 +342,9 @@ Public Class Ventas_LIST_DET
     End Function
 
     Private Sub ExluriProductoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExluriProductoToolStripMenuItem.Click
+        If grilla.Rows.Count = 0 Then
+            Exit Sub
+        End If
         ' Each exclusion adds a quoted id and a trailing comma, e.g. " 'A1', 'B2',". Condiciones
         ' trims the last comma before building NOT IN.
         vCondExcluirProducto = vCondExcluirProducto + " '" + EscapoSql(Convert.ToString(grilla(0, grilla.CurrentRow.Index).Value)) + "',"
@@ -349,6 +352,9 @@ Public Class Ventas_LIST_DET
     End Sub
 
     Private Sub ExcluirClienteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcluirClienteToolStripMenuItem.Click
+        If grilla.Rows.Count = 0 Then
+            Exit Sub
+        End If
         ' Column 12 is the hidden clie_id, not the visible client name.
         vCondExcluirCliente = vCondExcluirCliente & " '" & EscapoSql(Convert.ToString(grilla(12, grilla.CurrentRow.Index).Value)) & "',"
         EjecutoConsulta()

@@ -1232,14 +1232,16 @@ Partial Module mod_declaraciones
             canComand.Commit()
 
         Catch ex As Exception
-            ' Only ex.Message is shown. The sub then returns normally, so the caller cannot tell a
-            ' failed rebuild from a good one.
             MsgBox("Se produjo el siguiente error: " & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ATENCION")
             Try
-                ' A failing Rollback is ignored, so the message above stays the only report.
+                ' MySQL commits each DDL statement implicitly, so this Rollback cannot bring back
+                ' what was already dropped. A failing Rollback is ignored.
                 canComand.Rollback()
             Catch
             End Try
+            ' The error goes on to the caller, so the upgrade pass stops before it records the
+            ' version and the next start rebuilds the views again.
+            Throw
         End Try
     End Sub
 

@@ -24,19 +24,22 @@ Partial Module mod_declaraciones
             Comando.CommandText = "INSERT INTO permisos_maq (orden,rama_id,rama,subrama, icono,link) SELECT orden,rama_id,rama,subrama, icono,link FROM perfiles_permisos where perfil_id=1;"
             Comando.ExecuteNonQuery()
 
-            ' Dropping before the copy above would lose the menu rows. Profiles 2 and 3 are not
-            ' copied anywhere, so their per-profile rows are gone after this.
-            Comando.CommandText = "DROP TABLE IF EXISTS perfiles_permisos;"
-            Comando.ExecuteNonQuery()
-
             ' The composite key allows each branch to be assigned to a profile only once. A
-            ' repeated (rama_id, perfil_id) pair is rejected. rama_id values copied from
-            ' permisos_maq's double column are stored here as integers.
+            ' repeated (rama_id, perfil_id) pair is rejected. rama_id values copied from the
+            ' double columns of permisos_maq and perfiles_permisos are stored here as integers.
             Comando.CommandText = "CREATE TABLE  permisos_perfiles (  rama_id int(11) NOT NULL,  perfil_id int(11) NOT NULL,  PRIMARY KEY (rama_id,perfil_id)) ENGINE=InnoDB DEFAULT CHARSET=latin1 COMMENT='Maqueta Permisos perfiles';"
             Comando.ExecuteNonQuery()
 
             '...actualizo tabla de perfiles sacando del perfil 1 la visisbilidad (asignando todas las ramas que tenga el perfil 1)
             Comando.CommandText = "insert into permisos_perfiles (rama_id, perfil_id) SELECT rama_id, 1 FROM permisos_maq;"
+            Comando.ExecuteNonQuery()
+
+            ' Every other profile (2, 3 and any other) keeps the branches it had.
+            Comando.CommandText = "INSERT INTO permisos_perfiles (rama_id, perfil_id) SELECT DISTINCT rama_id, perfil_id FROM perfiles_permisos WHERE perfil_id<>1;"
+            Comando.ExecuteNonQuery()
+
+            ' Dropping before the copies above would lose the menu rows.
+            Comando.CommandText = "DROP TABLE IF EXISTS perfiles_permisos;"
             Comando.ExecuteNonQuery()
 
             ' orden 85 places this entry between Clientes (orden 80) and Cuentas Ctes Saldos

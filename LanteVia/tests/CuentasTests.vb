@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Reflection
 Imports CrystalDecisions.CrystalReports.Engine
 
@@ -695,10 +695,10 @@ Public Class CuentasTests
                  f.menuBuscar.PerformClick()
                  f.grilla.CurrentCell = f.grilla.Item(0, 0)
                  Disparo(f.grilla, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
-                 f.tval.Text = "10"
+                 f.tval.Text = "12,5"
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
-                 Assert.Equal(10.0, CDbl(Valor("SELECT comision FROM vendedores WHERE id = ?", id)))
+                 Assert.Equal(12.5, CDbl(Valor("SELECT comision FROM vendedores WHERE id = ?", id)))
 
                  Dim ventas As New List(Of Integer)
                  For Each total In {1000, 500}
@@ -720,11 +720,11 @@ Public Class CuentasTests
                  ResponderMensaje(DialogResult.Yes)
                  ResponderMensaje()
                  f.LiquidacionDeComisionesToolStripMenuItem.PerformClick()
-                 Assert.Equal("Total Comision $ 150", comision)
+                 Assert.Equal("Total Comision $ 187,5", comision)
                  For Each v In ventas
                      Assert.Matches("(?m)^" & v & "\t[^\r\n]*\t" & nombre & "\t", impreso)
                  Next
-                 Assert.Equal("150|2", Valor("SELECT concat(l.monto, '|', count(*)) FROM liquidaciones l INNER JOIN liquidaciones_det d ON d.liq_id = l.liq_id WHERE vendedor = ? GROUP BY l.liq_id", nombre))
+                 Assert.Equal("187.5|2", Valor("SELECT concat(l.monto, '|', count(*)) FROM liquidaciones l INNER JOIN liquidaciones_det d ON d.liq_id = l.liq_id WHERE vendedor = ? GROUP BY l.liq_id", nombre))
                  Assert.Equal("XX,XX", Valor("SELECT group_concat(comision_vendedor) FROM factura WHERE fact_id IN (?, ?)", ventas(0), ventas(1)))
 
                  Valor("INSERT INTO clientes (clie_nombres, loc_id, ent_id, clie_vendedor) VALUES ('Cliente del vendedor', 1, 1, ?)", id)
@@ -915,6 +915,7 @@ Public Class CuentasTests
                  IngresoAdministrador()
                  Dim prov = Proveedor(nombre)
                  Dim p1 = Producto(prov, 5, 2, 10)
+                 Valor("UPDATE proveedores_listas SET precio = 6 WHERE prod_id = ?", p1)
                  Dim ped = Ejecuto("INSERT INTO pedidos (prov_id, ped_fecha, ped_cant_items, ped_monto) VALUES (?, NOW(), 1, 40)", prov)
                  Valor("INSERT INTO pedidos_det (ped_id, prod_id, prod_descrip, prod_costo, prod_stock_act, prod_stock_ped, prov_primario, prod_total_costo) VALUES (?, ?, ?, 5, 2, 8, 'SI', 40)", ped, p1, "PRUEBA " & p1)
                  Abrir("GestionDePedidosToolStripMenuItem_Click")
@@ -925,9 +926,28 @@ Public Class CuentasTests
                  Assert.Equal(p1 & "|8", f.grilla.Rows(0).Cells(0).Value & "|" & f.grilla.Rows(0).Cells(4).Value)
                  f.menuNuevo.PerformClick()
                  f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 ' With the product's own order quantity, the total is the cost shown times that quantity.
+                 f.ccantpedir.Text = "Segun ficha producto a pedir"
                  f.bquery.PerformClick()
                  Assert.Empty(Mensajes)
                  Assert.Equal({p1}, f.grilla.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+                 Assert.Equal("10|50", f.grilla.Rows(0).Cells(4).Value & "|" & f.grilla.Rows(0).Cells(6).Value)
+                 ' The loaded order prints, and edited and saved it stays the same order.
+                 f.menuNuevo.PerformClick()
+                 f.tbus.Text = ped.ToString
+                 f.menuBuscar.PerformClick()
+                 f.menuImprimir.PerformClick()
+                 Assert.Contains("PRUEBA " & p1, Informe())
+                 CierroInforme()
+                 f.grilla.CurrentCell = f.grilla.Item(4, 0)
+                 f.grilla.Item(4, 0).Value = "6"
+                 Assert.Equal("Total $30", f.ltotal.Text)
+                 f.cprov.SelectedIndex = -1
+                 f.cprov.SelectedIndex = f.cprov.FindStringExact(nombre)
+                 ResponderMensaje(DialogResult.Yes)
+                 ResponderMensaje()
+                 f.menuGuardar.PerformClick()
+                 Assert.Equal("1|" & ped & "|30", Valor("SELECT concat(count(*), '|', max(ped_id), '|', max(ped_monto)) FROM pedidos WHERE prov_id = ?", prov))
                  f.Close()
              End Sub)
     End Sub
@@ -939,6 +959,20 @@ Public Class CuentasTests
                  Abrir("AltaDeEmpleadosToolStripMenuItem_Click")
                  Dim f = LanteVia.My.MyProject.Forms.RRHH_Legajos
                  f.traz.Text = Unico("Empleado Salir")
+                 ResponderMensaje(DialogResult.No)
+                 f.menuSalir.PerformClick()
+                 Assert.False(f.IsDisposed)
+                 ' A save that fails leaves the changes marked as unsaved.
+                 f.tdni.Text = "30111222"
+                 f.tleg.Text = "1"
+                 Valor("CREATE TRIGGER prueba_falla_legajo BEFORE INSERT ON legajos FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falla legajo'")
+                 Try
+                     ResponderMensaje()
+                     f.menuGuardar.PerformClick()
+                     Assert.Contains("falla legajo", Mensajes.Last())
+                 Finally
+                     Valor("DROP TRIGGER prueba_falla_legajo")
+                 End Try
                  ResponderMensaje(DialogResult.No)
                  f.menuSalir.PerformClick()
                  Assert.False(f.IsDisposed)

@@ -139,6 +139,26 @@ Public Class FiscalTests
             End Sub)
     End Sub
 
+    ''' <summary>A credit note on the 2nd generation Hasar is saved as a credit note of the sale, which keeps its own type.</summary>
+    <Fact>
+    Public Sub Hasar_segunda_generacion_guarda_la_nota_de_credito()
+        ConImpresoraFiscal("HASAR 1000F",
+            Sub()
+                Dim v = Venta()
+                ' The sale's grid reaches column 10 (weighted quantity), which the credit note stores.
+                Dim g = Grilla()
+                For i = 4 To 10
+                    g.Columns.Add("c" & i, "c" & i)
+                    For Each r As DataGridViewRow In g.Rows
+                        r.Cells(i).Value = 1
+                    Next
+                Next
+                GENERACION_DE_FACTURA("NOTA CREDITO B", v, g, Now, "", "0001", 77)
+                Assert.Equal("FACTURA B", CStr(Valor("SELECT fact_tipo FROM factura WHERE fact_id = ?", v.factura_numero)))
+                Assert.Equal("NOTA CREDITO B|-181.5|77|2", CStr(Valor("SELECT concat(fact_tipo, '|', 0 + fiscal_total, '|', remito_vinculante, '|', (SELECT count(*) FROM factura_notas_credito_det d WHERE d.fact_id = n.fact_id)) FROM factura_notas_credito n WHERE fact_id = ?", v.factura_numero)))
+            End Sub)
+    End Sub
+
     ''' <summary>A preprinted B invoice whose row amount is not a number is reported and not recorded.</summary>
     <Fact>
     Public Sub La_factura_B_preimpresa_sin_importe_en_una_fila_no_se_guarda()

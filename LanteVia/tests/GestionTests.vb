@@ -764,4 +764,28 @@ Public Class GestionTests
         Assert.Equal(CStr(ventas(1)), gestion)
         BorroVentas()
     End Sub
+
+    <Fact>
+    Public Sub El_producto_elegido_en_la_busqueda_entra_a_la_entrega_con_su_atributo()
+        Dim fila = "", attL = 0
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Producto("GESENT-T", "Remera GESENT", 10, 500, 200)
+                 Valor("DELETE FROM productos_att WHERE prod_id = 'GESENT-T'")
+                 Valor("INSERT INTO productos_att (prod_id, vps_id, att1, att1_desc, att2, att2_desc, stock) VALUES ('GESENT-T', 1, 'TALLE', 'M', '', '', 5)")
+                 attL = Id("INSERT INTO productos_att (prod_id, vps_id, att1, att1_desc, att2, att2_desc, stock) VALUES ('GESENT-T', 1, 'TALLE', 'L', '', '', 5)")
+                 AbroModal(Of ENTREGAS_V2)(Central.EntregaDToolStripMenuItem, Sub(f)
+                                               Try
+                                                   f.BuscoProducto_EXTERNO("GESENT-T", attL)
+                                                   fila = f.grilla.RowCount & "|" & CStr(f.grilla.Item(5, 0).Value) & "|" & CStr(f.grilla.Item(1, 0).Value).Trim()
+                                               Finally
+                                                   Clic(f, "menuNuevo")
+                                                   Clic(f, "menuSalir")
+                                               End Try
+                                           End Sub)
+             End Sub)
+        Valor("DELETE FROM productos_att WHERE prod_id = 'GESENT-T'")
+        Valor("DELETE FROM productos WHERE prod_id = 'GESENT-T'")
+        Assert.Equal("1|" & attL & "|Remera GESENT L", fila)
+    End Sub
 End Class

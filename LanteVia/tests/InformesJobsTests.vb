@@ -172,12 +172,22 @@ Public Class InformesJobsTests
             Informe(Of Ventas_LIST_DET)("ListadoDeVentasDetalladoToolStripMenuItem_Click",
                 Sub(f)
                     Fechas(f, Desde, Hasta)
+                    ' Leaving out a product or client before any query does nothing.
+                    f.ExluriProductoToolStripMenuItem.PerformClick()
+                    f.ExcluirClienteToolStripMenuItem.PerformClick()
+                    Assert.Null(Grilla(f))
                     Clic(f, "menuNuevo")
                     Dim dt = Grilla(f)
                     Assert.Equal({"IJ-P1", "IJ-P1", "IJ-P2", "IJ-P2", "0"}, Columna(dt, "Codigo"))
                     Assert.Equal({v(0), v(1), v(0), v(2)}.Select(Function(x) CStr(x)), Columna(dt, "RemitoNro").Take(4))
                     Assert.Equal({"200", "300", "150", "120", "770"}, Columna(dt, "PTot"))
                     Assert.Equal("310", Columna(dt, "Ganancia").Last())
+                    ' The total row has no remito: the summary, the print and the sale opened from it do nothing.
+                    f.grilla.CurrentCell = f.grilla(1, f.grilla.RowCount - 1)
+                    f.VerResumenToolStripMenuItem.PerformClick()
+                    f.ImprimirPedidoXToolStripMenuItem.PerformClick()
+                    f.VerGestionDeVentaToolStripMenuItem.PerformClick()
+                    Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(x) TypeOf x Is Ventas_GESTION)
                     Dim csv = Exporto(f)
                     Assert.Equal(6, csv.Length)
                     Assert.StartsWith("Codigo;Producto;Cant;PTot;", csv(0))
@@ -454,13 +464,14 @@ Public Class InformesJobsTests
                     Assert.Equal({CStr(v(1)), "0"}, Columna(Grilla(f), "numero"))
                     Assert.Equal({"100", "100"}, Columna(Grilla(f), "Neto27"))
                     Assert.Equal({"427", "427"}, Columna(Grilla(f), "ImpTotal"))
-                    ' The AFIP files of the range: one line per voucher, one per voucher and rate.
-                    Dim txt = Path.Combine(Path.GetTempPath(), "infjobs_ventas.txt")
-                    File.Delete(txt)
+                    ' The AFIP files of the range: one line per voucher, one per voucher and rate. The name is
+                    ' typed without extension, so the dialog adds .TXT.
+                    Dim txt = Path.Combine(Path.GetTempPath(), "infjobs_ventas")
+                    File.Delete(txt & ".TXT")
                     ElijoArchivo(txt)
                     f.ToolStripButton1.DropDownItems(0).PerformClick()
-                    Assert.Equal(2, File.ReadAllLines(txt).Length)
-                    Assert.Equal(4, File.ReadAllLines(txt.Replace(".txt", "_alicuotas.txt")).Length)
+                    Assert.Equal(2, File.ReadAllLines(txt & ".TXT").Length)
+                    Assert.Equal(4, File.ReadAllLines(txt & "_alicuotas.txt").Length)
                 End Sub)
         Finally
             EnUI(AddressOf Fin)

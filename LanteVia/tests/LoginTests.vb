@@ -68,7 +68,10 @@ Public Class LoginTests
              End Sub)
     End Sub
 
-    ''' <summary>A program whose version part reaches two digits is newer than a stored single-digit one: the login's upgrade pass runs.</summary>
+    ''' <summary>
+    ''' A program whose version part reaches two digits is newer than a stored single-digit one: the login's upgrade pass runs.
+    ''' It maps the web menus of every profile, and a view it cannot create stops it before the version is recorded.
+    ''' </summary>
     <Fact>
     Public Sub Una_version_con_parte_de_dos_digitos_corre_la_actualizacion()
         EnUI(Sub()
@@ -76,11 +79,23 @@ Public Class LoginTests
                  Dim programa = vsistema_version
                  Dim guardada = CStr(Valor("SELECT version FROM version"))
                  Try
+                     Valor("DROP TABLE IF EXISTS permisos_maq, permisos_perfiles, usuarios_permisos")
+                     Valor("ALTER TABLE usuarios DROP COLUMN conf_vista_web")
                      Valor("UPDATE version SET version = '4.5.9'")
                      vsistema_version = "4.5.10"
                      Assert.Equal(1, VerificoVersion())
                      Assert.Equal("4.5.10", CStr(Valor("SELECT version FROM version")))
+                     Assert.Equal("20|7", CStr(Valor("SELECT concat(sum(perfil_id = 2), '|', sum(perfil_id = 3)) FROM permisos_perfiles")))
+                     Valor("ALTER TABLE servicios CHANGE user_alta usuario_alta VARCHAR(45) NOT NULL")
+                     Valor("UPDATE version SET version = '4.5.9'")
+                     ResponderMensaje()
+                     Assert.ThrowsAny(Of Exception)(Function() VerificoVersion())
+                     Assert.Equal("4.5.9", CStr(Valor("SELECT version FROM version")))
                  Finally
+                     ' The next start, with the column back, builds the views again.
+                     Valor("ALTER TABLE servicios CHANGE COLUMN IF EXISTS usuario_alta user_alta VARCHAR(45) NOT NULL")
+                     Valor("UPDATE version SET version = '4.5.9'")
+                     VerificoVersion()
                      vsistema_version = programa
                      Valor("UPDATE version SET version = ?", guardada)
                  End Try

@@ -517,12 +517,19 @@ Public Class ProductosTests
                                                                              d.menuSalir.PerformClick()
                                                                          End Sub))
                  f.bVerMatPrim.PerformClick()
+                 ' In serial mode a quantity that is not a number is refused, and the product stays loaded.
+                 f.cSerial.Checked = True
+                 f.tcan.Text = ""
+                 ResponderMensaje()
+                 f.bEnvioGrilla.PerformClick()
+                 Assert.Equal(0, f.grilla.RowCount)
+                 f.cSerial.Checked = False
                  f.tcan.Text = "2"
                  f.bEnvioGrilla.PerformClick()
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.menuSalir.PerformClick()
-                 Assert.Equal({"Producto enviado", "La operación fue realizada correctamente"}, Mensajes)
+                 Assert.Equal({"Producto enviado", "Verifique la cantidad ingresada.", "La operación fue realizada correctamente"}, Mensajes)
              End Sub)
         Assert.Equal(1, materias)
         Assert.Equal(2, CInt(Valor("SELECT count(*) FROM productos_temp WHERE prod_id = ?", codigo & "M")))

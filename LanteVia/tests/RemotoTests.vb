@@ -342,4 +342,83 @@ Public Class RemotoTests
                  End Try
              End Sub)
     End Sub
+
+    ''' <summary>A product changed while the web sync runs stays after the date it stamps, so the next run sends it.</summary>
+    <Fact>
+    Public Sub Un_producto_cambiado_durante_el_envio_web_queda_para_el_siguiente()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Configuro()
+                 Producto("DURANTE01", 1, 10, envioWeb:="SI")
+                 ProductoWeb("DURANTE02")
+                 ' A platform that takes a second to answer, while DURANTE01 is changed during the first request (the product's).
+                 Dim primera = True
+                 Dim servidor As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+                 servidor.Start()
+                 Dim url = "http://127.0.0.1:" & CType(servidor.LocalEndpoint, Net.IPEndPoint).Port & "/"
+                 Dim atiendo As New Threading.Thread(Sub()
+                                                         Try
+                                                             Do
+                                                                 Using c = servidor.AcceptTcpClient(), flujo = c.GetStream(), cn As New OdbcConnection(class_ConexionODBC.CONN_STRING)
+                                                                     Threading.Thread.Sleep(1100)
+                                                                     flujo.Read(New Byte(65535) {}, 0, 65536)
+                                                                     If primera Then
+                                                                         cn.Open()
+                                                                         Using cmd As New OdbcCommand("UPDATE productos SET fecha_ult_mov = NOW() WHERE prod_id = 'DURANTE01'", cn)
+                                                                             cmd.ExecuteNonQuery()
+                                                                         End Using
+                                                                         primera = False
+                                                                     End If
+                                                                     Dim r = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 4" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & """OK""")
+                                                                     flujo.Write(r, 0, r.Length)
+                                                                 End Using
+                                                             Loop
+                                                         Catch
+                                                         End Try
+                                                     End Sub) With {.IsBackground = True}
+                 atiendo.Start()
+                 Dim fecha = CDate(Valor("SELECT fec_ult_act FROM conf_remoto"))
+                 Valor("UPDATE conf_remoto SET conf_url = ?", url)
+                 Try
+                     SCCProfAPI.Actualizo_Productos_Segun_Fecha()
+                     Dim nueva = CDate(Valor("SELECT fec_ult_act FROM conf_remoto"))
+                     Assert.True(nueva > fecha)
+                     Assert.True(CDate(Valor("SELECT fecha_ult_mov FROM productos WHERE prod_id = 'DURANTE01'")) > nueva)
+                 Finally
+                     servidor.Stop()
+                     Valor("DELETE FROM productos WHERE prod_id IN ('DURANTE01', 'DURANTE02')")
+                     Configuro()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Si_un_producto_recuperado_falla_la_recuperacion_no_borra_ninguno()
+        EnUI(Sub()
+                 IngresoAdministrador()
+                 Configuro()
+                 Producto("RECUP01", 4, 40)
+                 Producto("RECUP02", 5, 50)
+                 Valor("UPDATE conf_remoto SET fec_ult_act = NOW()")
+                 Remoto("DELETE FROM productos WHERE prod_id IN ('RECUP01', 'RECUP02')")
+                 Remoto("INSERT INTO productos (prod_id, prod_descrip, prod_stock_act, fecha_ult_act) VALUES " &
+                        "('RECUP01', 'Nube 1', 14, NOW() + INTERVAL 1 DAY), ('RECUP02', 'Nube 2', 15, NOW() + INTERVAL 1 DAY)")
+                 ' The local database refuses RECUP02, as a failing insert does.
+                 Valor("CREATE TRIGGER recup_falla BEFORE INSERT ON productos FOR EACH ROW BEGIN " &
+                       "IF NEW.prod_id = 'RECUP02' THEN SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'rechazado'; END IF; END")
+                 ResponderMensaje()
+                 Try
+                     ' What Configuracion_ABM's button for receiving from SCC Cloud runs.
+                     Dim nube As New SCC_CLOUD("scc_remoto", "sccplat", "sccplat", "localhost", "3306")
+                     nube.RECUPERAR_Productos_SCC_Cloud()
+                     Assert.Contains("rechazado", Mensajes(0))
+                     Assert.Equal(5.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = 'RECUP02'")))
+                     Assert.Equal(4.0, CDbl(Valor("SELECT prod_stock_act FROM productos WHERE prod_id = 'RECUP01'")))
+                 Finally
+                     Valor("DROP TRIGGER IF EXISTS recup_falla")
+                     Valor("DELETE FROM productos WHERE prod_id IN ('RECUP01', 'RECUP02')")
+                     Remoto("DELETE FROM productos WHERE prod_id IN ('RECUP01', 'RECUP02')")
+                 End Try
+             End Sub)
+    End Sub
 End Class

@@ -127,7 +127,7 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
-    Public Sub El_remito_con_imagenes_lleva_cada_item_una_vez()
+    Public Sub El_remito_y_el_presupuesto_con_imagenes_llevan_cada_item_una_vez()
         EnUI(Sub()
                  IngresoAdministrador()
                  Dim v = VentaGuardada("Cliente Remito Imagen")
@@ -137,6 +137,13 @@ Public Class ReportesTests
                  ImpresionRemito_CON_IMAGEN(v(1), "PDF", "", pdf)
                  Dim lineas = File.ReadAllLines(pdf)
                  Assert.Equal(1, lineas.Count(Function(l) l.Contains("Yerba 1kg")))
+                 Assert.Equal(1, lineas.Count(Function(l) l.Contains("Azucar 1kg")))
+                 ' The budget also carries the image of the item that has one.
+                 ImpresionPresupuesto_CON_IMAGEN(v(1), "PDF", "", pdf)
+                 lineas = File.ReadAllLines(pdf)
+                 Dim columna = Array.IndexOf(lineas(1).Split(ControlChars.Tab), "imagen")
+                 Assert.True(columna >= 0)
+                 Assert.Equal("System.Byte[]", lineas.Single(Function(l) l.Contains("Yerba 1kg")).Split(ControlChars.Tab)(columna))
                  Assert.Equal(1, lineas.Count(Function(l) l.Contains("Azucar 1kg")))
              End Sub)
     End Sub
