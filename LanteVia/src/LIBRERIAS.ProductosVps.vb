@@ -372,7 +372,7 @@ L0:
 
 #Region "FECHA Y HORA DEL SERVIDOR"
 
-    Public Function Fecha_Servidor() As String
+    Public Function Fecha_Servidor(Optional ByVal tran As OdbcTransaction = Nothing) As String
         'luego de controlar que nunca se reinicio la pc, si se reinicio la pc, el objeto conn, pasa a connection.state.close, porque con el reboot se cerro la conexión
         If CONN.State = ConnectionState.Closed Then
             CrearConexion()
@@ -380,6 +380,7 @@ L0:
 
         ' Uses the database server's clock, not the PC's.
         Dim cmd As New OdbcCommand("SELECT now() ", CONN)
+        cmd.Transaction = tran
         Return cmd.ExecuteScalar
 
     End Function

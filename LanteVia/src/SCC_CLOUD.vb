@@ -263,14 +263,12 @@ Public Class SCC_CLOUD
     Private Sub Set_fecha_ult_act_to_product(ByVal codigProducto As Object, Optional ByVal tran As OdbcTransaction = Nothing)
         Dim comm As New OdbcCommand
         comm.Connection = CONN
-        ' The recovery passes its transaction on CONN, which every command on CONN must join, so the
-        ' server time is read through comm, with the same query as Fecha_Servidor.
+        ' The recovery passes its transaction on CONN, which every command on CONN must join.
         comm.Transaction = tran
-        comm.CommandText = "SELECT now() "
-        Dim fecha_ult_act As Date = comm.ExecuteScalar()
+        Dim fecha_ult_act As Date = Fecha_Servidor(tran)
         Try
 
-            ' The stamp is a fresh server time. If it lands in the same second as
+            ' The stamp comes from a fresh Fecha_Servidor call. If it lands in the same second as
             ' the later conf_remoto update, the product matches ">=" on the next run and is sent
             ' again. For example, a product stamped 10:00:05 with conf_remoto also at 10:00:05 is
             ' resent. Delete-then-insert makes that repeat harmless.

@@ -78,7 +78,7 @@ Public Class RemotoTests
     End Sub
 
     <Fact>
-    Public Sub Con_la_clave_rechazada_el_envio_web_se_detiene_sin_mover_la_fecha()
+    Public Sub Con_la_clave_rechazada_o_sin_conexion_el_envio_web_se_detiene_sin_mover_la_fecha()
         EnUI(Sub()
                  IngresoAdministrador()
                  Configuro()
@@ -91,6 +91,12 @@ Public Class RemotoTests
                      Assert.Equal(fecha, CDate(Valor("SELECT fec_ult_act FROM conf_remoto")))
                      Assert.Equal(1, CInt(Valor("SELECT count(*) FROM logs WHERE log_id > ? AND log_tipo = 'Actualizacion de Productos a Web' AND log_detalle = " &
                                                 "'Actualizacion con ERROR: Se produjo el siguiente error: Error: usuario o clave incorrectos'", ultimo)))
+                     ' Without a connection to the platform it stops the same way, and the product is sent again.
+                     Valor("UPDATE conf_remoto SET conf_pass = 'sccplat', conf_url = 'http://127.0.0.1:1/'")
+                     SCCProfAPI.Actualizo_Productos_Segun_Fecha()
+                     Assert.Equal(fecha, CDate(Valor("SELECT fec_ult_act FROM conf_remoto")))
+                     Assert.Equal(1, CInt(Valor("SELECT count(*) FROM logs WHERE log_id > ? AND log_tipo = 'Actualizacion de Productos a Web' AND log_detalle LIKE " &
+                                                "'Actualizacion con ERROR: Se produjo el siguiente error: Error al enviar producto: %'", ultimo)))
                  Finally
                      Valor("DELETE FROM productos WHERE prod_id = 'RECHAZO01'")
                      Configuro()
@@ -317,28 +323,6 @@ Public Class RemotoTests
                      Valor("DELETE FROM factura_detalle WHERE fact_id = ?", fact)
                      Valor("DELETE FROM factura_cliente WHERE fact_id = ?", fact)
                      Valor("DELETE FROM factura WHERE fact_id = ?", fact)
-                 End Try
-             End Sub)
-    End Sub
-
-    ''' <summary>Without a connection to the platform the product sync stops as failed and its date stays, so the products are sent again.</summary>
-    <Fact>
-    Public Sub Sin_conexion_con_la_plataforma_el_envio_web_se_detiene_sin_mover_la_fecha()
-        EnUI(Sub()
-                 IngresoAdministrador()
-                 Configuro()
-                 Valor("UPDATE conf_remoto SET conf_url = 'http://127.0.0.1:1/'")
-                 ProductoWeb("SINRED01")
-                 Dim fecha = CDate(Valor("SELECT fec_ult_act FROM conf_remoto"))
-                 Dim ultimo = CInt(Valor("SELECT max(log_id) FROM logs"))
-                 Try
-                     SCCProfAPI.Actualizo_Productos_Segun_Fecha()
-                     Assert.Equal(fecha, CDate(Valor("SELECT fec_ult_act FROM conf_remoto")))
-                     Assert.Equal(1, CInt(Valor("SELECT count(*) FROM logs WHERE log_id > ? AND log_tipo = 'Actualizacion de Productos a Web' AND log_detalle LIKE " &
-                                                "'Actualizacion con ERROR: Se produjo el siguiente error: Error al enviar producto: %'", ultimo)))
-                 Finally
-                     Valor("DELETE FROM productos WHERE prod_id = 'SINRED01'")
-                     Configuro()
                  End Try
              End Sub)
     End Sub
