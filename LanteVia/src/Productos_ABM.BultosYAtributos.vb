@@ -279,6 +279,7 @@ Partial Public Class Productos_ABM
     ''' rentabilidad). The code box is locked because the UPDATE finds the row by that code.
     ''' </summary>
     Private Sub bModificarBulto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bModificarBulto.Click
+        If grilla_bultos.Rows.Count = 0 Then Exit Sub
         Me.tc_canbul.Text = Me.grilla_bultos.Item(3, Me.grilla_bultos.CurrentCell.RowIndex).Value
         Me.tc_descrip.Text = Me.grilla_bultos.Item(2, Me.grilla_bultos.CurrentCell.RowIndex).Value
         Me.tc_prebul.Text = Me.grilla_bultos.Item(4, Me.grilla_bultos.CurrentCell.RowIndex).Value

@@ -88,6 +88,7 @@ Public Class ProductosTests
                  ResponderMensaje()
                  f.menuGuardar.PerformClick()
                  f.Tab.SelectedTab = f.TabPage7
+                 f.bModificarBulto.PerformClick()
                  f.tc_cod_bul.Text = codigo & "X6"
                  f.tc_canbul.Text = "6"
                  f.tc_rent.Text = "0"
